@@ -1,0 +1,74 @@
+Namespace PICProg4U
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PanelGSCPWP As System.Windows.Forms.Panel
+    Friend WithEvents PanelSSCPWP As System.Windows.Forms.Panel
+    Friend WithEvents PanelBSCPWP As System.Windows.Forms.Panel
+    Friend WithEvents LabelGCP_GWRP As System.Windows.Forms.Label
+    Friend WithEvents LabelMMLegend As System.Windows.Forms.Label
+    Friend WithEvents GroupBoxRCDTest As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBoxClockTest As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxDataTest As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxVddTest As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxVppTest As System.Windows.Forms.CheckBox
+    Friend WithEvents ButtonReadTestMem As System.Windows.Forms.Button
+    Friend WithEvents menuSettingsExtend As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuSettingsExtendPwd As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents LBAppIDValue As System.Windows.Forms.Label
+    Friend WithEvents LBAppID As System.Windows.Forms.Label
+    Friend WithEvents ConfigBox24F As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents txtCW3H As System.Windows.Forms.TextBox
+    Friend WithEvents txtCW3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtCW2H As System.Windows.Forms.TextBox
+    Friend WithEvents txtCW2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtCW1H As System.Windows.Forms.TextBox
+    Friend WithEvents txtCW1 As System.Windows.Forms.TextBox
+    Friend WithEvents TableLayoutPanel7 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents LabelCW3H As System.Windows.Forms.Label
+    Friend WithEvents LabelCW3L As System.Windows.Forms.Label
+    Friend WithEvents LabelCW2H As System.Windows.Forms.Label
+    Friend WithEvents LabelCW2L As System.Windows.Forms.Label
+    Friend WithEvents LabelCW1H As System.Windows.Forms.Label
+    Friend WithEvents LabelCW1L As System.Windows.Forms.Label
+    Friend WithEvents ConfigBox As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanelConfig As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanelCfgValue As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents txtCfg8H As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg1H As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg5L As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg1L As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg8L As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg2H As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg7L As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg2L As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg4H As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg3H As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg7H As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg3L As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg5H As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg6L As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg6H As System.Windows.Forms.TextBox
+    Friend WithEvents txtCfg4L As System.Windows.Forms.TextBox
+    Friend WithEvents TableLayoutPanelCfgName As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents LbConfig1 As System.Windows.Forms.Label
+    Friend WithEvents LbConfig8 As System.Windows.Forms.Label
+    Friend WithEvents LbConfig2 As System.Windows.Forms.Label
+    Friend WithEvents LbConfig3 As System.Windows.Forms.Label
+    Friend WithEvents LbConfig4 As System.Windows.Forms.Label
+    Friend WithEvents LbConfig7 As System.Windows.Forms.Label
+    Friend WithEvents LbConfig5 As System.Windows.Forms.Label
+    Friend WithEvents LbConfig6 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents LabelExecMemory As System.Windows.Forms.Label
+    Friend WithEvents CMS_UnitID As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents menuShowAsciiUnitID As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuShowDotUnitID As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuSHowCtrlUnitID As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuHideAsciiUnitID As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents TabControlOption As System.Windows.Forms.TabControl
+End Class
+End Namespace

@@ -583,27 +583,27 @@ Module CommandEEPROM
     Private Sub StartBit()
         ' SDA falls while SCL is high, which is the start condition. SCL ends low so the first
         ' data bit can be set up.
-        SDA_High()          'Set Serial Data High
-        SCL_High()          'Set Serial Clock High
-        SDA_Low()           'Pull Down Serial Data
-        SCL_Low()           'Pull down Serial clock
+        Data_High()          'Set Serial Data High
+        Clock_High()          'Set Serial Clock High
+        Data_Low()           'Pull Down Serial Data
+        Clock_Low()           'Pull down Serial clock
     End Sub
 
     Private Sub StopBit()
         '------------------------------------------------------------
         'SCL がＨになるまで SDA はＬにしておく。
         '------------------------------------------------------------
-        SDA_Low()
+        Data_Low()
         ' SDA was taken low first, so its rise while SCL is high is a stop condition rather than a
         ' data change.
-        SCL_High()
-        SDA_High()
+        Clock_High()
+        Data_High()
         '------------------------------------------------------------
         'I2CAT の場合は、ストップビットの後に SDA をＬにする。
         '------------------------------------------------------------
         If Device.Family = "I2CAT" Then
             ' I2CAT devices get SDA pulled low again after the stop.
-            SDA_Low()
+            Data_Low()
         End If
     End Sub
 
@@ -611,20 +611,20 @@ Module CommandEEPROM
         '--------------------------------------------------------------
         'デバイス種別 1010 を送出する。
         '--------------------------------------------------------------
-        SDA_High()
+        Data_High()
         ' Clocks the four bits 1, 0, 1, 0. Each bit is placed on SDA while SCL is low and latched
         ' by one SCL pulse.
-        SCL_High()
-        SCL_Low()
-        SDA_Low()
-        SCL_High()
-        SCL_Low()
-        SDA_High()
-        SCL_High()
-        SCL_Low()
-        SDA_Low()
-        SCL_High()
-        SCL_Low()
+        Clock_High()
+        Clock_Low()
+        Data_Low()
+        Clock_High()
+        Clock_Low()
+        Data_High()
+        Clock_High()
+        Clock_Low()
+        Data_Low()
+        Clock_High()
+        Clock_Low()
     End Sub
 
     Private Sub SendACKBit(ByVal HL As String)
@@ -634,32 +634,32 @@ Module CommandEEPROM
         If (HL = "H") Then
             ' "H" clocks SDA high, which is a not-acknowledge. "L" clocks SDA low as an
             ' acknowledge and then lets SDA go high. Any other string sends nothing.
-            SDA_High()
-            SCL_High()
-            SCL_Low()
+            Data_High()
+            Clock_High()
+            Clock_Low()
         End If
 
         If (HL = "L") Then
-            SDA_Low()
-            SCL_High()
-            SCL_Low()
-            SDA_High()  'STOPビットが設定されるまで、SDAは、HighかHi-impエッジにする
+            Data_Low()
+            Clock_High()
+            Clock_Low()
+            Data_High()  'STOPビットが設定されるまで、SDAは、HighかHi-impエッジにする
         End If
     End Sub
 
     Private Function ReceiveACKBit() As Boolean
         Dim loopcounter As Integer
 
-        SCL_High()              'Generate Acknowledge Clock
+        Clock_High()              'Generate Acknowledge Clock
         loopcounter = 0
-        ' If Data_Out is high during the ninth clock, the chip did not pull SDA low, which means
+        ' If Data_Input is high during the ninth clock, the chip did not pull SDA low, which means
         ' no acknowledge.
-        If Data_Out() Then
-            SCL_Low()           'End of Clock Pulse
+        If Data_Input() Then
+            Clock_Low()           'End of Clock Pulse
             Return False            'If not acknowledged
         End If
 
-        Call SCL_Low()           'End of Clock Pulse
+        Call Clock_Low()           'End of Clock Pulse
 
         Return True
     End Function
@@ -669,9 +669,9 @@ Module CommandEEPROM
         'スレーブアドレスの第８ビットは読み取り／書き込みのビットである
         '（Ｌの時書き込み、Ｈの時は読み取り）
         '-----------------------------------------------------------------
-        SDA_Low()           '書き込みビット
-        SCL_High()          '書き込みビットクロック・パルス
-        SCL_Low()           'クロック・パルスの終了
+        Data_Low()           '書き込みビット
+        Clock_High()          '書き込みビットクロック・パルス
+        Clock_Low()           'クロック・パルスの終了
     End Sub
 
     Private Sub ReadBit()
@@ -679,9 +679,9 @@ Module CommandEEPROM
         ' スレーブアドレスに続く８番目のビットはReadビットである。
         ' Readビットは“1”である。
         '----------------------------------------------------------
-        SDA_High()
-        SCL_High()
-        SCL_Low()
+        Data_High()
+        Clock_High()
+        Clock_Low()
     End Sub
 
     Private Function ControlByte(ByVal SelectBits As Byte, ByVal WR As String) As Boolean
@@ -705,13 +705,13 @@ Module CommandEEPROM
             ' Only bits 2 to 0 of SelectBits are sent, most significant first. For example, 5 goes
             ' out as 1, 0, 1. Higher bits are ignored.
             If (SelectBits >> (i And &H7)) And &H1 Then
-                Call SDA_High()
-                Call SCL_High()
-                Call SCL_Low()
+                Call Data_High()
+                Call Clock_High()
+                Call Clock_Low()
             Else
-                Call SDA_Low()
-                Call SCL_High()
-                Call SCL_Low()
+                Call Data_Low()
+                Call Clock_High()
+                Call Clock_Low()
             End If
         Next
 
@@ -753,13 +753,13 @@ Module CommandEEPROM
 
             For i = 7 To 0 Step -1
                 If (AddressH >> (i And &H7)) And &H1 Then
-                    Call SDA_High()
-                    Call SCL_High()
-                    Call SCL_Low()
+                    Call Data_High()
+                    Call Clock_High()
+                    Call Clock_Low()
                 Else
-                    Call SDA_Low()
-                    Call SCL_High()
-                    Call SCL_Low()
+                    Call Data_Low()
+                    Call Clock_High()
+                    Call Clock_Low()
                 End If
             Next
 
@@ -768,13 +768,13 @@ Module CommandEEPROM
 
         For i = 7 To 0 Step -1
             If (AddressL >> (i And &H7)) And &H1 Then
-                Call SDA_High()
-                Call SCL_High()
-                Call SCL_Low()
+                Call Data_High()
+                Call Clock_High()
+                Call Clock_Low()
             Else
-                Call SDA_Low()
-                Call SCL_High()
-                Call SCL_Low()
+                Call Data_Low()
+                Call Clock_High()
+                Call Clock_Low()
             End If
         Next
 
@@ -782,20 +782,20 @@ Module CommandEEPROM
 
         For i = 7 To 0 Step -1
             If (Data >> (i And &H7)) And &H1 Then
-                Call SDA_High()
-                Call SCL_High()
-                Call SCL_Low()
+                Call Data_High()
+                Call Clock_High()
+                Call Clock_Low()
             Else
-                Call SDA_Low()
-                Call SCL_High()
-                Call SCL_Low()
+                Call Data_Low()
+                Call Clock_High()
+                Call Clock_Low()
             End If
         Next
 
         Call SendACKBit("L")
         Call StopBit()
-        ' The delay passed to マイクロ秒 is EE_WriteCycleTime times 1000, so 5 gives 5000.
-        Call マイクロ秒(WMSec)
+        ' The delay passed to us is EE_WriteCycleTime times 1000, so 5 gives 5000.
+        Call us(WMSec)
         ' After the write-cycle wait the chip is addressed again. The result reports whether it
         ' acknowledges this control byte, not whether the data byte was stored.
         If Not ControlByte(CByte(NumBlock + Device.Slave_Addr), "W") Then Return False
@@ -831,17 +831,17 @@ Module CommandEEPROM
 
             For i = 7 To 0 Step -1
                 If (tmpAddress >> (i And &H7)) And &H1 Then
-                    Call SDA_High()
-                    Call SCL_High()
-                    Call SCL_Low()
+                    Call Data_High()
+                    Call Clock_High()
+                    Call Clock_Low()
                 Else
-                    Call SDA_Low()
-                    Call SCL_High()
-                    Call SCL_Low()
+                    Call Data_Low()
+                    Call Clock_High()
+                    Call Clock_Low()
                 End If
             Next
 
-            Call SDA_Low()
+            Call Data_Low()
             If Not ReceiveACKBit() Then
                 Info = "AddressH = " & tmpAddress.ToString() & ", AddressL = " & AddressL.ToString()
                 Call UpdateInfo()
@@ -851,17 +851,17 @@ Module CommandEEPROM
 
         For i = 7 To 0 Step -1
             If (AddressL >> (i And &H7)) And &H1 Then
-                Call SDA_High()
-                Call SCL_High()
-                Call SCL_Low()
+                Call Data_High()
+                Call Clock_High()
+                Call Clock_Low()
             Else
-                Call SDA_Low()
-                Call SCL_High()
-                Call SCL_Low()
+                Call Data_Low()
+                Call Clock_High()
+                Call Clock_Low()
             End If
         Next
 
-        Call SDA_Low()
+        Call Data_Low()
         If Not ReceiveACKBit() Then Return False
         ' A DataLen of 0 falls back to one page, or to the whole memory when the device has no
         ' page size. Num bytes are sent from I2C_WriteBuff, so the buffer must hold at least that
@@ -877,13 +877,13 @@ Module CommandEEPROM
         For j = 0 To Num - 1
             For i = 7 To 0 Step -1
                 If (Device.I2C_WriteBuff(j) >> (i And &H7)) And &H1 Then
-                    Call SDA_High()
-                    Call SCL_High()
-                    Call SCL_Low()
+                    Call Data_High()
+                    Call Clock_High()
+                    Call Clock_Low()
                 Else
-                    Call SDA_Low()
-                    Call SCL_High()
-                    Call SCL_Low()
+                    Call Data_Low()
+                    Call Clock_High()
+                    Call Clock_Low()
                 End If
             Next
 
@@ -893,7 +893,7 @@ Module CommandEEPROM
         Call StopBit()
         ' Success here only means the control and address bytes were acknowledged. The fixed delay
         ' is what has to cover the chip's write cycle.
-        Call マイクロ秒(WMSec)
+        Call us(WMSec)
         Return True
 
     End Function
@@ -909,15 +909,15 @@ Module CommandEEPROM
         If Not ControlByte(Block, "R") Then Return 0
 
         For i = 0 To 7
-            Call SCL_High()
+            Call Clock_High()
 
-            If Data_Out() Then
+            If Data_Input() Then
                 Bin2 = "1"
             Else
                 Bin2 = "0"
             End If
 
-            Call SCL_Low()
+            Call Clock_Low()
             Bin = Bin + Bin2
         Next
 
@@ -955,13 +955,13 @@ Module CommandEEPROM
             '-----------------------------------------
             For i = 7 To 0 Step -1
                 If (AddressH >> (i And &H7)) And &H1 Then
-                    Call SDA_High()
-                    Call SCL_High()
-                    Call SCL_Low()
+                    Call Data_High()
+                    Call Clock_High()
+                    Call Clock_Low()
                 Else
-                    Call SDA_Low()
-                    Call SCL_High()
-                    Call SCL_Low()
+                    Call Data_Low()
+                    Call Clock_High()
+                    Call Clock_Low()
                 End If
             Next
 
@@ -973,13 +973,13 @@ Module CommandEEPROM
         '-----------------------------------------
         For i = 7 To 0 Step -1
             If (AddressL >> (i And &H7)) And &H1 Then
-                Call SDA_High()
-                Call SCL_High()
-                Call SCL_Low()
+                Call Data_High()
+                Call Clock_High()
+                Call Clock_Low()
             Else
-                Call SDA_Low()
-                Call SCL_High()
-                Call SCL_Low()
+                Call Data_Low()
+                Call Clock_High()
+                Call Clock_Low()
             End If
         Next
 
@@ -997,14 +997,14 @@ Module CommandEEPROM
         'Read Data
         '----------------------------------------
         For i = 0 To 7
-            Call SCL_High()               'Set CLK
-            If Data_Out() Then
+            Call Clock_High()               'Set CLK
+            If Data_Input() Then
                 Bin2 = "1"       'If HI
             Else
                 Bin2 = "0"       'If LO
             End If
 
-            Call SCL_Low()
+            Call Clock_Low()
             Bin = Bin + Bin2
         Next i
 
@@ -1044,25 +1044,25 @@ Module CommandEEPROM
             Bin = ""
 
             For n = 0 To 7
-                Call SCL_High()
+                Call Clock_High()
 
-                If Data_Out() Then
+                If Data_Input() Then
                     Bin2 = "1"
                 Else
                     Bin2 = "0"
                 End If
 
-                Call SCL_Low()
+                Call Clock_Low()
                 Bin = Bin + Bin2
             Next n
 
             ' Every byte but the last is acknowledged, so the chip keeps sending until
             ' EE_BlockSize bytes are read.
             If i < Device.EE_BlockSize - 1 Then
-                Call SDA_Low()
-                Call SCL_High()
-                Call SCL_Low()
-                Call SDA_High()
+                Call Data_Low()
+                Call Clock_High()
+                Call Clock_Low()
+                Call Data_High()
             End If
             Device.EEPROM_Data = Convert.ToByte(Bin, 2)
 
@@ -1077,9 +1077,9 @@ Module CommandEEPROM
         Call Main.ProgBarStop()
         ' I2CAT devices get a ninth clock with SDA high before the stop.
         If Device.Family = "I2CAT" Then
-            Call SDA_High()
-            Call SCL_High()
-            Call SCL_Low()
+            Call Data_High()
+            Call Clock_High()
+            Call Clock_Low()
         End If
 
         Call StopBit()

@@ -1002,9 +1002,7 @@ Module CommandPIC
             ' The comparison uses Writer.Msb and Writer.Lsb as left by CommandReadProg, masked to
             ' 14 bits.
             If ((Writer.Msb * 256 + Writer.Lsb) And &H3FFF) = (データ And &H3FFF) Then
-                ' i is reused here, which is harmless because the function returns right after
-                ' this loop.
-                For i = 0 To 2
+                For j As Integer = 0 To 2
                     CommandLoadProg(データ)
                     If CommandExternalTiming(CommandPIC.BeginProg, CommandPIC.EndProg, 10) = False Then
                         Return (False)

@@ -6,11 +6,10 @@ Partial Module Device
 #Region "Device settings"
 
     ''' <summary>
-    ''' A Dim at module level is private to Device. DevName and DevType can be reached only from
-    ''' code inside this module, including its other Partial files, and not from the rest of the
-    ''' program.
+    ''' DevName is Public so the rest of the program can read the selected device's name. DevType,
+    ''' a Dim at module level, is private to Device and its other Partial files.
     ''' </summary>
-    Dim DevName As String = ""
+    Public DevName As String = ""
     Dim DevType As String = ""
     ''' <summary>
     ''' Public fields of a module are shared by the whole program and exist for its whole run. They
@@ -32,42 +31,40 @@ Partial Module Device
     Public Config(8) As Integer
     ''' <summary>
     ''' bufConfig has the same size as the Public Config array above it. Both are declared with
-    ''' upper bound 8 and so hold 9 Integers, indices 0 to 8. Because bufConfig is private, only
-    ''' code in this module can reach it.
+    ''' upper bound 8 and so hold 9 Integers, indices 0 to 8.
     ''' </summary>
-    Dim bufConfig(8) As Integer
+    Public bufConfig(8) As Integer
     ''' <summary>
     ''' ConfigName also has upper bound 8, giving 9 entries, indices 0 to 8, the same count as
     ''' Config and bufConfig. Any index valid for one of these arrays is valid for the others.
     ''' </summary>
-    Dim ConfigName(8) As String
+    Public ConfigName(8) As String
     ''' <summary>
     ''' Cfg has upper bound 17 and holds 18 bytes, indices 0 to 17. That equals the combined size of
     ''' CfgL and CfgH, which have 9 bytes each.
     ''' </summary>
-    Dim Cfg(17) As Byte
+    Public Cfg(17) As Byte
     ''' <summary>
     ''' Each of the L and H byte arrays from here down has upper bound 8, giving 9 entries, indices
     ''' 0 to 8. That is the same count as Config, so an index valid for Config is valid for every
     ''' one of them. An index of 9 or more throws IndexOutOfRangeException.
     ''' </summary>
-    Dim CfgL(8) As Byte
-    Dim CfgH(8) As Byte
-    Dim MaskL(8) As Byte
-    Dim MaskH(8) As Byte
-    Dim DefL(8) As Byte
-    Dim DefH(8) As Byte
-    Dim BufL(8) As Byte
-    Dim BufH(8) As Byte
-    Dim TmpL(8) As Byte
-    Dim TmpH(8) As Byte
+    Public CfgL(8) As Byte
+    Public CfgH(8) As Byte
+    Public MaskL(8) As Byte
+    Public MaskH(8) As Byte
+    Public DefL(8) As Byte
+    Public DefH(8) As Byte
+    Public BufL(8) As Byte
+    Public BufH(8) As Byte
+    Public TmpL(8) As Byte
+    Public TmpH(8) As Byte
 
     ''' <summary>
-    ''' AddrL and AddrH hold 4 Integers each, indices 0 to 3. They are private to this module, like
-    ''' the other Dim fields.
+    ''' AddrL and AddrH hold 4 Integers each, indices 0 to 3.
     ''' </summary>
-    Dim AddrL(3) As Integer
-    Dim AddrH(3) As Integer
+    Public AddrL(3) As Integer
+    Public AddrH(3) As Integer
 
     ''' <summary>
     ''' UserID holds 8 bytes, indices 0 to 7. As a Public array field it can be read, changed

@@ -87,6 +87,16 @@ Public Const BeginOnly As Byte = 0
 Public Const Begin_Wait_End As Byte = 1
 Public Const Begin_Both As Byte = 2
 
+'------------------------------------------------------
+' I2C EEPROM (24xx)
+'------------------------------------------------------
+Public EE_MemSize As Integer, EE_BlockSize As Integer, EE_PageSize As Integer
+Public EE_WriteCycleTime As Integer
+Public Block_Bits As Byte, Block_Mask As Byte, Block_Num As Byte
+Public Slave_Addr As Byte, Addr_Pins As Byte
+Public I2C_WriteBuff() As Byte
+Public EEPROM_Data As Byte
+
 
 
 End Module

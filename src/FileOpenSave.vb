@@ -62,7 +62,7 @@ Module FileOpenSave
     ''' </summary>
     Public Function Check_CSV_File_Exists(ByVal fName As String) As Boolean
         Check_CSV_File_Exists = False
-        Dim sDir As String = カレントディレクトリ & ".\devices\" & fName & ".csv"
+        Dim sDir As String = Main.カレントディレクトリ & ".\devices\" & fName & ".csv"
         If File.Exists(sDir) Then Check_CSV_File_Exists = True
 
     End Function
@@ -73,8 +73,8 @@ Module FileOpenSave
     ''' </summary>
     Public Function Copy_CSV_File(ByVal sName As String, ByVal dName As String) As Boolean
         Dim sDir As String, dDir As String
-        sDir = カレントディレクトリ & ".\devices\" & sName & ".csv"
-        dDir = カレントディレクトリ & ".\devices\" & dName & ".csv"
+        sDir = Main.カレントディレクトリ & ".\devices\" & sName & ".csv"
+        dDir = Main.カレントディレクトリ & ".\devices\" & dName & ".csv"
         File.Delete(dDir)
         File.Copy(sDir, dDir, True)
 
@@ -104,7 +104,7 @@ Module FileOpenSave
     ''' </summary>
     Public Function Correct_CSV_File_Error() As Boolean
         Dim s As String
-        s = カレントディレクトリ & ".\devices\PIC18F8413.csv"
+        s = Main.カレントディレクトリ & ".\devices\PIC18F8413.csv"
         My.Computer.FileSystem.WriteAllText(s, vbCrLf, True)
         Return True
     End Function

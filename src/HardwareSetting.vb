@@ -153,25 +153,25 @@ Public Class HardwareSetting
         If Inverted = True Then
             Select Case SelectedIndex
                 Case 0 'Clock
-                    Writer.Clock_Hi = 0
-                    Writer.Clock_Lo = BitValue
+                    Writer._Clock_Hi = 0
+                    Writer._Clock_Lo = BitValue
                 Case 1 'Data (In/Out)
-                    Writer.Data_In_Hi = 0
-                    Writer.Data_In_Lo = BitValue
-                    Writer.Data_Out_Hi = 0
-                    Writer.Data_Out_Lo = BitValue
+                    Writer._Data_Hi = 0
+                    Writer._Data_Lo = BitValue
+                    Writer._Data_Out_Hi = 0
+                    Writer._Data_Out_Lo = BitValue
                 Case 2 'Vpp
-                    Writer.Vpp_On = 0
-                    Writer.Vpp_Off = BitValue
+                    Writer._Vpp_On = 0
+                    Writer._Vpp_Off = BitValue
                 Case 3 'PGM
-                    Writer.PGM_Hi = 0
-                    Writer.PGM_Lo = BitValue
+                    Writer._PGM_Hi = 0
+                    Writer._PGM_Lo = BitValue
                 Case 4 'MCLR
-                    Writer.MCLR_Hi = 0
-                    Writer.MCLR_Lo = BitValue
+                    Writer._MCLR_Hi = 0
+                    Writer._MCLR_Lo = BitValue
                 Case 5 'Vdd
-                    Writer.Vdd_On = 0
-                    Writer.Vdd_Off = BitValue
+                    Writer._Vdd_On = 0
+                    Writer._Vdd_Off = BitValue
                 Case 6 '未使用
                     ' The Undefined fields are single values, not pairs: the mask when inverted, 0
                     ' when not.
@@ -188,25 +188,25 @@ Public Class HardwareSetting
         Else
             Select Case SelectedIndex
                 Case 0 'Clock
-                    Writer.Clock_Hi = BitValue
-                    Writer.Clock_Lo = 0
+                    Writer._Clock_Hi = BitValue
+                    Writer._Clock_Lo = 0
                 Case 1 'Data (In/Out)
-                    Writer.Data_In_Hi = BitValue
-                    Writer.Data_In_Lo = 0
-                    Writer.Data_Out_Hi = BitValue
-                    Writer.Data_Out_Lo = 0
+                    Writer._Data_Hi = BitValue
+                    Writer._Data_Lo = 0
+                    Writer._Data_Out_Hi = BitValue
+                    Writer._Data_Out_Lo = 0
                 Case 2 'Vpp
-                    Writer.Vpp_On = BitValue
-                    Writer.Vpp_Off = 0
+                    Writer._Vpp_On = BitValue
+                    Writer._Vpp_Off = 0
                 Case 3 'PGM
-                    Writer.PGM_Hi = BitValue
-                    Writer.PGM_Lo = 0
+                    Writer._PGM_Hi = BitValue
+                    Writer._PGM_Lo = 0
                 Case 4 'MCLR
-                    Writer.MCLR_Hi = BitValue
-                    Writer.MCLR_Lo = 0
+                    Writer._MCLR_Hi = BitValue
+                    Writer._MCLR_Lo = 0
                 Case 5 'Vdd
-                    Writer.Vdd_On = BitValue
-                    Writer.Vdd_Off = 0
+                    Writer._Vdd_On = BitValue
+                    Writer._Vdd_Off = 0
                 Case 6 '未使用
                     Writer.Undefined1 = 0
                 Case 7 '未使用

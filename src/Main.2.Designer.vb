@@ -721,7 +721,6 @@ Partial Public Class Main
         '
         'SerialPort1
         '
-        Me.SerialPort1.ReceivedBytesThreshold = 1024
         '
         'TabControl
         '

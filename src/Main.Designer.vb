@@ -997,6 +997,7 @@ Partial Class Main
         InitializeComponentPart6()
         InitializeComponentPart7()
         InitializeComponentPart8()
+        InitializeComponentPart9()
     End Sub
 End Class
 End Namespace

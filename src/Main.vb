@@ -1,5 +1,4 @@
 Imports Microsoft.Win32
-Imports PICProg4U.text
 Imports System.Drawing.Imaging
 
 

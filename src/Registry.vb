@@ -74,7 +74,7 @@ Public Class Registry
             End If
             ' On this path Authorized is set, but the entered name, address and code are not
             ' stored.
-            If FileOpenSave.Check_CSV_File_NoError(カレントディレクトリ) = True Then
+            If FileOpenSave.Check_CSV_File_NoError(Main.カレントディレクトリ) = True Then
                 Authorized = True
                 MsgBox("すでに登録済みです。")
                 Exit Sub

@@ -187,7 +187,7 @@ Public Class U_Guide
         End With
         ' Needs doc\MainF.png to exist, or FromFile throws and the rest of Load is skipped.
         ' FromFile keeps the file open while the image is in use.
-        PictureBox.Image = Image.FromFile(カレントディレクトリ + ".\doc\MainF.png")
+        PictureBox.Image = Image.FromFile(Main.カレントディレクトリ + ".\doc\MainF.png")
 
         Dim h, w As Integer
         h = PictureBox.Image.Height
@@ -222,10 +222,10 @@ Public Class U_Guide
         Else
             ' When the named image is missing, the picture stays cleared and the upper pane keeps
             ' whatever collapsed state it had before.
-            If Not IO.File.Exists(カレントディレクトリ + ".\doc\" + ImgFileName) Then
+            If Not IO.File.Exists(Main.カレントディレクトリ + ".\doc\" + ImgFileName) Then
             Else
                 SplitContainerRL.Panel1Collapsed = False
-                PictureBox.Image = Image.FromFile(カレントディレクトリ + ".\doc\" + ImgFileName)
+                PictureBox.Image = Image.FromFile(Main.カレントディレクトリ + ".\doc\" + ImgFileName)
                 Dim h, w As Integer
                 h = PictureBox.Image.Height
                 w = PictureBox.Image.Width

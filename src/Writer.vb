@@ -30,6 +30,63 @@ Module Writer
     Public Const LVP As Byte = 16                           ' LVP
     Public Const HVP As Byte = 32                           ' HVP
 
+    ''' <summary>
+    ''' Other names for the same ProgType values, used by the PIC18, PIC24 and programming
+    ''' executive routines.
+    ''' </summary>
+    Public Const STK200 As Byte = JDM
+    Public Const STK500 As Byte = LVP
+    Public Const LVP_StartLV As Byte = HVP
+    Public Enum WriterM As Byte
+        LPT = JDM
+        FT_01b = RCD
+        FT = LVP
+        FT_GR_CNV = HVP
+    End Enum
+    Public Enum WriterB As Byte
+        ProgTypeA_1 = W509
+        ProgTypeA = JDM
+        ProgTypeB = RCD
+        ProgTypeA_ft2 = LVP
+        ProgTypeA_S = HVP
+    End Enum
+    Public Enum EnumType As Byte
+        PIC24_Int_4Pin_HI = LVP
+        PIC24_Int_5Pin_Full = HVP
+    End Enum
+    Public Enum ProgFam As Byte
+        PPpic = LVP
+        ICSPpic = HVP
+    End Enum
+
+    ''' <summary>
+    ''' The programmer as HardwareSetting numbers it: 3 JDM, 4 RCD, 5 ICSP (LVP), 0 for the others.
+    ''' </summary>
+    Public ReadOnly Property Programmer As Integer
+        Get
+            Select Case ProgType
+                Case JDM
+                    Return 3
+                Case RCD
+                    Return 4
+                Case LVP
+                    Return 5
+                Case Else
+                    Return 0
+            End Select
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Registration state. Authorized is also set by an LV programmer found by SearchLVP, BB when
+    ''' that programmer supports bit-bang mode.
+    ''' </summary>
+    Public Authorized As Boolean
+    Public BB As Boolean
+    Public UserName As String
+    Public MailAddress As String
+    Public SerialNumber As String
+
     ' ************ ****************************************
     ' ＳＴＦ、ＬＶＰ－ＯＴＰ変換プログラマ関連
     ' ************ ****************************************

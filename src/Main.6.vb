@@ -43,9 +43,9 @@ Partial Public Class Main
         ' Any exception stops the loop at the failing row. Rows before it keep their effects, and
         ' later rows, together with their コンフィグ配置 calls, are skipped.
         Try
-            ' With no rows the loop does nothing and all fields stay disabled. The running totals
-            ' tmpConfig1 to tmpConfig3, TmpL and TmpH are only added to here, so they start from
-            ' whatever they hold on entry.
+            ' The reader starts the running totals tmpConfig1 to tmpConfig3, TmpL and TmpH from 0.
+            ' With no rows the loop does nothing and all fields stay disabled.
+            コンフィグ定義ファイル読み込み()
             For 側II = 0 To コンフィグ行数 - 1
                 グループ名 = コンフィグワード(側II, 0)
                 グループ番号 = VB.Val(コンフィグワード(側II, 1))

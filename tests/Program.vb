@@ -1,0 +1,46 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's main window as the program itself makes it (its default instance), and
+''' answers the modal windows it opens, as a user would.
+''' </summary>
+Friend Module Program
+
+    ''' <summary>The main window, made and shown once as My.MyApplication does.</summary>
+    Public Function MainWindow() As Main
+        Dim Form As Main = My.MyProject.Forms.Main
+        If Not Form.Visible Then Form.Show()
+        Application.DoEvents()
+        Return Form
+    End Function
+
+    ''' <summary>
+    ''' Runs Action; every modal window it opens is answered by Answer (given the window, returns
+    ''' True once it has closed it). Returns the texts of the message boxes that were shown.
+    ''' </summary>
+    Public Function WithDialogs(ByVal Action As Action, Optional ByVal Answer As Func(Of Form, Boolean) = Nothing) As List(Of String)
+        Dim Shown As New List(Of String)
+        Dim Timer As New Timer With {.Interval = 50}
+        AddHandler Timer.Tick, Sub()
+                                   For Each Open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If Not Open.Modal Then Continue For
+                                       If Open.GetType().Name = "MessageBoxForm" Then
+                                           Shown.Add(CStr(Open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Open)))
+                                           If Answer Is Nothing OrElse Not Answer(Open) Then Open.DialogResult = DialogResult.OK
+                                       ElseIf Answer IsNot Nothing Then
+                                           Answer(Open)
+                                       End If
+                                   Next
+                               End Sub
+        Timer.Start()
+        Try
+            Action()
+        Finally
+            Timer.Stop()
+        End Try
+        Return Shown
+    End Function
+
+End Module

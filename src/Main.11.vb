@@ -293,8 +293,7 @@ Partial Public Class Main
 
 #Region "詳細情報"
     Private Sub menuInfoCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuInfoCopy.Click
-        If 詳細情報.SelectionLength = 0 Then 詳細情報.SelectAll()
-        Clipboard.SetText(詳細情報.SelectedText)
+        Clipboard.SetText(If(詳細情報.SelectionLength > 0, 詳細情報.SelectedText, 詳細情報.Text))
     End Sub
 
     Private Sub menuInfoSelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuInfoSelectAll.Click

@@ -10,7 +10,6 @@ Public Class DeviceTests
         Assert.Equal("2048", Form.StatusProgSize.Text)
         Assert.Equal("3FFF", Form.DataGridCode(1, 0).Value)
         ' FOSC is the first row of the table, its first choice (ER_CLKOUT) the default.
-        Assert.True(Form.PanelAD.Controls.Count > 0, Form.詳細情報.Text)
         Assert.Equal("CONFIG1", Form.PanelAD.Controls(0).Text)
         Assert.Equal("FOSC", Form.PanelBN.Controls(0).Text)
         Assert.Equal("ER_CLKOUT", CType(Form.PanelCB.Controls(0), ComboBox).SelectedItem)
@@ -18,10 +17,19 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
-    Public Sub APartWithoutDefinitionFileGivesTheProgramsMessage()
+    Public Sub AMissingOrMalformedDefinitionFileGivesTheProgramsMessage()
         Dim Form As Main = MainWindow()
+        Form.詳細情報.Clear()
         Form.PIC16Ffamily.SelectedItem = "PIC16F84A"
         Assert.Contains("PIC16F84A.csvのコンフィグビットの記述に誤りがあります！", Form.詳細情報.Text)
+
+        Dim Path As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "devices", "PIC16F88.csv")
+        IO.File.WriteAllText(Path, "CONFIG1,1,FOSC,LP,&H2007,&H0,LP,000,&H0")
+        Form.詳細情報.Clear()
+        Form.PIC16Ffamily.SelectedItem = "PIC16F88"
+        IO.File.Delete(Path)
+        Assert.Contains("PIC16F88.csvのコンフィグビットの記述に誤りがあります！", Form.詳細情報.Text)
+        Assert.Equal(0, Form.PanelCB.Controls.Count)
     End Sub
 
 End Class

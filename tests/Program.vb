@@ -43,4 +43,21 @@ Friend Module Program
         Return Shown
     End Function
 
+    ''' <summary>Answers a file dialog by typing Path into its file name box and pressing its OK button.</summary>
+    Public Function FileAnswer(ByVal Path As String) As Func(Of Form, Boolean)
+        Return Function(Dialog As Form)
+                   Dim Boxes As New List(Of ComboBox)
+                   Dim Walk As Action(Of Control) = Sub(Parent As Control)
+                                                        For Each Child As Control In Parent.Controls
+                                                            If Child.GetType() Is GetType(ComboBox) Then Boxes.Add(CType(Child, ComboBox))
+                                                            Walk(Child)
+                                                        Next
+                                                    End Sub
+                   Walk(Dialog)
+                   Boxes.First(Function(Box) Box.DropDownStyle = ComboBoxStyle.DropDown).Text = Path
+                   CType(Dialog.AcceptButton, Button).PerformClick()
+                   Return True
+               End Function
+    End Function
+
 End Module

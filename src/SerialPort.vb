@@ -40,7 +40,7 @@ Public Module SerialPort
 
     ''' <summary>Sets FT_Device_Count.</summary>
     Public Function GetFTDeviceCount() As Integer
-        Return FT_ListDevices(FT_Device_Count, Nothing, FT_LIST_NUMBER_ONLY)
+        Return FT_ListDevices(FT_Device_Count, "", FT_LIST_NUMBER_ONLY)
     End Function
 
     ''' <summary>Sets FT_Description from the device list, without opening the device.</summary>

@@ -53,10 +53,10 @@ Public Class HardwareSetting
     End Sub
 
     ''' <summary>
-    ''' The mask of row n is 2^n. Here row 0 gives 1, and CB7 gives 128. The invert state is read
-    ''' only when the selection changes, so ticking Inv0 alone does not call BitDefine again.
+    ''' The mask of row n is 2^n. Here row 0 gives 1, and CB7 gives 128. A change of the selection
+    ''' or of the row's Inv box defines the row again.
     ''' </summary>
-    Private Sub CB0_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB0.SelectedIndexChanged
+    Private Sub CB0_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB0.SelectedIndexChanged, Inv0.CheckedChanged
         Dim SelectedIndex As String
         SelectedIndex = CB0.SelectedItem
 
@@ -67,7 +67,7 @@ Public Class HardwareSetting
         End If
     End Sub
 
-    Private Sub CB1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB1.SelectedIndexChanged
+    Private Sub CB1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB1.SelectedIndexChanged, Inv1.CheckedChanged
         Dim SelectedIndex As String
         SelectedIndex = CB1.SelectedItem
 
@@ -78,7 +78,7 @@ Public Class HardwareSetting
         End If
     End Sub
 
-    Private Sub CB2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB2.SelectedIndexChanged
+    Private Sub CB2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB2.SelectedIndexChanged, Inv2.CheckedChanged
         Dim SelectedIndex As String
         SelectedIndex = CB2.SelectedItem
 
@@ -89,7 +89,7 @@ Public Class HardwareSetting
         End If
     End Sub
 
-    Private Sub CB3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB3.SelectedIndexChanged
+    Private Sub CB3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB3.SelectedIndexChanged, Inv3.CheckedChanged
         Dim SelectedIndex As String
         SelectedIndex = CB3.SelectedItem
 
@@ -100,7 +100,7 @@ Public Class HardwareSetting
         End If
     End Sub
 
-    Private Sub CB4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB4.SelectedIndexChanged
+    Private Sub CB4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB4.SelectedIndexChanged, Inv4.CheckedChanged
         Dim SelectedIndex As String
         SelectedIndex = CB4.SelectedItem
 
@@ -111,7 +111,7 @@ Public Class HardwareSetting
         End If
     End Sub
 
-    Private Sub CB5_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB5.SelectedIndexChanged
+    Private Sub CB5_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB5.SelectedIndexChanged, Inv5.CheckedChanged
         Dim SelectedIndex As String
         SelectedIndex = CB5.SelectedItem
 
@@ -122,7 +122,7 @@ Public Class HardwareSetting
         End If
     End Sub
 
-    Private Sub CB6_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB6.SelectedIndexChanged
+    Private Sub CB6_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB6.SelectedIndexChanged, Inv6.CheckedChanged
         Dim SelectedIndex As String
         SelectedIndex = CB6.SelectedItem
 
@@ -133,7 +133,7 @@ Public Class HardwareSetting
         End If
     End Sub
 
-    Private Sub CB7_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB7.SelectedIndexChanged
+    Private Sub CB7_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB7.SelectedIndexChanged, Inv7.CheckedChanged
         Dim SelectedIndex As String
         SelectedIndex = CB7.SelectedItem
 
@@ -150,16 +150,18 @@ Public Class HardwareSetting
     ''' mask. Example: row 3 (mask 8) inverted gives the Lo field 8 and the Hi field 0.
     ''' </summary>
     Private Sub BitDefine(ByVal SelectedIndex As String, ByVal BitValue As Byte, ByVal Inverted As Boolean)
+        ' The rows pass the item text. "Serial Data In" is the line to the chip (_Data_…), "Serial
+        ' Data Out" the line from it (_Data_Out_…), "Serial Data( Bi-Dir. )" both; any other text is -1.
+        Dim Item As String = SelectedIndex
+        SelectedIndex = Array.IndexOf({"Serial Clock", "Serial Data", "Vpp", "PGM", "MCLR", "Vdd", "Undefined"}, If(Item Like "Serial Data*", "Serial Data", Item))
         If Inverted = True Then
             Select Case SelectedIndex
                 Case 0 'Clock
                     Writer._Clock_Hi = 0
                     Writer._Clock_Lo = BitValue
                 Case 1 'Data (In/Out)
-                    Writer._Data_Hi = 0
-                    Writer._Data_Lo = BitValue
-                    Writer._Data_Out_Hi = 0
-                    Writer._Data_Out_Lo = BitValue
+                    If Item <> "Serial Data Out" Then Writer._Data_Hi = 0 : Writer._Data_Lo = BitValue
+                    If Item <> "Serial Data In" Then Writer._Data_Out_Hi = 0 : Writer._Data_Out_Lo = BitValue
                 Case 2 'Vpp
                     Writer._Vpp_On = 0
                     Writer._Vpp_Off = BitValue
@@ -191,10 +193,8 @@ Public Class HardwareSetting
                     Writer._Clock_Hi = BitValue
                     Writer._Clock_Lo = 0
                 Case 1 'Data (In/Out)
-                    Writer._Data_Hi = BitValue
-                    Writer._Data_Lo = 0
-                    Writer._Data_Out_Hi = BitValue
-                    Writer._Data_Out_Lo = 0
+                    If Item <> "Serial Data Out" Then Writer._Data_Hi = BitValue : Writer._Data_Lo = 0
+                    If Item <> "Serial Data In" Then Writer._Data_Out_Hi = BitValue : Writer._Data_Out_Lo = 0
                 Case 2 'Vpp
                     Writer._Vpp_On = BitValue
                     Writer._Vpp_Off = 0
@@ -315,6 +315,8 @@ Public Class HardwareSetting
     ''' </summary>
     Private Sub ComboBoxWriter_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxWriter.SelectedIndexChanged
         Dim T As String = ComboBoxWriter.SelectedItem
+        ' A preset is the whole map: lines it leaves out must not keep an earlier map's bits.
+        Writer.ピン定義消去()
         Select Case T
             Case "JDM Programmer"
                 SetSerialPortPinName()
@@ -345,9 +347,9 @@ Public Class HardwareSetting
         LB6.Text = "CTS"
         LB7.Text = "RI"
         ' Each SelectedItem assignment raises the matching CBn_SelectedIndexChanged only if the
-        ' index really changes. That handler reads the Inv boxes as they are now, before the Inv
-        ' values below are set. "Undefined" occurs several times in the list, and assigning by
-        ' text selects its first occurrence, which is in the PIC group.
+        ' index really changes; each Inv value set below defines its row again. "Undefined" occurs
+        ' several times in the list, and assigning by text selects its first occurrence, which is
+        ' in the PIC group.
         CB0.SelectedItem = "Undefined"
         CB1.SelectedItem = "Undefined"
         CB2.SelectedItem = "Vpp"
@@ -375,8 +377,6 @@ Public Class HardwareSetting
         LB5.Text = "D5"
         LB6.Text = "D6"
         LB7.Text = "D7"
-        ' These rows read the Inv boxes left from the previous programmer, because the Inv values
-        ' for LVP-245 are set only after this block.
         CB0.SelectedItem = "Vpp"
         CB1.SelectedItem = "Serial Data Out"
         CB2.SelectedItem = "Serial Clock"
@@ -404,8 +404,6 @@ Public Class HardwareSetting
         LB5.Text = "D5"
         LB6.Text = "D6"
         LB7.Text = "D7"
-        ' As with LVP-245, the Inv values below are set only after these selection changes have
-        ' already run.
         CB0.SelectedItem = "Serial Data In"
         CB1.SelectedItem = "Serial Data Out"
         CB2.SelectedItem = "Serial Clock"

@@ -254,6 +254,12 @@ Module Writer
         _HVP_Dis = &H80                             'ライン名定義
     End Sub
 
+    ''' <summary>Clears every line of the bit-bang map, so that a map set next holds only its own lines.</summary>
+    Public Sub ピン定義消去()
+        _Vdd_On = 0 : _Vdd_Off = 0 : _Vpp_On = 0 : _Vpp_Off = 0 : _MCLR_Hi = 0 : _MCLR_Lo = 0 : _Data_Hi = 0 : _Data_Lo = 0
+        _Data_Out_Hi = 0 : _Data_Out_Lo = 0 : _Clock_Hi = 0 : _Clock_Lo = 0 : _PGM_Hi = 0 : _PGM_Lo = 0 : _HVP_En = 0 : _HVP_Dis = 0
+    End Sub
+
 
     ''' <summary>
     ''' Serial line map used by the JDM and RCD paths: TXD drives Vpp, DTR drives Data, RTS drives

@@ -125,20 +125,8 @@ Partial Public Class Main
         Dim FamilyMenu As ToolStripComboBox = CType(sender, ToolStripComboBox)
         If FamilyMenu.SelectedIndex < 0 OrElse CStr(FamilyMenu.SelectedItem).StartsWith("■") Then Exit Sub
         Device.DevName = CStr(FamilyMenu.SelectedItem)
-        Select Case FamilyMenu.Name
-            Case "PIC10Ffamily" : Device.Family = Device.PIC10F : Device.Get10FInfo()
-            Case "PIC12Cfamily" : Device.Family = Device.PIC12C : Device.Get12CInfo()
-            Case "PIC12Ffamily" : Device.Family = Device.PIC12F : Device.Get12FInfo()
-            Case "PIC16Ffamily" : Device.Family = Device.PIC16F : Device.Get16FInfo()
-            Case "PIC18Ffamily" : Device.Family = Device.PIC18F : Device.Get18FInfo()
-            Case "PIC18FJfamily" : Device.Family = Device.PIC18FJ : Device.Get18FJInfo()
-            Case "PIC18FKfamily" : Device.Family = Device.PIC18FK : Device.Get18FKInfo()
-            Case "PIC24FJfamily" : Device.Family = Device.PIC24FJ : Device.Get24FJInfo()
-            Case "PIC24FKfamily" : Device.Family = Device.PIC24FK : Device.Get24FKInfo()
-            Case "PIC24Hfamily" : Device.Family = Device.PIC24H : Device.Get24HInfo()
-            Case "dsPIC30Ffamily" : Device.Family = Device.dsPIC30F : Device.Get30FInfo()
-            Case "dsPIC33Ffamily" : Device.Family = Device.dsPIC33F : Device.Get33FInfo()
-        End Select
+        Device.Family = {Device.PIC10F, Device.PIC12C, Device.PIC12F, Device.PIC16F, Device.PIC18F, Device.PIC18FJ, Device.PIC18FK, Device.PIC24FJ, Device.PIC24FK, Device.PIC24H, Device.dsPIC30F, Device.dsPIC33F}(Array.IndexOf(デバイスメニュー(), FamilyMenu))
+        デバイス情報再取得()
         For Each Other As ToolStripComboBox In デバイスメニュー()
             If Other IsNot FamilyMenu Then Other.SelectedIndex = -1 : Other.Text = "選択してください"
         Next

@@ -18,15 +18,15 @@ Public Class ProgrammerTests
     End Sub
 
     <Fact>
-    Public Sub LVPFindsTheStandInAndSetsTheLVP245MapForTheChosenPart()
+    Public Sub LVPFindsTheDeviceAndSetsTheLVP245MapForTheChosenPart()
         Dim Form As Main = MainWindow()
         Choose(Form.menuSettingsHVP, "HV000001")
         Form.PIC16Ffamily.SelectedItem = "PIC16F628A"
-        Choose(Form.menuSettingsLVP, "LV000001")
-        Assert.True(Form.menuSettingsLVP.Checked And Not Form.menuSettingsHVP.Checked)
+        Choose(Form.menuSettingsPICPgm, "FT000001")
+        Assert.True(Form.menuSettingsPICPgm.Checked And Not Form.menuSettingsHVP.Checked)
         Assert.Equal(Writer.LVP, Writer.ProgType)
-        Assert.Equal("0: USB <-> Serial; FTLVP (低電圧専用プログラマ)", Form.ListBoxFTDI.SelectedItem)
-        Assert.Equal("FTLVP (低電圧専用プログラマ)", Form.StatusProgrammer.Text)
+        Assert.Equal("0: USB <-> Serial; FT000001", Form.ListBoxFTDI.SelectedItem)
+        Assert.Equal(Writer.HW_Name, Form.StatusProgrammer.Text)
         Assert.True(Form.StatusProgrammer.Enabled)
         ' LVP-245: D0 Vpp, D1 data from the chip, D2 clock and D3 PGM inverted, D4 data to the chip;
         ' the HVP lines before are gone.
@@ -56,7 +56,7 @@ Public Class ProgrammerTests
     Public Sub JDMEndsInTheSerialPortMessage()
         Dim Form As Main = MainWindow()
         Form.詳細情報.Clear()
-        Choose(Form.menuSettingsJDM, "LV000001")
+        Choose(Form.menuSettingsJDM, "FT000001")
         Assert.Equal(Writer.JDM, Writer.ProgType)
         Dim Text As String = Form.詳細情報.Text
         Assert.True(Text.Contains("を開けません！") Or Text.Contains("利用可能な状態のシリアルポートがありません。"), Text)
@@ -68,9 +68,9 @@ Public Class ProgrammerTests
     <Fact>
     Public Sub AutoDetectKeepsTheFirstProgrammerFound()
         Dim Form As Main = MainWindow()
-        Environment.SetEnvironmentVariable("FTD2XX_STUB_SERIAL", "LV000001")
+        Environment.SetEnvironmentVariable("FTD2XX_STUB_SERIAL", "HV000001")
         WithDialogs(Sub() Form.MenuSettingsAutoDetect.PerformClick())
-        Assert.True(Form.menuSettingsLVP.Checked)
+        Assert.True(Form.menuSettingsHVP.Checked)
         Assert.True(Form.StatusProgrammer.Enabled)
     End Sub
 
@@ -78,17 +78,17 @@ Public Class ProgrammerTests
     Public Sub SearchButtonSearchesTheChosenProgrammerAgain()
         Dim Form As Main = MainWindow()
         Choose(Form.menuSettingsHVP, "HV000001")
-        Environment.SetEnvironmentVariable("FTD2XX_STUB_SERIAL", "LV000001")
+        Environment.SetEnvironmentVariable("FTD2XX_STUB_SERIAL", "FT000001")
         ShowHardware(Form, Form.TabFTDI)
         WithDialogs(Sub() Form.btnSearch.PerformClick())
-        Assert.Equal("0: USB <-> Serial; LV000001", Form.ListBoxFTDI.Items(0))
+        Assert.Equal("0: USB <-> Serial; FT000001", Form.ListBoxFTDI.Items(0))
         Assert.False(Form.StatusProgrammer.Enabled)
     End Sub
 
     <Fact>
     Public Sub VersionOpensTheChosenPort()
         Dim Form As Main = MainWindow()
-        Choose(Form.menuSettingsWriter509, "LV000001")
+        Choose(Form.menuSettingsWriter509, "FT000001")
         Form.cbComN.Text = "COM1"
         Form.詳細情報.Clear()
         ShowHardware(Form, Form.TabWriter509)
@@ -99,7 +99,7 @@ Public Class ProgrammerTests
     <Fact>
     Public Sub HardwareSettingPresetChangesTheMap()
         Dim Form As Main = MainWindow()
-        Choose(Form.menuSettingsLVP, "LV000001")
+        Choose(Form.menuSettingsPICPgm, "FT000001")
         ' Its Load picks LVP-245 for LVP; picburn then has D0 data to the chip, D1 data from it and
         ' D2 clock not inverted, D3 Vdd and D4 Vpp inverted, and no PGM.
         WithDialogs(Sub() Form.menuSettingsHardware.PerformClick(),
@@ -117,7 +117,7 @@ Public Class ProgrammerTests
     <Fact>
     Public Sub BitBangTableShowsEditsAndKeepsTheMap()
         Dim Form As Main = MainWindow()
-        Choose(Form.menuSettingsLVP, "LV000001")
+        Choose(Form.menuSettingsPICPgm, "FT000001")
         ShowHardware(Form, Form.TabBitBang)
         Form.ButtonBitBangEdit.PerformClick()
         Dim Signals As List(Of ComboBox) = Form.BitBangGroupBox.Controls.OfType(Of ComboBox)().ToList()
@@ -135,7 +135,7 @@ Public Class ProgrammerTests
     <Fact>
     Public Sub LineTestsDriveTheSerialLines()
         Dim Form As Main = MainWindow()
-        Choose(Form.menuSettingsJDM, "LV000001")
+        Choose(Form.menuSettingsJDM, "FT000001")
         Form.cbComN.Text = "COM1"
         For Each Box As CheckBox In {Form.CheckBoxVppTest, Form.CheckBoxClockTest, Form.CheckBoxDataTest, Form.CheckBoxMCLR}
             Form.詳細情報.Clear()

@@ -8,9 +8,13 @@
  *   gcc -shared -fPIC -O2 -o stubs/ftd2xx/libftd2xx.so stubs/ftd2xx/ftd2xx.c
  *
  * Environment variables:
- *   FTD2XX_STUB_SERIAL       serial number reported. Default "LV000001". The LVP
- *                            search wants a serial that starts with "LV", the HVP
- *                            search one that starts with "HV".
+ *   FTD2XX_STUB_SERIAL       serial number reported. Default "FT000001". The HVP
+ *                            search wants a serial that starts with "HV"; the
+ *                            searches for any FTDI device take every serial. A serial
+ *                            that starts with "LV" marks the program's own LVP
+ *                            programmer, which the program also takes as its
+ *                            registration key: the stand-in is never that key, so
+ *                            under such a serial it reports no device.
  *   FTD2XX_STUB_DESCRIPTION  description reported. Default "USB <-> Serial".
  *   FTD2XX_STUB_PINS         which bit is which line, as "name=bit,..." with the names
  *                            clock, to_chip (data PC->chip), from_chip (data
@@ -89,6 +93,9 @@ static const char *env_or(const char *name, const char *def)
     const char *v = getenv(name);
     return (v && *v) ? v : def;
 }
+
+static const char *serial(void) { return env_or("FTD2XX_STUB_SERIAL", "FT000001"); }
+static int present(void) { return strncmp(serial(), "LV", 2) != 0; }
 
 /* ---------- memory ---------- */
 static void erase_prog(void) { for (uint32_t i = 0; i < NPROG; i++) prog[i] = 0x3FFF; }
@@ -317,15 +324,15 @@ int32_t FT_ListDevices(void *pArg1, void *pArg2, uint32_t Flags)
 {
     if (Flags & 0x80000000u) {
         if (!pArg1) return FT_INVALID_PARAMETER;
-        *(uint32_t *)pArg1 = 1;
+        *(uint32_t *)pArg1 = (uint32_t)present();
         return FT_OK;
     }
     if (Flags & 0x40000000u) {
         uint32_t index = (uint32_t)(uintptr_t)pArg1;
         const char *s;
         if (!pArg2) return FT_INVALID_PARAMETER;
-        if (index != 0) return FT_DEVICE_NOT_FOUND;
-        if (Flags & 1) s = env_or("FTD2XX_STUB_SERIAL", "LV000001");
+        if (index != 0 || !present()) return FT_DEVICE_NOT_FOUND;
+        if (Flags & 1) s = serial();
         else if (Flags & 2) s = env_or("FTD2XX_STUB_DESCRIPTION", "USB <-> Serial");
         else return FT_INVALID_PARAMETER;
         snprintf((char *)pArg2, 64, "%s", s);
@@ -338,7 +345,8 @@ int32_t FT_OpenEx(const char *pArg1, uint32_t Flags, int32_t *pHandle)
 {
     const char *want;
     if (!pArg1 || !pHandle) return FT_INVALID_PARAMETER;
-    if (Flags == 1) want = env_or("FTD2XX_STUB_SERIAL", "LV000001");
+    if (!present()) return FT_DEVICE_NOT_FOUND;
+    if (Flags == 1) want = serial();
     else if (Flags == 2) want = env_or("FTD2XX_STUB_DESCRIPTION", "USB <-> Serial");
     else return FT_INVALID_PARAMETER;
     if (strcmp(pArg1, want) != 0) return FT_DEVICE_NOT_FOUND;

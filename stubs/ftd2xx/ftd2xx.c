@@ -47,6 +47,7 @@
  * edges); 04/05 drive bit k-1 of the word from the rising edge of clock k (k=1..14)
  * and 0 on clocks 0 and 15.
  */
+#include "modemlines.c"   /* must come first: it defines _GNU_SOURCE */
 #include <stdint.h>
 #include <stdio.h>
 #include <stdlib.h>

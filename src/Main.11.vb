@@ -9,6 +9,7 @@ Partial Public Class Main
 #Region "起動と終了"
     Private Sub Main_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         カレントディレクトリ = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) & "\"
+        My.Computer.FileSystem.CurrentDirectory = カレントディレクトリ
         For Each Family As ToolStripComboBox In デバイスメニュー()
             Family.Items.AddRange(デバイス一覧(Family))
         Next
@@ -17,6 +18,7 @@ Partial Public Class Main
         ComboBoxDevice.SelectedIndex = 0
         TabDevice.SelectedTab = TabCode
         Writer.ポート検索()
+        通信設定を規定値に戻す()
         オプションを保存する = menuSettingsSaveOption.Checked
         使用デバイス名を保存する = menuSettingsSaveLastDev.Checked
         使用ファイル名を保存する = menuSettingsSaveLastFile.Checked

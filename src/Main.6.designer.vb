@@ -876,7 +876,7 @@ Partial Class Main
         '
         Me.btnRxDClear.BackColor = System.Drawing.SystemColors.ControlLightLight
         Me.btnRxDClear.ForeColor = System.Drawing.SystemColors.GrayText
-        Me.btnRxDClear.Location = New System.Drawing.Point(442, 80)
+        Me.btnRxDClear.Location = New System.Drawing.Point(165, 92)
         Me.btnRxDClear.Name = "btnRxDClear"
         Me.btnRxDClear.Size = New System.Drawing.Size(50, 20)
         Me.btnRxDClear.TabIndex = 25

@@ -185,9 +185,10 @@ Public Class U_Guide
             .Nodes(6).Nodes.Add("コンフィグビットの記述に誤りがあります！ というエラーが表示されます")
 
         End With
-        ' Needs doc\MainF.png to exist, or FromFile throws and the rest of Load is skipped.
-        ' FromFile keeps the file open while the image is in use.
-        PictureBox.Image = Image.FromFile(Main.カレントディレクトリ + ".\doc\MainF.png")
+        ' Needs doc\MainF.png to exist, or OpenRead throws and the rest of Load is skipped. The
+        ' file is read through a stream (File APIs take the Windows path under Mono too), which
+        ' stays open while the image is in use.
+        PictureBox.Image = Image.FromStream(IO.File.OpenRead(Main.カレントディレクトリ + ".\doc\MainF.png"))
 
         Dim h, w As Integer
         h = PictureBox.Image.Height
@@ -225,7 +226,7 @@ Public Class U_Guide
             If Not IO.File.Exists(Main.カレントディレクトリ + ".\doc\" + ImgFileName) Then
             Else
                 SplitContainerRL.Panel1Collapsed = False
-                PictureBox.Image = Image.FromFile(Main.カレントディレクトリ + ".\doc\" + ImgFileName)
+                PictureBox.Image = Image.FromStream(IO.File.OpenRead(Main.カレントディレクトリ + ".\doc\" + ImgFileName))
                 Dim h, w As Integer
                 h = PictureBox.Image.Height
                 w = PictureBox.Image.Width

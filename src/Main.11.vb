@@ -178,6 +178,7 @@ Partial Public Class Main
             FileOpenSave.EEData(i) = &HFF
         Next
         コードメモリ表示更新()
+        データメモリ表示更新()
     End Sub
 
     ''' <summary>

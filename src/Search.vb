@@ -87,7 +87,7 @@ Public Class Search
     '   Argument:       なし
     '   Return value:   True:データグリッドあり False:データグリッドなし
     '*************************************************************************************************
-    Private Function Get_NumR_NumC() As Boolean
+    Friend Function Get_NumR_NumC() As Boolean
         ' Main フォームの TabControl に選択されているタブの名称を得る
         With Main.TabDevice
             '選択されていなければ抜ける
@@ -181,7 +181,7 @@ Public Class Search
     '   Argument:       なし
     '   Return value:   なし
     '*************************************************************************************************
-    Private Sub TextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxSearch.KeyPress, TextBoxReplace.KeyPress
         ' The key is dropped when KeyCheck returns True.
         If KeyCheck(e.KeyChar) Then
             e.Handled = True
@@ -436,7 +436,7 @@ Public Class Search
     '                   cVal As String 置換データ
     '   Return value:   なし
     '*************************************************************************************************
-    Private Sub ReplaceData(ByVal col As Integer, ByVal row As Integer, ByVal cVal As String)
+    Friend Sub ReplaceData(ByVal col As Integer, ByVal row As Integer, ByVal cVal As String)
         ' Writes the replace text into Code or EEData at the place of the grid cell and rebuilds
         ' that row's ASCII column when it is shown. For program memory it also recalculates the
         ' checksum. Column 0 is not a data column, hence the col - 1 and col * 2 - 2 offsets.

@@ -4,6 +4,7 @@ Public Class DeviceTests
     <Fact>
     Public Sub ChoosingAPartFillsStatusBarGridAndConfigurationTab()
         Dim Form As Main = MainWindow()
+        Form.PIC16Ffamily.SelectedIndex = -1
         Form.PIC16Ffamily.SelectedItem = "PIC16F628A"
         Assert.Equal("PIC16F628A", Device.DevName)
         Assert.Equal("PIC16F628A", Form.StatusDevName.Text)

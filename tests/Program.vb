@@ -43,4 +43,18 @@ Friend Module Program
         Return Shown
     End Function
 
+    ''' <summary>
+    ''' An answer for WithDialogs that types Path into Dialog's file-name box and presses its Open or
+    ''' Save button (Mono's file dialog is a form of its own); message boxes are left to WithDialogs.
+    ''' </summary>
+    Public Function FileName(ByVal Dialog As FileDialog, ByVal Path As String) As Func(Of Form, Boolean)
+        Dim Field As Func(Of String, Object) = Function(Name) GetType(FileDialog).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog)
+        Return Function(Open As Form)
+                   If Open.GetType().Name = "MessageBoxForm" Then Return False
+                   CType(Field("fileNameComboBox"), ComboBox).Text = Path
+                   CType(Field("openSaveButton"), Button).PerformClick()
+                   Return True
+               End Function
+    End Function
+
 End Module

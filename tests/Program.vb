@@ -8,10 +8,11 @@ Imports System.Reflection
 ''' </summary>
 Friend Module Program
 
-    ''' <summary>The main window, made and shown once as My.MyApplication does.</summary>
+    ''' <summary>The main window, made and shown once as My.MyApplication does, on its first page.</summary>
     Public Function MainWindow() As Main
         Dim Form As Main = My.MyProject.Forms.Main
         If Not Form.Visible Then Form.Show()
+        Form.TabControl.SelectedIndex = 0
         Application.DoEvents()
         Return Form
     End Function
@@ -43,9 +44,13 @@ Friend Module Program
         Return Shown
     End Function
 
-    ''' <summary>Answers a file dialog by typing Path into its file name box and pressing its OK button.</summary>
+    ''' <summary>
+    ''' An answer for WithDialogs that types Path into a file dialog's file-name box and presses its
+    ''' Open or Save button (Mono's file dialog is a form of its own); message boxes are left to WithDialogs.
+    ''' </summary>
     Public Function FileAnswer(ByVal Path As String) As Func(Of Form, Boolean)
         Return Function(Dialog As Form)
+                   If Dialog.GetType().Name = "MessageBoxForm" Then Return False
                    Dim Boxes As New List(Of ComboBox)
                    Dim Walk As Action(Of Control) = Sub(Parent As Control)
                                                         For Each Child As Control In Parent.Controls

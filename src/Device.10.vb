@@ -517,9 +517,9 @@ Partial Module Device
             ' DevName changes here, before the menu is updated. If the reload below then fails,
             ' DevName keeps the new model even though False is returned.
             DevName = DevNameTmp
-            ' A Family value outside these codes updates no menu list, but the function still
-            ' returns True.
-            Select Case Family
+            ' The family is the one デバイスＩＤ検索 found with the name. A FamilyTmp outside these codes
+            ' updates no menu list, but the function still returns True.
+            Select Case FamilyTmp
                 Case PIC10F
                     Main.PIC10Ffamily.SelectedItem = DevName
                 Case PIC12C

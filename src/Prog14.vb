@@ -2128,13 +2128,13 @@ Module Prog14
                     j = i \ 2
                     Exit For
                 End If
-                If Not (i > 1) Then j = 0
+                If Not (i > 1) Then j = -1
             Next i
         Catch ex As Exception
             MsgBox(Dec2Hex(j, 4))
         End Try
-        ' When j is 0, nothing is written and False is returned.
-        If j = 0 Then
+        ' When every word is 3FFFh (j is -1), nothing is written and False is returned.
+        If j = -1 Then
             Info = "Buffer is filled with FFh. Nothing was done to program memory."
             UpdateInfo()
             Return False

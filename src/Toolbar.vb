@@ -39,6 +39,11 @@ Public Class Toolbar
         ツールバー表示中 = True
     End Sub
 
+    ''' <summary>Keeps where the drag grip was pressed; MouseMove moves the window by the distance from it.</summary>
+    Private Sub btnMove_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnMove.MouseDown
+        mousePoint = e.Location
+    End Sub
+
     Private Sub Toolbar_MouseMove(ByVal sender As Object, _
            ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnMove.MouseMove
         ' Buttons is a bit mask, so the form follows the pointer while the left button is down,

@@ -86,8 +86,8 @@ Partial Public Class Main
     End Sub
 
     ''' <summary>
-    ''' The device-ID check of the core when its option is set; for cores 16 and 24 the
-    ''' setup that Prog24_Initial_Setup describes. Cores 8 and 12 have no ID. False stops the job.
+    ''' The device-ID check of the core when its option is set; for core 24 the setup that
+    ''' Prog24_Initial_Setup describes. Cores 8 and 12 have no ID. False stops the job.
     ''' </summary>
     Private Function デバイスＩＤ照合() As Boolean
         Select Case Device.Core

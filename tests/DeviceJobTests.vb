@@ -14,6 +14,7 @@ Public Class DeviceJobTests
     ''' </summary>
     Private Shared Function Chip(ByVal Lines As String, Optional ByVal ID As String = "1060") As Main
         Dim Form As Main = MainWindow()
+        If Memory IsNot Nothing Then IO.File.Delete(Memory)
         Memory = IO.Path.GetTempFileName()
         IO.File.WriteAllText(Memory, Lines)
         Environment.SetEnvironmentVariable("FTD2XX_STUB_MEMORY", Memory)
@@ -165,7 +166,8 @@ Public Class DeviceJobTests
                                                        Form.btnRead.PerformClick()
                                                        Form.btnBlankCheck.PerformClick()
                                                    End Sub)
-        Form.btn24DefaultOption.PerformClick()
+        Form.Option24DeviceID.Checked = True
+        Form.Option24_EICSP.Checked = True
         Assert.Contains("コードメモリを読み取りました。", Form.詳細情報.Text)
         Assert.Contains("デバイスのメモリにはブランクかどうか不明な領域が含まれています。", Form.詳細情報.Text)
         Assert.Equal({"デバイスはコードプロテクトされています(読み取り禁止領域はすべて'0'が読まれます)。"}, Shown)

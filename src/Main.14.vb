@@ -30,6 +30,7 @@ Partial Public Class Main
         Array.Copy(CodeInDevice, Code, Code.Length)
         Array.Copy(EEDataInDevice, EEData, EEData.Length)
         コードメモリ表示更新()
+        データメモリ表示更新()
         Select Case Device.Core
             Case 16 : コンフィグ表示１６ビット()
             Case 24 : コンフィグ表示２４ビット()

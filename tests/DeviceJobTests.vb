@@ -54,6 +54,7 @@ Public Class DeviceJobTests
         Assert.Equal("0ABC", Form.DataGridCode(2, 1).Value)
         Assert.Equal(&H5A, EEData(&H7F))
         Assert.Equal(&HFF, EEData(0))
+        Assert.Equal("5A", Form.DataGridEEPROM(16, 7).Value)
         Assert.Equal("1060h", Form.StatusDevID.Text)
     End Sub
 

@@ -18,9 +18,9 @@ Partial Public Class Main
         SmoothProgressBar.Refresh()
     End Sub
 
+    ''' <summary>Moves the bar; it is drawn when the caller lets the form process its events.</summary>
     Public Sub ProgBarStart(ByVal Value As Integer)
         SmoothProgressBar.Value = Value
-        SmoothProgressBar.Refresh()
     End Sub
 
     Public Sub ProgBarStop()

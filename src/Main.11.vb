@@ -142,6 +142,7 @@ Partial Public Class Main
         StatusDevIDrev.Text = "Rev"
         PanelI2C.Visible = (Device.Core = 8)
         バッファ消去()
+        校正値表示更新()
         コンフィグ定義ファイル初期設定()
         If Device.Core = 16 Then コンフィグ表示１６ビット()
         If Device.Core = 24 Then コンフィグ表示２４ビット()

@@ -2425,6 +2425,7 @@ Module PE
                 End If
         End Select
         Main.エグゼクティブメモリ表示更新()
+        Return True
     End Function
 End Module
 End Namespace

@@ -297,7 +297,7 @@ Import_Program_Success:
                                     If SIX_ERASE_ROW_24FK(CommandPIC.FBS) = False Then Return False
                                 End If
                             End If
-                            If CommandPIC.EBS <> 0 Then
+                            If CommandPIC.EGS <> 0 Then
                                 If SIX_ERASE_ROW_24FK(CommandPIC.FGS) = False Then Return False
                             End If
                         End If

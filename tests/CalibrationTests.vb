@@ -128,7 +128,6 @@ Public Class CalibrationTests
         ' The stand-in plays no 24-bit part: its idle lines read as zeros.
         Dim Results As New Dictionary(Of Button, String) From {
             {Form.ButtonExRead, "エグゼクティブ コードメモリを読み取りました。"},
-            {Form.ButtonExID, ""},
             {Form.ButtonExSanity, "サニティチェック不良"},
             {Form.ButtonExErase, "エグゼクティブ コードメモリを消去しました。"},
             {Form.ButtonExWrite, "PE を書き込みました。"},
@@ -139,8 +138,9 @@ Public Class CalibrationTests
             Assert.Contains(Pair.Value, Form.詳細情報.Text)
         Next
         Assert.Equal("800000", Form.DataGridExec(0, 0).Value)
-        Assert.Equal(Drawing.Color.Red, Form.LBAppIDValue.ForeColor)
+        Form.ButtonExID.PerformClick()
         Assert.Equal("00", Form.LBAppIDValue.Text)
+        Assert.Equal(Drawing.Color.Red, Form.LBAppIDValue.ForeColor)
         Form.CheckBoxRestoreDiag.Checked = False
         Assert.False(CommandPIC.RestoreDiag)
         Form.CheckBoxRestoreDiag.Checked = True

@@ -88,19 +88,30 @@ Partial Public Class Main
     End Sub
 
     ''' <summary>
-    ''' Ends editing and keeps the typed IDs in the boxes, where the user-ID writers read them;
-    ''' 取消 then offers the buffer's IDs again.
+    ''' Ends editing and takes the typed IDs as the ones to write; 取消 then offers the buffer's IDs
+    ''' again.
     ''' </summary>
     Private Sub btnUserID_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUserID.Click
         CheckBoxUserIDEdit.Checked = False
+        ユーザーID適用()
         btnUserID.Visible = False
         btnUserIDCancel.Enabled = True
     End Sub
 
     Private Sub btnUserIDCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUserIDCancel.Click
         ユーザーID表示更新()
+        ユーザーID適用()
         btnUserID.Visible = True
         btnUserIDCancel.Enabled = False
+    End Sub
+
+    ''' <summary>
+    ''' The IDs in the boxes become UserID1 to UserID8, which the user-ID writers program (the
+    ''' 12-bit ones, the one-time-programmable ones and the verifiers read the boxes themselves).
+    ''' </summary>
+    Private Sub ユーザーID適用()
+        Device.UserID1 = CInt(Val("&H" & txtUserID1.Text)) : Device.UserID2 = CInt(Val("&H" & txtUserID2.Text)) : Device.UserID3 = CInt(Val("&H" & txtUserID3.Text)) : Device.UserID4 = CInt(Val("&H" & txtUserID4.Text))
+        Device.UserID5 = CInt(Val("&H" & txtUserID5.Text)) : Device.UserID6 = CInt(Val("&H" & txtUserID6.Text)) : Device.UserID7 = CInt(Val("&H" & txtUserID7.Text)) : Device.UserID8 = CInt(Val("&H" & txtUserID8.Text))
     End Sub
 #End Region
 

@@ -1453,6 +1453,7 @@ Module Prog14
                         Device.tempOsccal1 = &H3480
                     End If
                     Device.bufOsccal1 = Device.tempOsccal1
+                    Device.Osccal1 = Device.tempOsccal1
                     If Not ProgCycle14(CShort("&H" & Dec2Hex(Device.bufOsccal1, 4)), "P", True) Then
                         Info = "周波数校正値の復元に失敗しました！"
                         UpdateMsg("C")
@@ -2113,9 +2114,9 @@ Module Prog14
         UpdateInfo()
         UpdateMsg("I")
 
-        ' j starts at CodeMem and is lowered to the last word that is not 3FFFh, so words above it
-        ' are never sent.
-        j = Device.CodeMem
+        ' j starts at CodeMem, or below a calibration word there (written on its own below), and is
+        ' lowered to the last word that is not 3FFFh, so words above it are never sent.
+        j = Device.CodeMem - If(Device.CalMem = Device.CodeMem, 1, 0)
         Try
             For i = j * 2 To 0 Step -2
                 Form2String = ""
@@ -2190,7 +2191,7 @@ Module Prog14
             '周波数校正値書き込み
             If Device.CalMem > 0 And Device.CalMem < &H2000 Then
                 If j <> Device.CodeMem Then
-                    If Not CommandIncrementN(Device.CodeMem - j) Then Return False
+                    If Not CommandIncrementN(Device.CodeMem - j - 1) Then Return False
                 End If
                 Info = "周波数校正値を処理しています。"
                 UpdateInfo()
@@ -2249,7 +2250,7 @@ Module Prog14
             '周波数校正値書き込み
             If Device.CalMem > 0 And Device.CalMem < &H2000 Then
                 If j <> Device.CodeMem Then
-                    If Not CommandIncrementN(Device.CodeMem - j) Then Return False
+                    If Not CommandIncrementN(Device.CodeMem - j - 1) Then Return False
                 End If
                 Info = "周波数校正値を処理しています。"
                 UpdateInfo()
@@ -3081,50 +3082,50 @@ Module Prog14
             Case "PIC16F87", "PIC16F88", "PIC16F818", "PIC16F819", "PIC16F873A", "PIC16F874A", "PIC16F876A", "PIC16F877A"
                 ' These parts load all four IDs with increments in between, then program them with
                 ' a single command 24, a TprogC wait and command 23. UserIDUpper is ORed in; for
-                ' example, UserID1 0005h with UserIDUpper 3F80h gives 3F85h.
-                CommandLoadProg(Device.UserID1 Or Device.UserIDUpper)
+                ' example, ID 5 in txtUserID1 with UserIDUpper 3F80h gives 3F85h.
+                CommandLoadProg(CInt(Val("&H" & Main.txtUserID1.Text)) Or Device.UserIDUpper)
                 If Not CommandIncrement() Then
                     Info = "Incrementing PC error."
                     UpdateInfo()
                     Return False
                 End If
-                CommandLoadProg(Device.UserID2 Or Device.UserIDUpper)
+                CommandLoadProg(CInt(Val("&H" & Main.txtUserID2.Text)) Or Device.UserIDUpper)
                 If Not CommandIncrement() Then
                     Info = "Incrementing PC error."
                     UpdateInfo()
                     Return False
                 End If
-                CommandLoadProg(Device.UserID3 Or Device.UserIDUpper)
+                CommandLoadProg(CInt(Val("&H" & Main.txtUserID3.Text)) Or Device.UserIDUpper)
                 If Not CommandIncrement() Then
                     Info = "Incrementing PC error."
                     UpdateInfo()
                     Return False
                 End If
-                CommandLoadProg(Device.UserID4 Or Device.UserIDUpper)
+                CommandLoadProg(CInt(Val("&H" & Main.txtUserID4.Text)) Or Device.UserIDUpper)
                 SendCommand(24)
                 us(Device.TprogC)
                 SendCommand(23)
             Case Else
                 ' Other parts program each ID separately with ProgCycle14, then move the PC on.
-                ProgCycle14(Device.UserID1 Or Device.UserIDUpper, "U", True)
+                ProgCycle14(CInt(Val("&H" & Main.txtUserID1.Text)) Or Device.UserIDUpper, "U", True)
                 If Not CommandIncrement() Then
                     Info = "Incrementing PC error."
                     UpdateInfo()
                     Return False
                 End If
-                ProgCycle14(Device.UserID2 Or Device.UserIDUpper, "U", True)
+                ProgCycle14(CInt(Val("&H" & Main.txtUserID2.Text)) Or Device.UserIDUpper, "U", True)
                 If Not CommandIncrement() Then
                     Info = "Incrementing PC error."
                     UpdateInfo()
                     Return False
                 End If
-                ProgCycle14(Device.UserID3 Or Device.UserIDUpper, "U", True)
+                ProgCycle14(CInt(Val("&H" & Main.txtUserID3.Text)) Or Device.UserIDUpper, "U", True)
                 If Not CommandIncrement() Then
                     Info = "Incrementing PC error."
                     UpdateInfo()
                     Return False
                 End If
-                ProgCycle14(Device.UserID4 Or Device.UserIDUpper, "U", True)
+                ProgCycle14(CInt(Val("&H" & Main.txtUserID4.Text)) Or Device.UserIDUpper, "U", True)
         End Select
 
         Writer.エンド()

@@ -47,17 +47,30 @@ Public Class CalibrationTests
     End Sub
 
     <Fact>
-    Public Sub AChangedCalibrationValueIsKeptForTheNextWriteAndCancelPutsBackTheValueRead()
+    Public Sub AnEditedCalibrationValueIsWrittenAndReadBack()
+        Dim Form As Main = MainWindow()
+        Dim Memory As String = StandIn(Form, Form.PIC12Ffamily, "PIC12F675", "0FC3", Form.TabCal, "P 03FF 3480")
+        WithDialogs(Sub() Form.btnRead.PerformClick())
+        Form.CheckBoxOsccalEdit.Checked = True
+        Form.txtOsccal1.Text = "3490"
+        Form.btnOsccal.PerformClick()
+        Assert.True(CommandPIC.ChangeCalValue)
+        WithDialogs(Sub() Form.btnWrite.PerformClick())
+        Assert.Contains("P 03FF 3490", IO.File.ReadAllLines(Memory))
+        Device.Osccal1 = 0
+        WithDialogs(Sub() Form.btnRead.PerformClick())
+        Assert.Equal(&H3490, Device.Osccal1)
+        Assert.Equal("3490", Form.DataGridCode(8, 127).Value)
+    End Sub
+
+    <Fact>
+    Public Sub CancelPutsBackTheCalibrationValueRead()
         Dim Form As Main = MainWindow()
         StandIn(Form, Form.PIC12Ffamily, "PIC12F675", "0FC3", Form.TabCal)
         Device.Osccal1 = &H3480
         Form.CheckBoxOsccalEdit.Checked = True
-        Assert.False(Form.txtOsccal1.ReadOnly)
         Form.txtOsccal1.Text = "3490"
         Form.btnOsccal.PerformClick()
-        Assert.True(CommandPIC.ChangeCalValue)
-        Assert.Equal(&H3490, Device.tempOsccal1)
-        Assert.True(Form.btnOsccalCancel.Visible)
         Form.btnOsccalCancel.PerformClick()
         Assert.False(CommandPIC.ChangeCalValue)
         Assert.Equal("3480", Form.txtOsccal1.Text)
@@ -65,17 +78,41 @@ Public Class CalibrationTests
     End Sub
 
     <Fact>
-    Public Sub AppliedUserIDsStayForTheWritersAndCancelPutsBackTheBuffersIDs()
+    Public Sub EditedUserIDsAreWrittenAndReadBack()
+        Dim Form As Main = MainWindow()
+        Dim Memory As String = StandIn(Form, Form.PIC12Ffamily, "PIC12F675", "0FC3", Form.TabUserID, "C 2000 0001", "C 2001 0002")
+        WithDialogs(Sub() Form.btnRead.PerformClick())
+        Assert.Equal({"01", "02"}, {Form.txtUserID1.Text, Form.txtUserID2.Text})
+        Form.CheckBoxUserIDEdit.Checked = True
+        Form.txtUserID1.Text = "5"
+        Form.txtUserID2.Text = "7A"
+        Form.btnUserID.PerformClick()
+        Assert.True(Form.txtUserID1.ReadOnly)
+        Form.OptionWriteUserID.Checked = True
+        Try
+            WithDialogs(Sub() Form.btnWrite.PerformClick())
+        Finally
+            Form.OptionWriteUserID.Checked = False
+        End Try
+        Assert.Contains("ユーザーIDロケーションを照合しました。", Form.詳細情報.Text)
+        Assert.Contains("C 2001 3FFA", IO.File.ReadAllLines(Memory))
+        Form.txtUserID1.Text = ""
+        WithDialogs(Sub() Form.btnRead.PerformClick())
+        Assert.Equal({"05", "7A"}, {Form.txtUserID1.Text, Form.txtUserID2.Text})
+    End Sub
+
+    <Fact>
+    Public Sub CancelPutsBackTheBuffersUserIDs()
         Dim Form As Main = MainWindow()
         StandIn(Form, Form.PIC12Ffamily, "PIC12F675", "0FC3", Form.TabUserID)
         Device.UserID(0) = &H12
         Form.CheckBoxUserIDEdit.Checked = True
         Form.txtUserID1.Text = "5A"
         Form.btnUserID.PerformClick()
-        Assert.True(Form.txtUserID1.ReadOnly)
-        Assert.Equal("5A", Form.txtUserID1.Text)
+        Assert.Equal(&H5A, Device.UserID1)
         Form.btnUserIDCancel.PerformClick()
         Assert.Equal("12", Form.txtUserID1.Text)
+        Assert.Equal(&H12, Device.UserID1)
     End Sub
 
     <Fact>

@@ -106,8 +106,8 @@ Partial Public Class Main
     End Sub
 
     ''' <summary>
-    ''' The IDs in the boxes become UserID1 to UserID8, which the user-ID writers program (the
-    ''' 12-bit ones, the one-time-programmable ones and the verifiers read the boxes themselves).
+    ''' The IDs in the boxes become UserID1 to UserID8, which the 16-bit writer and verifier and the
+    ''' HEX save use (the 12- and 14-bit writers and verifiers read the boxes themselves).
     ''' </summary>
     Private Sub ユーザーID適用()
         Device.UserID1 = CInt(Val("&H" & txtUserID1.Text)) : Device.UserID2 = CInt(Val("&H" & txtUserID2.Text)) : Device.UserID3 = CInt(Val("&H" & txtUserID3.Text)) : Device.UserID4 = CInt(Val("&H" & txtUserID4.Text))

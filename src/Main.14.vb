@@ -34,7 +34,7 @@ Partial Public Class Main
         Select Case Device.Core
             Case 16 : コンフィグ表示１６ビット()
             Case 24 : コンフィグ表示２４ビット()
-            Case Else : ユーザーID表示更新() : デバイスＩＤ表示更新()
+            Case Else : ユーザーID表示更新() : デバイスＩＤ表示更新() : 校正値表示更新()
         End Select
     End Sub
 

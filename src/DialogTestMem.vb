@@ -43,6 +43,7 @@ Public Class DialogTestMem
             Next
             For i As Integer = 1 To .ColumnCount - 1
                 .Columns(i).CellTemplate.Style.ForeColor = Color.White
+                CType(.Columns(i), DataGridViewTextBoxColumn).MaxInputLength = Shown * 2
             Next
             .Columns(0).CellTemplate.Style.BackColor = Color.LemonChiffon
             .Rows.Clear()

@@ -465,26 +465,19 @@ Module FileOpenSave
                                             EEData((BaseAdr - &H4200) \ 2) = Data
                                         End If
                                     ElseIf BaseAdr >= &H4000 And BaseAdr < &H4008 Then
-                                        ' Even (low) bytes go to UserID1..4, and odd (high) bytes
-                                        ' go to UserID(0), (2), (4) and (6).
+                                        ' Even (low) bytes go to UserID1..4, and every byte to
+                                        ' UserID(0..7), the layout the readers fill and the view shows.
                                         Select Case BaseAdr
                                             Case &H4000
                                                 Device.UserID1 = Data
-                                            Case &H4001
-                                                Device.UserID(0) = Data
                                             Case &H4002
                                                 Device.UserID2 = Data
-                                            Case &H4003
-                                                Device.UserID(2) = Data
                                             Case &H4004
                                                 Device.UserID3 = Data
-                                            Case &H4005
-                                                Device.UserID(4) = Data
                                             Case &H4006
                                                 Device.UserID4 = Data
-                                            Case &H4007
-                                                Device.UserID(6) = Data
                                         End Select
+                                        Device.UserID(BaseAdr - &H4000) = Data
                                     ElseIf BaseAdr = 2 * Device.Config1Mem Then
                                         Device.CfgL(0) = Data
                                         ConfigExist = True
@@ -612,6 +605,7 @@ Module FileOpenSave
                                             Case &H200007
                                                 Device.UserID8 = Data
                                         End Select
+                                        Device.UserID(BaseAdr - &H200000) = Data
                                     End If
                                     ' Config at &H300000..&H30000D is seven words, low byte at
                                     ' even offsets. It goes to BufL/BufH, while 保存処理 writes from

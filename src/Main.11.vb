@@ -285,11 +285,11 @@ Partial Public Class Main
 
 #Region "詳細情報"
     Private Sub menuInfoCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuInfoCopy.Click
-        Clipboard.SetText(If(詳細情報.SelectionLength > 0, 詳細情報.SelectedText, 詳細情報.Text))
+        If 詳細情報.TextLength > 0 Then Clipboard.SetText(If(詳細情報.SelectionLength > 0, 詳細情報.SelectedText, 詳細情報.Text))
     End Sub
 
     Private Sub menuInfoSelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuInfoSelectAll.Click
-        詳細情報.SelectAll()
+        詳細情報.Select(0, 詳細情報.TextLength)
     End Sub
 
     Private Sub menuInfoSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuInfoSave.Click

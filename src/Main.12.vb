@@ -19,14 +19,17 @@ Partial Public Class Main
             FileOpenSave.ファイル名 = OpenFileDialog.FileName
         End If
         FileOpenSave.HexFileName = IO.Path.GetFileName(FileOpenSave.ファイル名)
-        ' The loader fills CodeInHex and then makes Code that array; sharing it first lets the
-        ' blanking reach the words the file does not hold.
-        FileOpenSave.CodeInHex = FileOpenSave.Code
+        ' The loader fills CodeInHex and makes Code that array only when the whole file was read;
+        ' a blank copy gives it the words the file does not hold, and a refused file leaves Code blank.
         バッファ消去()
-        If Not FileOpenSave.読み込み処理() Then Return False
+        FileOpenSave.CodeInHex = CType(FileOpenSave.Code.Clone(), Byte())
+        If Not FileOpenSave.読み込み処理() Then チェックサム表示() : Return False
         ユーザーID表示更新()
         Select Case Device.Core
-            Case 16 : コンフィグ表示１６ビット()
+            Case 16
+                Array.Copy(Device.BufL, Device.CfgL, 7) : Array.Copy(Device.BufH, Device.CfgH, 7)
+                コンフィグ表示１６ビット()
+                チェックサム表示()
             Case 24 : コンフィグ表示２４ビット()
             Case Else
                 Device.Config1 = Device.bufConfig1 : Device.Config2 = Device.bufConfig2
@@ -96,12 +99,12 @@ Partial Public Class Main
     End Sub
 
     Private Sub menuHexFileCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuHexFileCopy.Click
-        If RichTextBoxHexFile.SelectionLength = 0 Then RichTextBoxHexFile.SelectAll()
+        If RichTextBoxHexFile.SelectionLength = 0 Then RichTextBoxHexFile.Select(0, RichTextBoxHexFile.TextLength)
         Clipboard.SetText(RichTextBoxHexFile.SelectedText)
     End Sub
 
     Private Sub menuHexFileSelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuHexFileSelectAll.Click
-        RichTextBoxHexFile.SelectAll()
+        RichTextBoxHexFile.Select(0, RichTextBoxHexFile.TextLength)     ' SelectAll selects nothing under Mono after AppendText
     End Sub
 
     ''' <summary>A click selects the record (line) under the caret.</summary>
@@ -200,7 +203,7 @@ Partial Public Class Main
     End Sub
 
     ''' <summary>Only hex digits and backspace reach a grid cell being edited.</summary>
-    Private Sub DataGrid_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles DataGridCode.EditingControlShowing, DataGridEEPROM.EditingControlShowing
+    Private Sub DataGrid_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles DataGridCode.EditingControlShowing, DataGridEEPROM.EditingControlShowing, DataGridUnitID.EditingControlShowing, DataGridTestMem.EditingControlShowing
         If _EditingControl IsNot Nothing Then RemoveHandler _EditingControl.KeyPress, AddressOf セル_KeyPress
         _EditingControl = CType(e.Control, DataGridViewTextBoxEditingControl)
         AddHandler _EditingControl.KeyPress, AddressOf セル_KeyPress
@@ -221,8 +224,32 @@ Partial Public Class Main
     Private Sub セル書き込み(ByVal Cell As DataGridViewCell)
         Dim Digits As Integer = CType(Cell.OwningColumn, DataGridViewTextBoxColumn).MaxInputLength
         Cell.Value = Strings.Right(New String("0"c, Digits) & UCase(CStr(Cell.Value)), Digits)
+        If Cell.DataGridView Is DataGridCode And Device.Core = 14 Then Cell.Value = Dec2Hex(Convert.ToInt32(CStr(Cell.Value), 16) And &H3FFF, Digits)
         Search.Get_NumR_NumC()
         Search.ReplaceData(Cell.ColumnIndex, Cell.RowIndex, CStr(Cell.Value))
+    End Sub
+
+    ''' <summary>
+    ''' A unit ID or test-memory word typed into its grid goes into Device.UnitID or TestMemData,
+    ''' where the writes read it, in the layouts that 表を作る and DialogTestMem.メモリ表示 show.
+    ''' </summary>
+    Private Sub DataGridID_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridUnitID.CellEndEdit, DataGridTestMem.CellEndEdit
+        Dim Grid As DataGridView = CType(sender, DataGridView)
+        Dim Shown As Integer = 3, Stride As Integer = 4
+        Select Case Device.Core
+            Case 12, 14 : Shown = 2 : Stride = 2
+            Case 16 : Shown = 1 : Stride = 1
+        End Select
+        If Grid Is DataGridUnitID Then Shown = 3
+        Dim Value As Integer = Convert.ToInt32("0" & CStr(Grid(e.ColumnIndex, e.RowIndex).Value), 16)
+        Grid(e.ColumnIndex, e.RowIndex).Value = Dec2Hex(Value, Shown * 2)
+        If Grid Is DataGridUnitID Then
+            Device.UnitID(e.RowIndex * 8 + e.ColumnIndex - 1) = Value
+        Else
+            For k As Integer = 0 To Shown - 1
+                FileOpenSave.TestMemData((e.RowIndex * 4 + e.ColumnIndex - 1) * Stride + k) = CByte(Value >> 8 * k And &HFF)
+            Next
+        End If
     End Sub
 #End Region
 

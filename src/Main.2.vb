@@ -283,6 +283,7 @@ Partial Public Class Main
         '
         'DataGridUnitID
         '
+        Me.DataGridUnitID.AllowUserToAddRows = False
         Me.DataGridUnitID.CellBorderStyle = System.Windows.Forms.DataGridViewCellBorderStyle.None
         Me.DataGridUnitID.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridUnitID.ColumnHeadersVisible = False

@@ -144,7 +144,7 @@ Public Class CalibrationTests
         Dim Form As Main = MainWindow()
         Dim Memory As String = StandIn(Form, Form.PIC12Ffamily, "PIC12F675", "0FC3", Form.TabTest, "C 2008 1234")
         Form.ButtonReadTestMem.PerformClick()
-        FileOpenSave.TestMemData(18) = &H56 : FileOpenSave.TestMemData(19) = &H4
+        TypeInto(Form.DataGridTestMem(2, 2), "456")
         Form.ButtonWriteTestMem.PerformClick()
         Assert.Contains("テストメモリに書き込みました。", Form.詳細情報.Text)
         Assert.Equal({"C 2008 1234", "C 2009 0456"}, IO.File.ReadAllLines(Memory))

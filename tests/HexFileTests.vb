@@ -71,6 +71,48 @@ Public Class HexFileTests
     End Sub
 
     <Fact>
+    Public Sub FourteenBitUserIDsFromAFileAreShownAndSavedAgain()
+        Dim Form As Main = Opened(Program.Take(4).Concat({":084000000100020003000400AE", ":00000001FF"}).ToArray())
+        Assert.Equal({"01", "02", "03", "04"}, {Form.txtUserID1.Text, Form.txtUserID2.Text, Form.txtUserID3.Text, Form.txtUserID4.Text})
+        Dim Path As String = TempHex()
+        WithDialogs(Sub() Form.menuFileSave.PerformClick(), FileAnswer(Path))
+        Assert.Contains(":084000000100020003000400AE", IO.File.ReadLines(Path))
+    End Sub
+
+    <Fact>
+    Public Sub APIC18FilesUserIDsAndConfigurationAreShownCountedAndSavedAgain()
+        Dim Form As Main = MainWindow()
+        Dim Sum As String
+        Form.PIC18Ffamily.SelectedItem = "PIC18F452"
+        Dim Path As String = TempHex()
+        IO.File.WriteAllLines(Path, {":020000040000FA", ":0400000012345678E4", ":00000001FF"})
+        WithDialogs(Sub() Form.menuFileOpen.PerformClick(), FileAnswer(Path))
+        Sum = Form.StatusCheckSum.Text
+        IO.File.WriteAllLines(Path, {":020000040000FA", ":0400000012345678E4", ":020000040020DA", ":080000000102030405060708D4",
+                                     ":020000040030CA", ":0E00000000220F0E000185000FC00FE00F4020", ":00000001FF"})
+        WithDialogs(Sub() Form.menuFileOpen.PerformClick(), FileAnswer(Path))
+        Assert.Equal({"01", "02", "03", "04", "05", "06", "07", "08"}, {Form.txtUserID1.Text, Form.txtUserID2.Text, Form.txtUserID3.Text, Form.txtUserID4.Text,
+                                                                        Form.txtUserID5.Text, Form.txtUserID6.Text, Form.txtUserID7.Text, Form.txtUserID8.Text})
+        Assert.Equal(Dec2Hex(&H22 And Device.MaskH(0), 2), Form.txtCfg1H.Text)
+        Assert.Equal(Dec2Hex(&H85 And Device.MaskL(3), 2), Form.txtCfg4L.Text)
+        Assert.NotEqual(Sum, Form.StatusCheckSum.Text)
+        Path = TempHex()
+        WithDialogs(Sub() Form.menuFileSave.PerformClick(), FileAnswer(Path))
+        Assert.Contains(":0E00000000220F0E000185000FC00FE00F4020", IO.File.ReadLines(Path))
+    End Sub
+
+    <Fact>
+    Public Sub ARefusedFileLeavesTheBufferBlankAndRedrawsTheChecksum()
+        Dim Form As Main = Opened(Program)
+        Dim Messages As List(Of String) = Nothing
+        Opened({":0A0000005530A0008316850100288A", ":02400E00503F2X"}, Messages)
+        Assert.Contains("不正な文字 'X' がHexファイル中に含まれています。", Messages)
+        Assert.Equal({CByte(&HFF), CByte(&H3F)}, FileOpenSave.Code.Take(2).ToArray())
+        Assert.Equal("3FFF", Form.DataGridCode(1, 0).Value)
+        Assert.NotEqual("4A52", Form.StatusCheckSum.Text)
+    End Sub
+
+    <Fact>
     Public Sub ASavedFileOpensAgainToTheSameWords()
         Dim Form As Main = Opened(Program)
         FileOpenSave.Code(18) = &H34 : FileOpenSave.Code(19) = &H12
@@ -126,11 +168,15 @@ Public Class HexFileTests
         Raise(Form.RichTextBoxHexFile, "OnClick", EventArgs.Empty)
         Assert.Equal(Form.RichTextBoxHexFile.Lines(1), Form.RichTextBoxHexFile.SelectedText)
         Form.menuHexFileSelectAll.PerformClick()
+        Assert.Equal(Form.RichTextBoxHexFile.Text, Form.RichTextBoxHexFile.SelectedText)
         Form.menuHexFileCopy.PerformClick()
         Assert.Equal(Form.RichTextBoxHexFile.Text, Clipboard.GetText())
         Form.menuHideHexFormat.PerformClick()
         Assert.True(Form.DataGridCode.Visible)
         Assert.False(Form.RichTextBoxHexFile.Visible)
+        Form.menuShowHexFile.PerformClick()
+        Assert.Equal(":100000005530A000831685010028FF3FFF3FFF3FCA", Form.RichTextBoxHexFile.Lines(1))
+        Form.menuHideHexFormat.PerformClick()
     End Sub
 
     <Fact>
@@ -207,6 +253,30 @@ Public Class HexFileTests
     End Sub
 
     <Fact>
+    Public Sub SearchAllMarksJustTheCellsFound()
+        Dim Form As Main = Opened(Program)
+        For Each Address As Integer In {1, 9, 17, 33}
+            FileOpenSave.Code(2 * Address) = &HAA : FileOpenSave.Code(2 * Address + 1) = &HA
+        Next
+        Form.コードメモリ表示更新()
+        Form.menuEditSearch.PerformClick()
+        Dim Dialog As Search = My.MyProject.Forms.Search
+        Dim Marked As New List(Of String)
+        Try
+            Dialog.TextBoxSearch.Text = "0AAA"
+            Dialog.ButtonSearchAll.PerformClick()
+            For Each Row As DataGridViewRow In Form.DataGridCode.Rows
+                For Each Cell As DataGridViewCell In Row.Cells
+                    If Cell.Style.BackColor = Drawing.Color.Yellow Then Marked.Add(Cell.ColumnIndex & "," & Cell.RowIndex)
+                Next
+            Next
+        Finally
+            Dialog.Close()
+        End Try
+        Assert.Equal({"2,0", "2,1", "2,2", "2,4"}, Marked)
+    End Sub
+
+    <Fact>
     Public Sub EditingACellWritesItsHexDigitsIntoTheBuffer()
         Dim Form As Main = Opened(Program)
         Form.DataGridCode.CurrentCell = Form.DataGridCode(1, 1)
@@ -214,6 +284,10 @@ Public Class HexFileTests
         Dim Key As New KeyPressEventArgs("x"c)
         Raise(Form.DataGridCode.EditingControl, "OnKeyPress", Key)
         Assert.True(Key.Handled)
+        Form.DataGridCode.EditingControl.Text = "ffff"
+        Form.DataGridCode.EndEdit()
+        Assert.Equal("3FFF", Form.DataGridCode(1, 1).Value)
+        Form.DataGridCode.BeginEdit(True)
         Form.DataGridCode.EditingControl.Text = "1a"
         Form.DataGridCode.EndEdit()
         Assert.Equal("001A", Form.DataGridCode(1, 1).Value)
@@ -270,6 +344,18 @@ Public Class HexFileTests
         Form.ShowAssemblyCode.PerformClick()
         Assert.EndsWith("アセンブリコード表示は未実装です。" & vbCrLf, Form.詳細情報.Text)
         Form.ShowHexCode.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub TypedUnitIDsGoIntoTheirBufferAndTheGridShowsJustTheIDs()
+        Dim Form As Main = MainWindow()
+        Form.dsPIC30Ffamily.SelectedItem = "dsPIC30F2010"
+        Form.TabDevice.SelectedTab = Form.TabData
+        Assert.Equal(4, Form.DataGridUnitID.RowCount)
+        TypeInto(Form.DataGridUnitID(3, 1), "12345")
+        Form.TabDevice.SelectedTab = Form.TabCode
+        Assert.Equal("012345", Form.DataGridUnitID(3, 1).Value)
+        Assert.Equal(&H12345, Device.UnitID(10))
     End Sub
 
     <Fact>

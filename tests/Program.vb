@@ -17,6 +17,14 @@ Friend Module Program
         Return Form
     End Function
 
+    ''' <summary>Types Text into Cell and ends the edit, as a user does.</summary>
+    Public Sub TypeInto(ByVal Cell As DataGridViewCell, ByVal Text As String)
+        Cell.DataGridView.CurrentCell = Cell
+        Cell.DataGridView.BeginEdit(True)
+        Cell.DataGridView.EditingControl.Text = Text
+        Cell.DataGridView.EndEdit()
+    End Sub
+
     ''' <summary>
     ''' Runs Action; every modal window it opens is answered by Answer (given the window, returns
     ''' True once it has closed it). Returns the texts of the message boxes that were shown.

@@ -63,6 +63,8 @@ Public Class SettingsTests
         Dim Form As Main = MainWindow()
         Info = "info box line"
         UpdateInfo()
+        Form.menuInfoSelectAll.PerformClick()
+        Assert.Equal(Form.詳細情報.Text, Form.詳細情報.SelectedText)
         Form.menuInfoCopy.PerformClick()
         Assert.Contains("info box line", Clipboard.GetText())
         Dim Path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".txt")
@@ -71,6 +73,8 @@ Public Class SettingsTests
         IO.File.Delete(Path)
         Form.menuInfoClear.PerformClick()
         Assert.Equal("", Form.詳細情報.Text)
+        Form.menuInfoCopy.PerformClick()
+        Assert.Contains("info box line", Clipboard.GetText())
     End Sub
 
     <Fact>

@@ -108,6 +108,7 @@ Partial Public Class Main
             AD(コンフィグ配列) = New Label With {.Text = グループ名, .Location = New Point(4, Top + 3), .AutoSize = True}
             BN(コンフィグ配列) = New Label With {.Text = ビット名, .Location = New Point(4, Top + 3), .AutoSize = True}
             CB(コンフィグ配列) = New ComboBox With {.Location = New Point(2, Top), .Width = 280, .DropDownStyle = ComboBoxStyle.DropDownList}
+            AddHandler CB(コンフィグ配列).SelectedIndexChanged, AddressOf コンフィグビット再計算
             PanelAD.Controls.Add(AD(コンフィグ配列))
             PanelBN.Controls.Add(BN(コンフィグ配列))
             PanelCB.Controls.Add(CB(コンフィグ配列))
@@ -122,6 +123,40 @@ Partial Public Class Main
             ToolTipCfg.SetToolTip(Box, Column6)
         End If
         順序 += 1
+    End Sub
+
+    ''' <summary>
+    ''' A choice in a configuration combo clears its group's bits (column 8 of each of the group's
+    ''' rows) in the word the rows name and sets those of the chosen row: Config1 or Config2 for
+    ''' cores 12 and 14, CfgL or CfgH for core 16 (CONFIGnL, CONFIGnH), Config1 to Config3 for core 24
+    ''' (CW1 to CW3). The configuration view and the checksum follow.
+    ''' </summary>
+    Private Sub コンフィグビット再計算(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Group As String = pn(Array.IndexOf(CB, sender))
+        Dim Word As String = "", Mask As Integer = 0, Bits As Integer = 0
+        For i As Integer = 0 To コンフィグ行数 - 1
+            If コンフィグワード(i, 0) & "," & Val(コンフィグワード(i, 1)) = Group Then
+                Word = コンフィグワード(i, 0)
+                Mask = Mask Or CInt(Val(コンフィグワード(i, 8)))
+                If コンフィグワード(i, 3) = CStr(CType(sender, ComboBox).SelectedItem) Then Bits = CInt(Val(コンフィグワード(i, 8)))
+            End If
+        Next
+        Select Case Device.Core
+            Case 12, 14
+                If Word = "CONFIG2" Then Device.Config2 = Device.Config2 And Not Mask Or Bits Else Device.Config1 = Device.Config1 And Not Mask Or Bits
+            Case 16
+                Dim n As Integer = CInt(Val(Word.Substring(6))) - 1
+                If Word.EndsWith("L") Then Device.CfgL(n) = Device.CfgL(n) And Not Mask Or Bits Else Device.CfgH(n) = Device.CfgH(n) And Not Mask Or Bits
+                コンフィグ表示１６ビット()
+            Case 24
+                Select Case Word
+                    Case "CW1" : Device.Config1 = Device.Config1 And Not Mask Or Bits
+                    Case "CW2" : Device.Config2 = Device.Config2 And Not Mask Or Bits
+                    Case "CW3" : Device.Config3 = Device.Config3 And Not Mask Or Bits
+                End Select
+                コンフィグ表示２４ビット()
+        End Select
+        チェックサム表示()
     End Sub
 #End Region
 

@@ -19,12 +19,17 @@ Partial Public Class Main
         TabDevice.SelectedTab = TabCode
         Writer.ポート検索()
         通信設定を規定値に戻す()
-        オプションを保存する = menuSettingsSaveOption.Checked
-        使用デバイス名を保存する = menuSettingsSaveLastDev.Checked
-        使用ファイル名を保存する = menuSettingsSaveLastFile.Checked
         ReDim デバイス履歴(4, 1), ファイル履歴(4, 1)
         オプション読み込み()
         設定読み込み()
+        オプションを保存する = menuSettingsSaveOption.Checked
+        使用デバイス名を保存する = menuSettingsSaveLastDev.Checked
+        使用ファイル名を保存する = menuSettingsSaveLastFile.Checked
+        ' Mono measures the menu texts wider than Windows, so the last top-level item (ヘルプ) falls
+        ' off the window's fixed-width bar; a smaller font on each top-level item brings all eight back.
+        For Each Item As ToolStripItem In MenuStrip.Items
+            Item.Font = New Font(Item.Font.FontFamily, 7.5!)
+        Next
     End Sub
 
     ''' <summary>Saves what the Settings › Save menu selects, then closes the program.</summary>
@@ -50,8 +55,11 @@ Partial Public Class Main
             Dim Found() As Control = Controls.Find(Name, True)
             If Found.Length > 0 AndAlso TypeOf Found(0) Is CheckBox Then
                 CType(Found(0), CheckBox).Checked = CBool(Element.InnerText)
+            ElseIf Found.Length > 0 AndAlso TypeOf Found(0) Is RadioButton Then
+                CType(Found(0), RadioButton).Checked = CBool(Element.InnerText)
             End If
         Next
+        CommandPIC.EraseBeforeW = OptionEraseBeforeWrite.Checked    ' its handler answers clicks only
     End Sub
 
     ''' <summary>
@@ -90,23 +98,30 @@ Partial Public Class Main
         Doc.Load(Filename)
         Dim Devices As Integer = 0, Files As Integer = 0
         For Each Element As XmlElement In Doc.DocumentElement.ChildNodes.OfType(Of XmlElement)()
-            Dim Value() As String = Element.InnerText.Split(","c)
+            ' A path may hold commas: the device or menu name follows the last one.
+            Dim Comma As Integer = Element.InnerText.LastIndexOf(","c)
+            Dim Value() As String = If(Comma < 0, {Element.InnerText}, {Element.InnerText.Substring(0, Comma), Element.InnerText.Substring(Comma + 1)})
             Select Case Element.Name
                 Case "Device"
                     If Devices < 5 Then デバイス履歴(Devices, 0) = Value(0) : デバイス履歴(Devices, 1) = Value(1) : Devices += 1
+                    menuSettingsSaveLastDev.Checked = True
                 Case "File"
                     If Files < 5 Then ファイル履歴(Files, 0) = Value(0) : ファイル履歴(Files, 1) = Value(1) : Files += 1
+                    menuSettingsSaveLastFile.Checked = True
                 Case "Language"
                     For Each Item As ToolStripMenuItem In 言語メニュー()
                         If CStr(Item.Tag) = Value(0) Then Item.PerformClick()
                     Next
+                    menuSettingsSaveLanguage.Checked = True
                 Case "Programmer"
                     For Each Item As ToolStripMenuItem In プログラマメニュー()
                         If Item.Name = Value(0) Then Item.PerformClick()
                     Next
+                    menuSettingsSaveProgrammer.Checked = True
             End Select
         Next
         履歴メニュー更新()
+        If Devices > 0 Then menuDeviceMruList_1.PerformClick()
     End Sub
 #End Region
 
@@ -133,8 +148,8 @@ Partial Public Class Main
             If Other IsNot FamilyMenu Then Other.SelectedIndex = -1 : Other.Text = "選択してください"
         Next
         Device.DeviceInfoTxt = Device.DevName & vbCrLf & "Core: " & Device.Core & "bit" & vbCrLf & _
-            "Program: " & (Device.CodeMem + 1) & " words" & vbCrLf & "EEPROM: " & If(Device.DataMem > 0, Device.DataMem + 1, 0) & " bytes" & vbCrLf & _
-            "DeviceID: " & Dec2Hex(Device.DeviceID, 4) & "h"
+            "Program: " & If(Device.Core = 16, (Device.CodeMem + 1) \ 2, If(Device.Core = 24, (Device.CodeMem + 2) \ 2, Device.CodeMem + 1)) & " words" & vbCrLf & _
+            "EEPROM: " & If(Device.DataMem > 0, Device.DataMem + 1, 0) & " bytes" & vbCrLf & "DeviceID: " & Dec2Hex(Device.DeviceID, If(Device.Core = 24, 8, 4)) & "h"
         StatusDevName.Text = Device.DevName
         StatusProgSize.Text = CStr(Device.CodeMem + 1)
         StatusEEData.Text = CStr(If(Device.DataMem > 0, Device.DataMem + 1, 0))
@@ -146,6 +161,7 @@ Partial Public Class Main
         コンフィグ定義ファイル初期設定()
         If Device.Core = 16 Then コンフィグ表示１６ビット()
         If Device.Core = 24 Then コンフィグ表示２４ビット()
+        チェックサム表示()
         デバイス履歴追加(Device.DevName, FamilyMenu.Name)
         Info = Device.DevName & " を選択しました。"
         UpdateInfo()
@@ -233,8 +249,10 @@ Partial Public Class Main
 
     Private Sub menuDeviceMruList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuDeviceMruList_1.Click, menuDeviceMruList_2.Click, menuDeviceMruList_3.Click, menuDeviceMruList_4.Click, menuDeviceMruList_5.Click
         Dim i As Integer = CInt(Val(CType(sender, ToolStripMenuItem).Name.Substring("menuDeviceMruList_".Length))) - 1
+        ' The choice reorders the history, so the entry is read first.
+        Dim Name As String = CStr(デバイス履歴(i, 0)), Menu As String = CStr(デバイス履歴(i, 1))
         For Each FamilyMenu As ToolStripComboBox In デバイスメニュー()
-            If FamilyMenu.Name = CStr(デバイス履歴(i, 1)) Then FamilyMenu.SelectedItem = デバイス履歴(i, 0)
+            If FamilyMenu.Name = Menu Then FamilyMenu.SelectedItem = Name
         Next
     End Sub
 

@@ -1,4 +1,5 @@
 Imports Microsoft.Win32
+Imports PICProg4U.text
 Imports System.Drawing.Imaging
 
 

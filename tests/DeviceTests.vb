@@ -18,6 +18,23 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub AChoiceInAConfigurationComboSetsItsBitsAndTheChecksumFollowsADeviceChange()
+        Dim Form As Main = MainWindow()
+        Form.PIC18Ffamily.SelectedItem = "PIC18F452"
+        Form.PIC16Ffamily.SelectedItem = "PIC16F628A"
+        Dim Sum As String = Form.StatusCheckSum.Text
+        Form.menuEditBufferClear.PerformClick()
+        Assert.Equal(Form.StatusCheckSum.Text, Sum)
+        CType(Form.PanelCB.Controls(0), ComboBox).SelectedItem = "INTOSC_NOCLKOUT"
+        Assert.Equal(&H21FC, Device.Config1)
+        Assert.NotEqual(Sum, Form.StatusCheckSum.Text)
+        Form.PIC18Ffamily.SelectedItem = "PIC18F452"
+        CType(Form.PanelCB.Controls(0), ComboBox).SelectedItem = "HS"
+        Assert.Equal(&H22, Device.CfgH(0))
+        Assert.Equal("22", Form.txtCfg1H.Text)
+    End Sub
+
+    <Fact>
     Public Sub AMissingOrMalformedDefinitionFileGivesTheProgramsMessage()
         Dim Form As Main = MainWindow()
         Form.詳細情報.Clear()

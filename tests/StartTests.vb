@@ -6,6 +6,7 @@ Public Class StartTests
         Dim Form As Main = MainWindow()
         Assert.Equal(Device.Group16F.Length, Form.PIC16Ffamily.Items.Count)
         Assert.Equal(Form.TabCode, Form.TabDevice.SelectedTab)
+        Assert.Equal(ToolStripItemPlacement.Main, Form.menuHelp.Placement)
     End Sub
 
 End Class

@@ -63,8 +63,8 @@ Partial Public Class Main
     End Sub
 
     ''' <summary>
-    ''' Writes the device and file histories, the programmer and the language to
-    ''' Settings\Setting.xml, each only when its Save menu item is checked.
+    ''' Writes the device and file histories, the programmer (with a bit-bang programmer's pin map)
+    ''' and the language to Settings\Setting.xml, each only when its Save menu item is checked.
     ''' </summary>
     Private Sub 設定保存()
         Dim settings As New XmlWriterSettings With {.Indent = True, .Encoding = System.Text.Encoding.UTF8}
@@ -76,6 +76,7 @@ Partial Public Class Main
                     For Each Item As ToolStripMenuItem In プログラマメニュー()
                         If Item.Checked Then writer.WriteElementString("Programmer", Item.Name)
                     Next
+                    If ProgType >= 16 Then writer.WriteElementString("Pins", ピンマップ())
                 End If
                 If menuSettingsSaveLanguage.Checked AndAlso システムの言語 <> "" Then writer.WriteElementString("Language", システムの言語)
                 For i As Integer = 0 To 4
@@ -118,6 +119,8 @@ Partial Public Class Main
                         If Item.Name = Value(0) Then Item.PerformClick()
                     Next
                     menuSettingsSaveProgrammer.Checked = True
+                Case "Pins"
+                    ピンマップ設定(Element.InnerText)
             End Select
         Next
         履歴メニュー更新()

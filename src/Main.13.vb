@@ -20,7 +20,8 @@ Partial Public Class Main
         HW_Name = System.Text.RegularExpressions.Regex.Replace(Chosen.Text, " ?\(&.\)", "")
         ComboBoxBitBangWriter.SelectedItem = Chosen.Text
         If ProgType = 32 Then FT_HVP_SignalDef()
-        If ProgType = 16 Then LVPピン定義()
+        If Chosen Is menuSettingspicburn Then プリセットピン定義("picburn")
+        If ProgType = 16 Then プリセットピン定義("LVP-245")
         デバイス情報再取得()
         プログラマを検索()
     End Sub
@@ -31,6 +32,8 @@ Partial Public Class Main
     ''' writes its result to 詳細情報.
     ''' </summary>
     Private Sub プログラマを検索()
+        ' A line test leaves its port (serial or FTDI) open; the searches open the programmer themselves.
+        If ポートオープン Then 切断() : FT_Device_Close()
         発見 = False
         Select Case True
             Case menuSettingsWriter509.Checked : ポート検索() : Writer509を検索()
@@ -97,20 +100,21 @@ Partial Public Class Main
 
 #Region "ピン定義"
     ''' <summary>
-    ''' The LVP map as HardwareSetting's LVP-245 preset sets it (the preset its Load picks for every
-    ''' LVP programmer); the line read from the chip is the only input.
+    ''' The map as HardwareSetting's Preset sets it (LVP-245, the preset its Load picks for every LVP
+    ''' programmer, or picburn); the line read from the chip is the only input.
     ''' </summary>
-    Private Sub LVPピン定義()
+    Private Sub プリセットピン定義(ByVal Preset As String)
         Using Dialog As New HardwareSetting
-            Dialog.ComboBoxWriter.SelectedItem = "LVP-245"
+            Dialog.ComboBoxWriter.SelectedItem = Preset
         End Using
         PinMode = Not (_Data_Out_Hi Or _Data_Out_Lo)
     End Sub
 
-    ''' <summary>The map set in the hardware setting dialog becomes the bit-bang map.</summary>
+    ''' <summary>The map set in the hardware setting dialog becomes the bit-bang map; Cancel keeps the one before.</summary>
     Private Sub menuSettingsHardware_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuSettingsHardware.Click
+        Dim Before As String = ピンマップ()
         Using Dialog As New HardwareSetting
-            Dialog.ShowDialog(Me)
+            If Dialog.ShowDialog(Me) <> DialogResult.OK Then ピンマップ設定(Before) : Exit Sub
         End Using
         PinMode = Not (_Data_Out_Hi Or _Data_Out_Lo)
         デバイス情報再取得()
@@ -120,6 +124,36 @@ Partial Public Class Main
     Private Function ピン信号(ByVal Index As Integer) As System.Reflection.FieldInfo
         Return GetType(Writer).GetField(PIC_Signal(Index).Split(" "c).Last())
     End Function
+
+    ''' <summary>The bit-bang map: the value of each line field that PIC_Signal names, then PinMode, between spaces.</summary>
+    Private Function ピンマップ() As String
+        Dim Map As String = ""
+        For i As Integer = 2 To PIC_Signal.Length - 1
+            Map &= CByte(ピン信号(i).GetValue(Nothing)) & " "
+        Next
+        Return Map & PinMode
+    End Function
+
+    ''' <summary>Makes Map, as ピンマップ gave it, the bit-bang map.</summary>
+    Private Sub ピンマップ設定(ByVal Map As String)
+        Dim Values() As String = Map.Split(" "c)
+        For i As Integer = 2 To PIC_Signal.Length - 1
+            ピン信号(i).SetValue(Nothing, CByte(Values(i - 2)))
+        Next
+        PinMode = CByte(Values(Values.Length - 1))
+        デバイス情報再取得()
+    End Sub
+
+    ''' <summary>
+    ''' The device chosen in the FTDI list (the searches list every FTDI device and refuse several)
+    ''' is the one the bit-bang programmer opens, as a single device found is.
+    ''' </summary>
+    Private Sub ListBoxFTDI_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBoxFTDI.SelectedIndexChanged
+        If ListBoxFTDI.SelectedIndex < 0 Then Exit Sub
+        MyDeviceDescription = DSC(ListBoxFTDI.SelectedIndex, 0)
+        MySerialNumber = DSC(ListBoxFTDI.SelectedIndex, 1)
+        StatusProgrammer.Enabled = True
+    End Sub
 #End Region
 
 #Region "ビットバンモードのピン表"
@@ -205,6 +239,7 @@ Partial Public Class Main
 #Region "ラインのテスト"
     ''' <summary>JDM/RCD line tests: a ticked box drives its line high, an unticked one low.</summary>
     Private Sub CheckBoxLineTest_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxVppTest.CheckedChanged, CheckBoxClockTest.CheckedChanged, CheckBoxDataTest.CheckedChanged
+        If ProgType >= 16 Then Exit Sub     ' a bit-bang programmer has no serial lines
         Select Case True
             Case sender Is CheckBoxVppTest : If CheckBoxVppTest.Checked Then Vpp_High() Else Vpp_Low()
             Case sender Is CheckBoxClockTest : If CheckBoxClockTest.Checked Then Clock_High() Else Clock_Low()
@@ -215,10 +250,12 @@ Partial Public Class Main
     ''' <summary>
     ''' Target Vᴅᴅ and M̅C̅L̅R̅. A bit-bang programmer gets both lines in one pin byte with the
     ''' programming lines off; on a serial one M̅C̅L̅R̅ is the Vpp line. Ticking a box opens the port
-    ''' (connecting clears M̅C̅L̅R̅).
+    ''' (connecting clears M̅C̅L̅R̅, so its box is ticked again, which drives the lines).
     ''' </summary>
     Private Sub CheckBoxMCLR_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxMCLR.CheckedChanged, CheckBoxVDD.CheckedChanged
+        Dim MCLR As Boolean = CheckBoxMCLR.Checked
         If Not ポートオープン AndAlso Not (CType(sender, CheckBox).Checked AndAlso 接続(If(ProgType < 16, 115200, 1843200))) Then Exit Sub
+        If CheckBoxMCLR.Checked <> MCLR Then CheckBoxMCLR.Checked = MCLR : Exit Sub
         If ProgType >= 16 Then
             Write_Data_Bits(_HVP_Dis + _Vpp_Off + _PGM_Lo + _Clock_Lo + _Data_Lo + If(CheckBoxVDD.Checked, _Vdd_On, _Vdd_Off) + If(CheckBoxMCLR.Checked, _MCLR_Hi, _MCLR_Lo), 1)
         ElseIf CheckBoxMCLR.Checked Then

@@ -52,6 +52,42 @@ Public Class ProgrammerTests
         Assert.Equal(&HC8, Writer.All_Off)
     End Sub
 
+    ''' <summary>Reads PIC16F628A through Item from a stand-in chip holding 1234h at 0, wired by Pins; returns the first word shown.</summary>
+    Private Shared Function ReadThrough(ByVal Form As Main, ByVal Item As ToolStripMenuItem, ByVal Pins As String, Optional ByVal Choice As Action = Nothing) As String
+        Dim Memory As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(Memory, "P 0000 1234")
+        Environment.SetEnvironmentVariable("FTD2XX_STUB_MEMORY", Memory)
+        Environment.SetEnvironmentVariable("FTD2XX_STUB_PINS", Pins)
+        Try
+            Form.PIC16Ffamily.SelectedItem = "PIC16F628A"
+            Choose(Item, "HV000001")
+            If Choice IsNot Nothing Then Choice()
+            Form.バッファ消去()
+            WithDialogs(Sub() Form.btnRead.PerformClick())
+            Return CStr(Form.DataGridCode(1, 0).Value)
+        Finally
+            Environment.SetEnvironmentVariable("FTD2XX_STUB_PINS", Nothing)
+            Environment.SetEnvironmentVariable("FTD2XX_STUB_OTHER_SERIAL", Nothing)
+            IO.File.Delete(Memory)
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub PicburnReadsThroughItsOwnMap()
+        Assert.Equal("1234", ReadThrough(MainWindow(), MainWindow().menuSettingspicburn, "clock=2,to_chip=0,from_chip=1,mode=!4"))
+    End Sub
+
+    <Fact>
+    Public Sub TheDeviceChosenInTheFTDIListIsTheOneOpened()
+        Dim Form As Main = MainWindow()
+        Environment.SetEnvironmentVariable("FTD2XX_STUB_OTHER_SERIAL", "FT000009")
+        Assert.Equal("1234", ReadThrough(Form, Form.menuSettingsHVP, "", Sub()
+                                                                             Assert.False(Form.StatusProgrammer.Enabled)
+                                                                             Assert.Equal(2, Form.ListBoxFTDI.Items.Count)
+                                                                             Form.ListBoxFTDI.SelectedIndex = 0
+                                                                         End Sub))
+    End Sub
+
     <Fact>
     Public Sub JDMEndsInTheSerialPortMessage()
         Dim Form As Main = MainWindow()
@@ -100,6 +136,14 @@ Public Class ProgrammerTests
     Public Sub HardwareSettingPresetChangesTheMap()
         Dim Form As Main = MainWindow()
         Choose(Form.menuSettingsPICPgm, "FT000001")
+        WithDialogs(Sub() Form.menuSettingsHardware.PerformClick(),
+                    Function(Dialog)
+                        Dim Setting As HardwareSetting = CType(Dialog, HardwareSetting)
+                        Setting.ComboBoxWriter.SelectedItem = "picburn"
+                        Setting.Cancel_Button.PerformClick()
+                        Return True
+                    End Function)
+        Assert.Equal(New Byte() {16, 2, 4}, {Writer._Data_Hi, Writer._Data_Out_Lo, Writer._Clock_Lo})
         ' Its Load picks LVP-245 for LVP; picburn then has D0 data to the chip, D1 data from it and
         ' D2 clock not inverted, D3 Vdd and D4 Vpp inverted, and no PGM.
         WithDialogs(Sub() Form.menuSettingsHardware.PerformClick(),
@@ -128,6 +172,10 @@ Public Class ProgrammerTests
         Signals(7).SelectedItem = "Hi → _MCLR_Hi"
         Form.ButtonBitBangOK.PerformClick()
         Assert.False(Form.BitBangGroupBox.Enabled)
+        Dim Folder As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Settings")
+        Form.menuFileExit.PerformClick()
+        WithDialogs(Sub() Form = MainWindow())
+        IO.Directory.Delete(Folder, True)
         Assert.Equal(New Byte() {4, 0, 128, 0, 8}, {Writer._Clock_Hi, Writer._Clock_Lo, Writer._MCLR_Hi, Writer._MCLR_Lo, Writer._PGM_Lo})
         Assert.Equal(&HFD, Writer.PinMode)
     End Sub
@@ -142,6 +190,19 @@ Public Class ProgrammerTests
             Box.Checked = Not Box.Checked
             Assert.Contains("COM1 を開けません！", Form.詳細情報.Text)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub LineTestsWithABitBangProgrammerLeaveItToTheNextSearch()
+        Dim Form As Main = MainWindow()
+        Choose(Form.menuSettingsHVP, "HV000001")
+        Form.CheckBoxVppTest.Checked = Not Form.CheckBoxVppTest.Checked
+        Form.CheckBoxMCLR.Checked = True
+        Assert.True(Form.CheckBoxMCLR.Checked And Writer.ポートオープン)
+        Form.詳細情報.Clear()
+        Choose(Form.menuSettingsHVP, "HV000001")
+        Assert.True(Form.StatusProgrammer.Enabled, Form.詳細情報.Text)
+        Form.CheckBoxMCLR.Checked = False
     End Sub
 
     <Fact>

@@ -16,6 +16,9 @@
  *                            registration key: the stand-in is never that key, so
  *                            under such a serial it reports no device.
  *   FTD2XX_STUB_DESCRIPTION  description reported. Default "USB <-> Serial".
+ *   FTD2XX_STUB_OTHER_SERIAL serial number of a second device, listed after the chip's
+ *                            with the same description, with nothing behind it: opening
+ *                            it answers FT_DEVICE_NOT_OPENED. Unset: no second device.
  *   FTD2XX_STUB_PINS         which bit is which line, as "name=bit,..." with the names
  *                            clock, to_chip (data PC->chip), from_chip (data
  *                            chip->PC, an input pin) and mode (the line whose rise
@@ -97,6 +100,7 @@ static const char *env_or(const char *name, const char *def)
 
 static const char *serial(void) { return env_or("FTD2XX_STUB_SERIAL", "FT000001"); }
 static int present(void) { return strncmp(serial(), "LV", 2) != 0; }
+static const char *other(void) { return env_or("FTD2XX_STUB_OTHER_SERIAL", ""); }
 
 /* ---------- memory ---------- */
 static void erase_prog(void) { for (uint32_t i = 0; i < NPROG; i++) prog[i] = 0x3FFF; }
@@ -325,15 +329,16 @@ int32_t FT_ListDevices(void *pArg1, void *pArg2, uint32_t Flags)
 {
     if (Flags & 0x80000000u) {
         if (!pArg1) return FT_INVALID_PARAMETER;
-        *(uint32_t *)pArg1 = (uint32_t)present();
+        *(uint32_t *)pArg1 = (uint32_t)present() + (*other() ? 1 : 0);
         return FT_OK;
     }
     if (Flags & 0x40000000u) {
         uint32_t index = (uint32_t)(uintptr_t)pArg1;
         const char *s;
         if (!pArg2) return FT_INVALID_PARAMETER;
-        if (index != 0 || !present()) return FT_DEVICE_NOT_FOUND;
-        if (Flags & 1) s = serial();
+        if (index == (uint32_t)present() && *other()) index = 2;   /* the second device */
+        else if (index != 0 || !present()) return FT_DEVICE_NOT_FOUND;
+        if (Flags & 1) s = index == 2 ? other() : serial();
         else if (Flags & 2) s = env_or("FTD2XX_STUB_DESCRIPTION", "USB <-> Serial");
         else return FT_INVALID_PARAMETER;
         snprintf((char *)pArg2, 64, "%s", s);
@@ -346,6 +351,7 @@ int32_t FT_OpenEx(const char *pArg1, uint32_t Flags, int32_t *pHandle)
 {
     const char *want;
     if (!pArg1 || !pHandle) return FT_INVALID_PARAMETER;
+    if (Flags == 1 && *other() && strcmp(pArg1, other()) == 0) return FT_DEVICE_NOT_OPENED;
     if (!present()) return FT_DEVICE_NOT_FOUND;
     if (Flags == 1) want = serial();
     else if (Flags == 2) want = env_or("FTD2XX_STUB_DESCRIPTION", "USB <-> Serial");

@@ -423,7 +423,7 @@ Partial Module Device
                     DeviceID = &HFC0
                     BGbit = True 'Vdd/Vtest on RB4
                     CP = &H80
-                    CPD = &H1000
+                    CPD = &H100
                     CFG1 = &H1FF
 
                     Tprog = 2000 'for 8 words...

@@ -366,8 +366,8 @@ Partial Module Device
                     ' BGbit is True only here and for PIC16F676.
                     BGbit = True
                     CP = &H80
-                    ' CPD &H1000 is bit 12 and CP &H80 is bit 7. CFG1 &H1FF covers bits 0 to 8.
-                    CPD = &H1000
+                    ' CPD &H100 is bit 8 and CP &H80 is bit 7. CFG1 &H1FF covers bits 0 to 8.
+                    CPD = &H100
                     CFG1 = &H1FF
 
                     Tprog = 2000
@@ -515,7 +515,7 @@ Partial Module Device
                     BGbit = True
 
                     CP = &H80
-                    CPD = &H1000
+                    CPD = &H100
                     CFG1 = &H1FF
 
                     Tprog = 2000

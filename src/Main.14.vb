@@ -18,6 +18,7 @@ Partial Public Class Main
                 If Not 読み取る１２(False) Then Exit Sub
             Case 14
                 If Not 読み取る１４() Then Exit Sub
+                Device.Config1 = Device.bufConfig1 : Device.Config2 = Device.bufConfig2
                 If Device.DataMem > 0 Then データメモリ読み取り()
             Case 16
                 プログラムメモリ読み取り１６()
@@ -34,7 +35,7 @@ Partial Public Class Main
         Select Case Device.Core
             Case 16 : コンフィグ表示１６ビット()
             Case 24 : コンフィグ表示２４ビット()
-            Case Else : ユーザーID表示更新() : デバイスＩＤ表示更新() : 校正値表示更新()
+            Case Else : ユーザーID表示更新() : デバイスＩＤ表示更新() : 校正値表示更新() : コンフィグ選択() : チェックサム表示()
         End Select
     End Sub
 
@@ -228,9 +229,14 @@ Partial Public Class Main
         If ファイルを読み込む() Then デバイスに書き込む()
     End Sub
 
-    ''' <summary>Each item of 選択して書き込む runs only its part's routine.</summary>
+    ''' <summary>Each item of 選択して書き込む runs only its part's routine, after the device-ID check that a whole write runs.</summary>
     Private Sub menuProgramPart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuProgramCode.Click, menuProgramData.Click, menuProgramConfig.Click, menuProgramUserID.Click, menuProgramOsccal.Click, menuProgramExecutive.Click
-        部分書き込み("PDCUOE"(Array.IndexOf({menuProgramCode, menuProgramData, menuProgramConfig, menuProgramUserID, menuProgramOsccal, menuProgramExecutive}, sender)))
+        書き込み中フラグ = True
+        Try
+            If デバイスＩＤ照合() Then 部分書き込み("PDCUOE"(Array.IndexOf({menuProgramCode, menuProgramData, menuProgramConfig, menuProgramUserID, menuProgramOsccal, menuProgramExecutive}, sender)))
+        Finally
+            書き込み中フラグ = False
+        End Try
     End Sub
 
     Private Sub menuProgramVerify_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuProgramVerify.Click, btnVerify.Click

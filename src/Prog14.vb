@@ -102,10 +102,15 @@ Module Prog14
             UpdateInfo()
             UpdateMsg("OK")
         Else
-            ' Without LoadConfig, command 9 at address 0 is reported as clearing both program
-            ' memory and the config word, so EP and EC share one step.
+            ' Command 9 at address 0 clears program memory only; the config word (and the IDs) go
+            ' too when the PC is in configuration memory, so EC loads the config address first.
             If CommandPIC.EP Or CommandPIC.EC Then
                 If Not スタート() Then Return False
+                If CommandPIC.EC AndAlso Not CommandLoadConfig(&H3FFF) Then
+                    Info = "Load Configuration error."
+                    UpdateInfo()
+                    Return False
+                End If
                 SendCommand(9)
                 us(Tera)
                 エンド()
@@ -1445,9 +1450,9 @@ Module Prog14
                 UpdateInfo()
             Else
                 If ChangeCalValue Then
-                    ' A tempOsccal1 of 0 is taken to mean no value was given, and it is replaced
-                    ' by 3480h.
-                    If Device.tempOsccal1 = 0 Then
+                    ' A tempOsccal1 whose top byte is not 34h (RETLW), 0 among them, is taken to
+                    ' mean no value was given, and it is replaced by 3480h.
+                    If Mid(Dec2Hex(Device.tempOsccal1, 4), 1, 2) <> "34" Then
                         Info = "校正値が指定されていませんでしたので、3480h（中間値）に設定しました。"
                         UpdateInfo()
                         Device.tempOsccal1 = &H3480

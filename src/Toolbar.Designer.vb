@@ -201,7 +201,7 @@ Partial Class Toolbar
         Me.ClientSize = New System.Drawing.Size(175, 21)
         Me.ControlBox = False
         Me.Controls.Add(Me.ToolStrip)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "Toolbar"

@@ -2424,20 +2424,24 @@ Module Writer
     '  *************************************************************************************
     Public Function スタート() As Boolean
 
-        ' ProgType picks the entry routine. A ProgType of 0 or an unknown value runs none of them.
+        ' ProgType picks the entry routine, whose result is returned. A ProgType of 0 or an unknown
+        ' value runs none of them.
         Select Case ProgType
             Case 1
-                W509Start()         'W509 Entering ICSP Mode
+                Return W509Start()         'W509 Entering ICSP Mode
             Case 4
-                JDMStart()          'JDM Entering ICSP Mode
+                Return JDMStart()          'JDM Entering ICSP Mode
             Case 8
-                RCDStart()          'RCD Entering ICSP Mode
+                Return RCDStart()          'RCD Entering ICSP Mode
             Case 16
-                LVPStart()          'LVP Entering ICSP Mode
+                Return LVPStart()          'LVP Entering ICSP Mode
             Case 32
-                HVPStart()          'HVP Entering ICSP Mode
+                Return HVPStart()          'HVP Entering ICSP Mode
         End Select
-        Return True
+        Info = "プログラマが指定されていません。"
+        UpdateInfo()
+        UpdateMsg("N")
+        Return False
 
     End Function
 
@@ -2569,6 +2573,7 @@ Module Writer
             FT_Out_Buffer(2) = _HVP_En + _Vdd_On + _Vpp_On + _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Lo
             Write_Data_Bytes(3)
         End If
+        Return True
 
     End Function
 
@@ -2711,7 +2716,7 @@ Module Writer
                         Device.DevName = "PIC16F877" Then
 
                     JDMPowerUpSequence()                        ' P_U_S
-                    Exit Function
+                    Return True
 
                 ElseIf Device.DevName = "PIC12F629" Or _
                         Device.DevName = "PIC12F675" Or _
@@ -2852,7 +2857,7 @@ Module Writer
                 ElseIf Device.DevName Like "PIC16F91*" Or _
                     Device.DevName = "PIC16F946" Then
                     JDMPowerUpSequence()                                'P_U_S
-                    Exit Function
+                    Return True
 
                 End If
             End If

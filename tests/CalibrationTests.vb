@@ -61,6 +61,12 @@ Public Class CalibrationTests
         WithDialogs(Sub() Form.btnRead.PerformClick())
         Assert.Equal(&H3490, Device.Osccal1)
         Assert.Equal("3490", Form.DataGridCode(8, 127).Value)
+        ' A typed value without its 34h (RETLW) byte is replaced by 3480h, as one read is.
+        Form.CheckBoxOsccalEdit.Checked = True
+        Form.txtOsccal1.Text = "12"
+        Form.btnOsccal.PerformClick()
+        WithDialogs(Sub() Form.btnWrite.PerformClick())
+        Assert.Contains("P 03FF 3480", IO.File.ReadAllLines(Memory))
     End Sub
 
     <Fact>

@@ -9,8 +9,8 @@ Public Class DeviceJobTests
     Private Shared Memory As String
 
     ''' <summary>
-    ''' PIC16F628A through the HVP programmer, on a stand-in chip whose memory file holds Lines and
-    ''' that answers ID; the buffer is blank and the info box empty.
+    ''' PIC16F628A, chosen afresh, through the HVP programmer, on a stand-in chip whose memory file
+    ''' holds Lines and that answers ID; the buffer is blank and the info box empty.
     ''' </summary>
     Private Shared Function Chip(ByVal Lines As String, Optional ByVal ID As String = "1060") As Main
         Dim Form As Main = MainWindow()
@@ -20,6 +20,7 @@ Public Class DeviceJobTests
         Environment.SetEnvironmentVariable("FTD2XX_STUB_MEMORY", Memory)
         Environment.SetEnvironmentVariable("FTD2XX_STUB_DEVICE_ID", ID)
         Environment.SetEnvironmentVariable("FTD2XX_STUB_SERIAL", "HV000001")
+        Form.PIC16Ffamily.SelectedIndex = -1
         Form.PIC16Ffamily.SelectedItem = "PIC16F628A"
         WithDialogs(Sub() Form.menuSettingsHVP.PerformClick())
         Form.バッファ消去()
@@ -47,9 +48,25 @@ Public Class DeviceJobTests
     End Sub
 
     <Fact>
+    Public Sub WithoutAProgrammerOrItsDeviceEachJobStopsWithOneMessage()
+        Dim Form As Main = Chip("")
+        Writer.ProgType = 0
+        For Each Job As Button In {Form.btnRead, Form.btnWrite, Form.btnVerify, Form.btnErase, Form.btnBlankCheck}
+            Form.詳細情報.Clear()
+            Assert.Empty(WithDialogs(Sub() Job.PerformClick()))
+            Assert.Single(Form.詳細情報.Lines, "プログラマが指定されていません。")
+        Next
+        Environment.SetEnvironmentVariable("FTD2XX_STUB_SERIAL", "FT000001")
+        WithDialogs(Sub() Form.menuSettingsHVP.PerformClick())
+        Assert.Equal({"FTDIデバイスが選択されていません！"}, WithDialogs(Sub() Form.btnRead.PerformClick()))
+    End Sub
+
+    <Fact>
     Public Sub ReadShowsTheChipInTheGridAndBuffers()
-        Dim Form As Main = Chip("P 0000 1234" & vbLf & "P 0009 0ABC" & vbLf & "E 7F 5A")
+        Dim Form As Main = Chip("P 0000 1234" & vbLf & "P 0009 0ABC" & vbLf & "C 2007 3F21" & vbLf & "E 7F 5A")
         Form.menuProgramRead.PerformClick()
+        Assert.Equal(&H3F21, Device.Config1)
+        Assert.Equal("XT", CType(Form.PanelCB.Controls(0), ComboBox).SelectedItem)
         Assert.Equal("1234", Form.DataGridCode(1, 0).Value)
         Assert.Equal("0ABC", Form.DataGridCode(2, 1).Value)
         Assert.Equal(&H5A, EEData(&H7F))
@@ -82,6 +99,10 @@ Public Class DeviceJobTests
         Form.cmenuEraseChip.PerformClick()
         Assert.Empty(IO.File.ReadAllLines(Memory))
         Assert.False(CommandPIC.ECHIP)
+        Form = Chip("P 0000 3083" & vbLf & "C 2007 3F30")
+        Form.btnErase.PerformClick()
+        Assert.Contains("コンフィグワードを消去しました。", Form.詳細情報.Text)
+        Assert.Empty(IO.File.ReadAllLines(Memory))
     End Sub
 
     <Fact>
@@ -100,6 +121,14 @@ Public Class DeviceJobTests
         Buffer(&H3083)
         Form.menuProgramConfig.PerformClick()
         Assert.Equal({"C 2007 21FF"}, IO.File.ReadAllLines(Memory))
+        Form = Chip("", "0560")
+        Dim Shown As List(Of String) = WithDialogs(Sub() Form.menuProgramConfig.PerformClick(), Function(Box)
+                                                                                               Box.DialogResult = DialogResult.Cancel
+                                                                                               Return True
+                                                                                           End Function)
+        Assert.StartsWith("Device ID mismatch!", Shown(0))
+        Assert.Contains("作業を中断しました。", Form.詳細情報.Text)
+        Assert.Empty(IO.File.ReadAllLines(Memory))
     End Sub
 
     <Fact>
@@ -110,6 +139,10 @@ Public Class DeviceJobTests
         Assert.Contains("デバイスをPIC12F675に自動的に選択しなおします。", Shown(1))
         Assert.Equal("PIC12F675", Form.PIC12Ffamily.SelectedItem)
         Assert.Equal("PIC12F675", Form.StatusDevName.Text)
+        ' Its erased chip keeps the band-gap bits (here 00), which are no protection bits.
+        IO.File.WriteAllText(Memory, "C 2007 0FFF")
+        Form.btnBlankCheck.PerformClick()
+        Assert.DoesNotContain("データEEPROMはコードプロテクトされています！", Form.詳細情報.Text)
     End Sub
 
     <Fact>
@@ -138,12 +171,12 @@ Public Class DeviceJobTests
         Form.menuToolBar.PerformClick()
         Dim Bar As PICProg4U.Toolbar = My.MyProject.Forms.Toolbar
         Assert.False(Form.Visible)
-        Assert.Equal(180, Bar.Width)
+        Assert.Equal(Bar.Size, Bar.ClientSize)
         Bar.btnRead.PerformClick()
         Assert.Equal("1234", Form.DataGridCode(1, 0).Value)
         Buffer(&H2ABC)
         WithDialogs(Sub() Bar.ToolStripMenuWrite.PerformClick())
-        Assert.Equal({"P 0000 2ABC", "C 2007 21FF"}, IO.File.ReadAllLines(Memory))
+        Assert.Equal({"P 0000 2ABC"}, IO.File.ReadAllLines(Memory))
         Bar.btnClose.PerformClick()
         Assert.True(Form.Visible)
         Form.menuOneButton.PerformClick()

@@ -129,7 +129,7 @@ Partial Public Class Main
     ''' A choice in a configuration combo clears its group's bits (column 8 of each of the group's
     ''' rows) in the word the rows name and sets those of the chosen row: Config1 or Config2 for
     ''' cores 12 and 14, CfgL or CfgH for core 16 (CONFIGnL, CONFIGnH), Config1 to Config3 for core 24
-    ''' (CW1 to CW3). The configuration view and the checksum follow.
+    ''' (CW1 to CW3). The configuration view and the checksum follow (the 16- and 24-bit views draw it).
     ''' </summary>
     Private Sub コンフィグビット再計算(ByVal sender As Object, ByVal e As EventArgs)
         Dim Group As String = pn(Array.IndexOf(CB, sender))
@@ -144,6 +144,7 @@ Partial Public Class Main
         Select Case Device.Core
             Case 12, 14
                 If Word = "CONFIG2" Then Device.Config2 = Device.Config2 And Not Mask Or Bits Else Device.Config1 = Device.Config1 And Not Mask Or Bits
+                チェックサム表示()
             Case 16
                 Dim n As Integer = CInt(Val(Word.Substring(6))) - 1
                 If Word.EndsWith("L") Then Device.CfgL(n) = Device.CfgL(n) And Not Mask Or Bits Else Device.CfgH(n) = Device.CfgH(n) And Not Mask Or Bits
@@ -156,7 +157,6 @@ Partial Public Class Main
                 End Select
                 コンフィグ表示２４ビット()
         End Select
-        チェックサム表示()
     End Sub
 #End Region
 

@@ -162,9 +162,11 @@ Partial Public Class Main
         バッファ消去()
         校正値表示更新()
         コンフィグ定義ファイル初期設定()
-        If Device.Core = 16 Then コンフィグ表示１６ビット()
-        If Device.Core = 24 Then コンフィグ表示２４ビット()
-        チェックサム表示()
+        Select Case Device.Core
+            Case 16 : コンフィグ表示１６ビット()
+            Case 24 : コンフィグ表示２４ビット()
+            Case Else : チェックサム表示()
+        End Select
         デバイス履歴追加(Device.DevName, FamilyMenu.Name)
         Info = Device.DevName & " を選択しました。"
         UpdateInfo()

@@ -29,7 +29,6 @@ Partial Public Class Main
             Case 16
                 Array.Copy(Device.BufL, Device.CfgL, 7) : Array.Copy(Device.BufH, Device.CfgH, 7)
                 コンフィグ表示１６ビット()
-                チェックサム表示()
             Case 24 : コンフィグ表示２４ビット()
             Case Else
                 Device.Config1 = Device.bufConfig1 : Device.Config2 = Device.bufConfig2

@@ -212,6 +212,18 @@ Partial Public Class Main
         e.Handled = KeyCheck(e.KeyChar)
     End Sub
 
+    ''' <summary>
+    ''' Gives each cell of a new row a style of its own, so the search marks and the verify colours
+    ''' fall on their cell alone: under Mono the cells of a column share their template's style.
+    ''' </summary>
+    Private Sub DataGrid_RowsAdded(ByVal sender As Object, ByVal e As DataGridViewRowsAddedEventArgs) Handles DataGridCode.RowsAdded, DataGridEEPROM.RowsAdded, DataGridExec.RowsAdded, DataGridTestMem.RowsAdded
+        For Row As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            For Each Cell As DataGridViewCell In CType(sender, DataGridView).Rows(Row).Cells
+                Cell.Style = New DataGridViewCellStyle(Cell.Style)
+            Next
+        Next
+    End Sub
+
     Private Sub DataGrid_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridCode.CellEndEdit, DataGridEEPROM.CellEndEdit
         セル書き込み(CType(sender, DataGridView)(e.ColumnIndex, e.RowIndex))
     End Sub

@@ -173,6 +173,10 @@ Partial Public Class Main
         If Read_Application_ID() Then Get_PE_Version(True)
     End Sub
 
+    Private Sub ButtonResetPE_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonResetPE.Click
+        Exit_Enhanced_ICSP_Mode()
+    End Sub
+
     Private Sub ButtonExSanity_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonExSanity.Click
         Sanity_Check()
     End Sub

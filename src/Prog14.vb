@@ -3476,7 +3476,7 @@ Module Prog14
         EndCodeFill = Device.CodeMem
         '　ここから全部チェック
         Main.ProgBarSet(0, Device.CodeMem, 0, 6)
-        For Temp = 0 To Device.CodeMem - 1
+        For Temp = 0 To Device.CodeMem
             Main.ProgBarStart(Temp)
             Buf = (CodeInDevice(2 * Temp + 1) * &H100 + CodeInDevice(2 * Temp))
             If Buf <> &H3FFF Then

@@ -319,11 +319,10 @@ Public Class Search
                                 StatusReplaced.Text = "置換：" & Replaced.ToString
                             End If
                             ' Selecting and then deselecting leaves the cell unselected, so the
-                            ' grid shows its yellow BackColor. The cell gets a style of its own: under
-                            ' Mono the cells of a column share their template's style.
+                            ' grid shows its yellow BackColor.
                             Main.DataGridCode.Item(Col, Row).Selected = True
                             Main.DataGridCode.Item(Col, Row).Selected = False
-                            Main.DataGridCode.Item(Col, Row).Style = New DataGridViewCellStyle(Main.DataGridCode.Item(Col, Row).Style) With {.BackColor = Color.Yellow}
+                            Main.DataGridCode.Item(Col, Row).Style.BackColor = Color.Yellow
                             Hit += 1
                             StatusHit.Text = "発見：" & Hit.ToString
                             If Not sAll Then
@@ -356,7 +355,7 @@ Public Class Search
                             End If
                             Main.DataGridEEPROM.Item(Col, Row).Selected = True
                             Main.DataGridEEPROM.Item(Col, Row).Selected = False
-                            Main.DataGridEEPROM.Item(Col, Row).Style = New DataGridViewCellStyle(Main.DataGridEEPROM.Item(Col, Row).Style) With {.BackColor = Color.Yellow}
+                            Main.DataGridEEPROM.Item(Col, Row).Style.BackColor = Color.Yellow
                             Hit += 1
                             StatusHit.Text = "発見：" & Hit.ToString
                             If Not sAll Then
@@ -385,7 +384,7 @@ Public Class Search
                             End If
                             Main.DataGridExec.Item(Col, Row).Selected = True
                             Main.DataGridExec.Item(Col, Row).Selected = False
-                            Main.DataGridExec.Item(Col, Row).Style = New DataGridViewCellStyle(Main.DataGridExec.Item(Col, Row).Style) With {.BackColor = Color.Yellow}
+                            Main.DataGridExec.Item(Col, Row).Style.BackColor = Color.Yellow
                             Hit += 1
                             StatusHit.Text = "発見：" & Hit.ToString
                             If Not sAll Then
@@ -414,7 +413,7 @@ Public Class Search
                             End If
                             Main.DataGridTestMem.Item(Col, Row).Selected = True
                             Main.DataGridTestMem.Item(Col, Row).Selected = False
-                            Main.DataGridTestMem.Item(Col, Row).Style = New DataGridViewCellStyle(Main.DataGridTestMem.Item(Col, Row).Style) With {.BackColor = Color.Yellow}
+                            Main.DataGridTestMem.Item(Col, Row).Style.BackColor = Color.Yellow
                             Hit += 1
                             StatusHit.Text = "発見：" & Hit.ToString
                             If Not sAll Then

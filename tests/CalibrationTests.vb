@@ -70,6 +70,17 @@ Public Class CalibrationTests
     End Sub
 
     <Fact>
+    Public Sub BlankCheckPassesOverTheCalibrationWordAlone()
+        Dim Form As Main = MainWindow()
+        StandIn(Form, Form.PIC12Ffamily, "PIC12F675", "0FC3", Form.TabCal, "P 03FF 3480")
+        WithDialogs(Sub() Form.btnBlankCheck.PerformClick())
+        Assert.Contains("デバイスはおそらくブランクです。", Form.詳細情報.Text)
+        StandIn(Form, Form.PIC12Ffamily, "PIC12F675", "0FC3", Form.TabCal, "P 03FE 0000", "P 03FF 3480")
+        WithDialogs(Sub() Form.btnBlankCheck.PerformClick())
+        Assert.Contains("03FEh番地はブランクではありません（0000hが書き込まれています）。", Form.詳細情報.Text)
+    End Sub
+
+    <Fact>
     Public Sub CancelPutsBackTheCalibrationValueRead()
         Dim Form As Main = MainWindow()
         StandIn(Form, Form.PIC12Ffamily, "PIC12F675", "0FC3", Form.TabCal)
@@ -184,6 +195,11 @@ Public Class CalibrationTests
         Form.ButtonExID.PerformClick()
         Assert.Equal("00", Form.LBAppIDValue.Text)
         Assert.Equal(Drawing.Color.Red, Form.LBAppIDValue.ForeColor)
+        ' The hidden リセット button leaves enhanced ICSP mode as the routines do when done.
+        Form.StatusProgrammer.BackColor = Drawing.Color.Coral
+        Raise("OnClick", Form.ButtonResetPE, EventArgs.Empty)
+        Assert.Equal(Drawing.Color.LightGreen, Form.StatusProgrammer.BackColor)
+        Assert.False(Writer.ポートオープン)
         Form.CheckBoxRestoreDiag.Checked = False
         Assert.False(CommandPIC.RestoreDiag)
         Form.CheckBoxRestoreDiag.Checked = True

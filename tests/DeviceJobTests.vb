@@ -75,22 +75,18 @@ Public Class DeviceJobTests
         Assert.Equal("1060h", Form.StatusDevID.Text)
     End Sub
 
-    ''' <summary>
-    ''' The changed word is the last one: Mono's grid gives all cells of a column one style, so
-    ''' only the colour set last in a column stays.
-    ''' </summary>
     <Fact>
     Public Sub VerifyNamesTheChangedWordAndColoursItsCell()
-        Dim Form As Main = Chip("P 0000 3083" & vbLf & "P 07FF 0086")
-        Buffer(&H3083)
-        Code(&HFFE) = &H87 : Code(&HFFF) = 0
+        Dim Form As Main = Chip("P 0000 3055" & vbLf & "P 0001 00A0" & vbLf & "P 0002 0000" & vbLf & "P 0003 0185")
+        Buffer(&H3055, &HA0, &H1683, &H185)
+        Form.コードメモリ表示更新()
         Form.OptionShowVisual.Checked = True
         Form.btnVerify.PerformClick()
         Form.OptionShowVisual.Checked = False
-        Assert.Contains("07FFh番地で照合のエラーがありました。正：0087h、誤：0086h", Form.詳細情報.Text)
+        Assert.Contains("0002h番地で照合のエラーがありました。正：1683h、誤：0000h", Form.詳細情報.Text)
         Assert.Contains("照合エラー！ プログラムメモリに1個のエラーがあります。", Form.詳細情報.Text)
-        Assert.Equal(Drawing.Color.LightSalmon, Form.DataGridCode(8, 255).Style.BackColor)
-        Assert.Equal(Drawing.Color.LightGreen, Form.DataGridCode(7, 255).Style.BackColor)
+        Assert.Equal(Drawing.Color.LightSalmon, Form.DataGridCode(3, 0).Style.BackColor)
+        Assert.Equal({Drawing.Color.LightGreen, Drawing.Color.LightGreen}, {Form.DataGridCode(2, 0).Style.BackColor, Form.DataGridCode(3, 1).Style.BackColor})
     End Sub
 
     <Fact>
@@ -110,6 +106,9 @@ Public Class DeviceJobTests
         Dim Form As Main = Chip("P 0005 0000")
         Form.btnBlankCheck.PerformClick()
         Assert.Contains("0005h番地はブランクではありません（0000hが書き込まれています）。", Form.詳細情報.Text)
+        Form = Chip("P 07FF 0000")
+        Form.btnBlankCheck.PerformClick()
+        Assert.Contains("07FFh番地はブランクではありません（0000hが書き込まれています）。", Form.詳細情報.Text)
         Form = Chip("")
         Form.menuProgramBlancCheck.PerformClick()
         Assert.Contains("デバイスはおそらくブランクです。", Form.詳細情報.Text)

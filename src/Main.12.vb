@@ -214,12 +214,13 @@ Partial Public Class Main
 
     ''' <summary>
     ''' Gives each cell of a new row a style of its own, so the search marks and the verify colours
-    ''' fall on their cell alone: under Mono the cells of a column share their template's style.
+    ''' fall on their cell alone: under Mono the cells of a column share their template's style
+    ''' (a cell without one makes its own when first asked).
     ''' </summary>
     Private Sub DataGrid_RowsAdded(ByVal sender As Object, ByVal e As DataGridViewRowsAddedEventArgs) Handles DataGridCode.RowsAdded, DataGridEEPROM.RowsAdded, DataGridExec.RowsAdded, DataGridTestMem.RowsAdded
         For Row As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
             For Each Cell As DataGridViewCell In CType(sender, DataGridView).Rows(Row).Cells
-                Cell.Style = New DataGridViewCellStyle(Cell.Style)
+                If Cell.HasStyle Then Cell.Style = New DataGridViewCellStyle(Cell.Style)
             Next
         Next
     End Sub

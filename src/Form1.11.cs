@@ -154,6 +154,7 @@ namespace PICProg4U {
 							情報ボックス更新();
 							Interaction.MsgBox(Module1.情報, MsgBoxStyle.OkOnly | MsgBoxStyle.Exclamation, null);
 							Module1.エンド();
+							return;
 						}
 
 						Module1.情報取得(147, ref Module1.情報);
@@ -278,6 +279,7 @@ namespace PICProg4U {
 							情報ボックス更新();
 							Interaction.MsgBox(Module1.情報, MsgBoxStyle.OkOnly | MsgBoxStyle.Exclamation, null);
 							Module1.エンド();
+							return;
 						}
 
 						Module1.情報取得(147, ref Module1.情報);

@@ -99,6 +99,7 @@ namespace PICProg4U
 							this.情報ボックス更新();
 							Interaction.MsgBox(Module1.情報, MsgBoxStyle.Exclamation, null);
 							Module1.エンド();
+							return;
 						}
 						Module1.情報取得(147, ref Module1.情報);
 						Module1.情報ボックス背景色 = "情報";
@@ -146,6 +147,12 @@ namespace PICProg4U
 						this.情報ボックス更新();
 						this.詳細情報更新();
 						Interaction.MsgBox(Module1.情報, MsgBoxStyle.Exclamation, null);
+						if ((Module1.コンフィグ & Module1.ＣＰ) == 0)
+						{
+							Module1.コンフィグワードを書き込む = savedWriteConfig;
+							Module1.コンフィグワードを照合する = savedVerifyConfig;
+							Module1.ユーザーＩＤを書き込む = savedWriteUserId;
+						}
 						return;
 					}
 					if ((Module1.コンフィグ & Module1.ＣＰ) == 0)

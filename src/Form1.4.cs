@@ -494,11 +494,11 @@ namespace PICProg4U
                             {
                                 dataText = "";
                                 {
-                                    j = i;
-                                    blockEnd = (i + 15);
+                                    j = i / 2;
+                                    blockEnd = (i / 2 + 7);
                                     for (; j <= blockEnd; j++)
                                     {
-                                        dataText = (dataText + Module1.Dec2Hex(((int)Math.Round(Conversion.Val(Module1.データバッファ[j]))), 2));
+                                        dataText = (dataText + Module1.Dec2Hex(((int)Math.Round(Conversion.Val(Module1.データバッファ[j]))), 2) + "00");
                                     }
                                 }
 
@@ -536,8 +536,8 @@ namespace PICProg4U
                                     // チェックサム計算の開始
                                     checksum = ((int)(Conversion.Val("&H" + byteCount) + (((long)Math.Round(Conversion.Int((i + 16896) / (double)256))) & 255L) + ((i + 16896) & 255) + (Conversion.Val("&H" + recordType))));
                                     {
-                                        j = i;
-                                        blockEnd = (i + 7);
+                                        j = i / 2;
+                                        blockEnd = (i / 2 + 7);
                                         for (; j <= blockEnd; j++)
                                         {
                                             dataText = (dataText + Module1.Dec2Hex(((int)Math.Round(Conversion.Val(Module1.データバッファ[j]))), 2) + "00");

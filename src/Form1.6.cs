@@ -134,7 +134,8 @@ namespace PICProg4U
                 ラジオボタン修正.Visible = false;
                 ラジオボタン消去.Visible = false;
             }
-            else
+            else if (!((Operators.CompareString(Module1.デバイス名, "PIC16F716", false) == 0
+                | LikeOperator.LikeString(Module1.デバイス名, "PIC16F7*7", CompareMethod.Binary))))
             {
                 cv.Checked = true;
             }
@@ -626,12 +627,15 @@ namespace PICProg4U
             {
                 k = 0;
                 int adr_G = (int)Math.Round((double)Module1.コードメモリサイズ / 8d);
+                string exp = "";
+                string[] rows = new string[adr_G];
                 var lastRow = adr_G - 1;
                 for (int adr = 0; adr <= lastRow; adr++)
                 {
                     Application.DoEvents();
 
                     x = (float)adr / (float)(adr_G - 1);
+                    rows[adr] = " " + Module1.Dec2Hex(adr * 8, 4) + ":";
                     i = 1;
                     do
                     {
@@ -652,6 +656,7 @@ namespace PICProg4U
                         }
                         while (byteCount <= 1);
                         b = Strings.Mid(b, 1, 4);
+                        rows[adr] = rows[adr] + " " + b;
                         i++;
                     }
                     while (i <= 8);
@@ -700,7 +705,11 @@ namespace PICProg4U
                         i++;
                     }
                     while (i <= 8);
+
+                    exp = exp + rows[adr] + " " + Module1.アスキーコード + "\r\n";
                 }
+
+                localコードメモリボックス.Text = exp;
             }
         }
 

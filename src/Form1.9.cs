@@ -285,11 +285,12 @@ namespace PICProg4U
         private void コンフィグ定義ファイル読み込み()
         {
             string テキスト;
-            System.IO.StreamReader sr = new System.IO.StreamReader(Module1.カレントディレクトリ + @".\devices\" + Module1.CfgFile, System.Text.Encoding.GetEncoding("UTF-8"));
+            System.IO.StreamReader sr = null;
             int i;
             string[] ワード;
             try
             {
+                sr = new System.IO.StreamReader(Module1.カレントディレクトリ + @".\devices\" + Module1.CfgFile, System.Text.Encoding.GetEncoding("UTF-8"));
                 Module1.コンフィグ行 = 0;
                 テキスト = sr.ReadLine();
                 while (テキスト != null)
@@ -317,7 +318,10 @@ namespace PICProg4U
                     情報ボックス更新();
                     Interaction.MsgBox(Module1.情報, MsgBoxStyle.Critical);
                     Module1.ファイル存否 = false;
-                    sr.Close();
+                    if (sr != null)
+                    {
+                        sr.Close();
+                    }
                     ProjectData.ClearProjectError();
                 }
             }

@@ -1055,8 +1055,8 @@ namespace PICProg4U
 			//
 			//ToolBarButton4
 			//
-			this.プログラムボタン.ImageIndex = 1;
-			this.プログラムボタン.ToolTipText = "書き込みとベリファイ作業を行います。";
+			this.ToolBarButton4.ImageIndex = 1;
+			this.ToolBarButton4.ToolTipText = "書き込みとベリファイ作業を行います。";
 			//
 			//MenuItem1
 			//

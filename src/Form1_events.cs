@@ -354,7 +354,7 @@ public partial class Form1
 		bool result;
 		try
 		{
-			Module1.ＣＯＭポート.Open(Module1.ポート番号, 115200, 8, Module1.Rs232.DataParity.Parity_None, Module1.Rs232.DataStopBit.StopBit_1, 4096);
+			Module1.ＣＯＭポート.Open(ComPort, 115200, 8, Module1.Rs232.DataParity.Parity_None, Module1.Rs232.DataStopBit.StopBit_1, 4096);
 			Module1.ＣＯＭポート.Close();
 			result = true;
 		}

@@ -10,51 +10,51 @@ namespace PICProg4U
 
         internal virtual TextBox タブ_ＬＶＤテキスト
         {
-            get { return v; }
+            get { return _タブ_ＬＶＤテキスト; }
             [MethodImpl(MethodImplOptions.Synchronized)]
-            set { v = value; }
+            set { _タブ_ＬＶＤテキスト = value; }
         }
 
         internal virtual Label タブ_ＯＳＣＣＡＬラベル
         {
-            get { return w; }
+            get { return _タブ_ＯＳＣＣＡＬラベル; }
             [MethodImpl(MethodImplOptions.Synchronized)]
-            set { w = value; }
+            set { _タブ_ＯＳＣＣＡＬラベル = value; }
         }
 
         internal virtual Label タブ_ＰＯＲラベル
         {
-            get { return x; }
+            get { return _タブ_ＰＯＲラベル; }
             [MethodImpl(MethodImplOptions.Synchronized)]
-            set { x = value; }
+            set { _タブ_ＰＯＲラベル = value; }
         }
 
         internal virtual Label タブ_ＢＯＲラベル
         {
-            get { return y; }
+            get { return _タブ_ＢＯＲラベル; }
             [MethodImpl(MethodImplOptions.Synchronized)]
-            set { y = value; }
+            set { _タブ_ＢＯＲラベル = value; }
         }
 
         internal virtual Label タブ_ＬＶＤラベル
         {
-            get { return z; }
+            get { return _タブ_ＬＶＤラベル; }
             [MethodImpl(MethodImplOptions.Synchronized)]
-            set { z = value; }
+            set { _タブ_ＬＶＤラベル = value; }
         }
 
         internal virtual Label タブ_ＷＵＲラベル
         {
-            get { return aa; }
+            get { return _タブ_ＷＵＲラベル; }
             [MethodImpl(MethodImplOptions.Synchronized)]
-            set { aa = value; }
+            set { _タブ_ＷＵＲラベル = value; }
         }
 
         internal virtual TextBox タブ_ＷＵＲテキスト
         {
-            get { return ab; }
+            get { return _タブ_ＷＵＲテキスト; }
             [MethodImpl(MethodImplOptions.Synchronized)]
-            set { ab = value; }
+            set { _タブ_ＷＵＲテキスト = value; }
         }
 
         internal virtual GroupBox GroupBox2
@@ -73,201 +73,201 @@ namespace PICProg4U
 
         internal virtual CheckBox タブ_デバイスＩＤ確認
         {
-            get { return ac; }
+            get { return _タブ_デバイスＩＤ確認; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(ac != null) {
-                    ac.CheckedChanged -= タブ_デバイスＩＤ確認_CheckedChanged;
+                if(_タブ_デバイスＩＤ確認 != null) {
+                    _タブ_デバイスＩＤ確認.CheckedChanged -= タブ_デバイスＩＤ確認_CheckedChanged;
                 }
-                ac = value;
-                if(ac != null) {
-                    ac.CheckedChanged += タブ_デバイスＩＤ確認_CheckedChanged;
+                _タブ_デバイスＩＤ確認 = value;
+                if(_タブ_デバイスＩＤ確認 != null) {
+                    _タブ_デバイスＩＤ確認.CheckedChanged += タブ_デバイスＩＤ確認_CheckedChanged;
                 }
             }
         }
 
         internal virtual CheckBox タブ_ＥＥデータ書き込み
         {
-            get { return ad; }
+            get { return _タブ_ＥＥデータ書き込み; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(ad != null) {
-                    ad.CheckedChanged -= タブ_ＥＥデータ書き込み_CheckedChanged;
+                if(_タブ_ＥＥデータ書き込み != null) {
+                    _タブ_ＥＥデータ書き込み.CheckedChanged -= タブ_ＥＥデータ書き込み_CheckedChanged;
                 }
-                ad = value;
-                if(ad != null) {
-                    ad.CheckedChanged += タブ_ＥＥデータ書き込み_CheckedChanged;
+                _タブ_ＥＥデータ書き込み = value;
+                if(_タブ_ＥＥデータ書き込み != null) {
+                    _タブ_ＥＥデータ書き込み.CheckedChanged += タブ_ＥＥデータ書き込み_CheckedChanged;
                 }
             }
         }
 
         internal virtual CheckBox タブ_データメモリ照合
         {
-            get { return ae; }
+            get { return _タブ_データメモリ照合; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(ae != null) {
-                    ae.CheckedChanged -= タブ_データメモリ照合_CheckedChanged;
+                if(_タブ_データメモリ照合 != null) {
+                    _タブ_データメモリ照合.CheckedChanged -= タブ_データメモリ照合_CheckedChanged;
                 }
-                ae = value;
-                if(ae != null) {
-                    ae.CheckedChanged += タブ_データメモリ照合_CheckedChanged;
+                _タブ_データメモリ照合 = value;
+                if(_タブ_データメモリ照合 != null) {
+                    _タブ_データメモリ照合.CheckedChanged += タブ_データメモリ照合_CheckedChanged;
                 }
             }
         }
 
         internal virtual CheckBox タブ_プログラムメモリ書き込む
         {
-            get { return af; }
+            get { return _タブ_プログラムメモリ書き込む; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(af != null) {
-                    af.CheckedChanged -= タブ_プログラムメモリ書き込む_CheckedChanged;
+                if(_タブ_プログラムメモリ書き込む != null) {
+                    _タブ_プログラムメモリ書き込む.CheckedChanged -= タブ_プログラムメモリ書き込む_CheckedChanged;
                 }
-                af = value;
-                if(af != null) {
-                    af.CheckedChanged += タブ_プログラムメモリ書き込む_CheckedChanged;
+                _タブ_プログラムメモリ書き込む = value;
+                if(_タブ_プログラムメモリ書き込む != null) {
+                    _タブ_プログラムメモリ書き込む.CheckedChanged += タブ_プログラムメモリ書き込む_CheckedChanged;
                 }
             }
         }
 
         internal virtual CheckBox タブ_プログラムメモリ照合
         {
-            get { return ag; }
+            get { return _タブ_プログラムメモリ照合; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(ag != null) {
-                    ag.CheckedChanged -= タブ_プログラムメモリ照合_CheckedChanged;
+                if(_タブ_プログラムメモリ照合 != null) {
+                    _タブ_プログラムメモリ照合.CheckedChanged -= タブ_プログラムメモリ照合_CheckedChanged;
                 }
-                ag = value;
-                if(ag != null) {
-                    ag.CheckedChanged += タブ_プログラムメモリ照合_CheckedChanged;
+                _タブ_プログラムメモリ照合 = value;
+                if(_タブ_プログラムメモリ照合 != null) {
+                    _タブ_プログラムメモリ照合.CheckedChanged += タブ_プログラムメモリ照合_CheckedChanged;
                 }
             }
         }
 
         internal virtual CheckBox タブ_書き込み後に照合
         {
-            get { return ah; }
+            get { return _タブ_書き込み後に照合; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(ah != null) {
-                    ah.CheckedChanged -= タブ_書き込み後に照合_CheckedChanged;
+                if(_タブ_書き込み後に照合 != null) {
+                    _タブ_書き込み後に照合.CheckedChanged -= タブ_書き込み後に照合_CheckedChanged;
                 }
-                ah = value;
-                if(ah != null) {
-                    ah.CheckedChanged += タブ_書き込み後に照合_CheckedChanged;
+                _タブ_書き込み後に照合 = value;
+                if(_タブ_書き込み後に照合 != null) {
+                    _タブ_書き込み後に照合.CheckedChanged += タブ_書き込み後に照合_CheckedChanged;
                 }
             }
         }
 
         internal virtual CheckBox タブ_書き込む前に消去
         {
-            get { return ai; }
+            get { return _タブ_書き込む前に消去; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(ai != null) {
-                    ai.CheckedChanged -= タブ_書き込む前に消去_CheckedChanged;
+                if(_タブ_書き込む前に消去 != null) {
+                    _タブ_書き込む前に消去.CheckedChanged -= タブ_書き込む前に消去_CheckedChanged;
                 }
-                ai = value;
-                if(ai != null) {
-                    ai.CheckedChanged += タブ_書き込む前に消去_CheckedChanged;
+                _タブ_書き込む前に消去 = value;
+                if(_タブ_書き込む前に消去 != null) {
+                    _タブ_書き込む前に消去.CheckedChanged += タブ_書き込む前に消去_CheckedChanged;
                 }
             }
         }
 
         internal virtual CheckBox タブ_コンフィグ書き込み
         {
-            get { return aj; }
+            get { return _タブ_コンフィグ書き込み; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(aj != null) {
-                    aj.CheckedChanged -= タブ_コンフィグ書き込み_CheckedChanged;
+                if(_タブ_コンフィグ書き込み != null) {
+                    _タブ_コンフィグ書き込み.CheckedChanged -= タブ_コンフィグ書き込み_CheckedChanged;
                 }
-                aj = value;
-                if(aj != null) {
-                    aj.CheckedChanged += タブ_コンフィグ書き込み_CheckedChanged;
+                _タブ_コンフィグ書き込み = value;
+                if(_タブ_コンフィグ書き込み != null) {
+                    _タブ_コンフィグ書き込み.CheckedChanged += タブ_コンフィグ書き込み_CheckedChanged;
                 }
             }
         }
 
         internal virtual CheckBox タブ_ユーザーＩＤ書き込み
         {
-            get { return ak; }
+            get { return _タブ_ユーザーＩＤ書き込み; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(ak != null) {
-                    ak.CheckedChanged -= タブ_ユーザーＩＤ書き込み_CheckedChanged;
+                if(_タブ_ユーザーＩＤ書き込み != null) {
+                    _タブ_ユーザーＩＤ書き込み.CheckedChanged -= タブ_ユーザーＩＤ書き込み_CheckedChanged;
                 }
-                ak = value;
-                if(ak != null) {
-                    ak.CheckedChanged += タブ_ユーザーＩＤ書き込み_CheckedChanged;
+                _タブ_ユーザーＩＤ書き込み = value;
+                if(_タブ_ユーザーＩＤ書き込み != null) {
+                    _タブ_ユーザーＩＤ書き込み.CheckedChanged += タブ_ユーザーＩＤ書き込み_CheckedChanged;
                 }
             }
         }
 
         internal virtual CheckBox タブ_コンフィグ照合
         {
-            get { return al; }
+            get { return _タブ_コンフィグ照合; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(al != null) {
-                    al.CheckedChanged -= タブ_コンフィグ照合_CheckedChanged;
+                if(_タブ_コンフィグ照合 != null) {
+                    _タブ_コンフィグ照合.CheckedChanged -= タブ_コンフィグ照合_CheckedChanged;
                 }
-                al = value;
-                if(al != null) {
-                    al.CheckedChanged += タブ_コンフィグ照合_CheckedChanged;
+                _タブ_コンフィグ照合 = value;
+                if(_タブ_コンフィグ照合 != null) {
+                    _タブ_コンフィグ照合.CheckedChanged += タブ_コンフィグ照合_CheckedChanged;
                 }
             }
         }
 
         internal virtual CheckBox タブ_ユーザーＩＤ照合
         {
-            get { return am; }
+            get { return _タブ_ユーザーＩＤ照合; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(am != null) {
-                    am.CheckedChanged -= タブ_ユーザーＩＤ照合_CheckedChanged;
+                if(_タブ_ユーザーＩＤ照合 != null) {
+                    _タブ_ユーザーＩＤ照合.CheckedChanged -= タブ_ユーザーＩＤ照合_CheckedChanged;
                 }
-                am = value;
-                if(am != null) {
-                    am.CheckedChanged += タブ_ユーザーＩＤ照合_CheckedChanged;
+                _タブ_ユーザーＩＤ照合 = value;
+                if(_タブ_ユーザーＩＤ照合 != null) {
+                    _タブ_ユーザーＩＤ照合.CheckedChanged += タブ_ユーザーＩＤ照合_CheckedChanged;
                 }
             }
         }
 
         internal virtual CheckBox タブ_書き込み中に照合
         {
-            get { return an; }
+            get { return _タブ_書き込み中に照合; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(an != null) {
-                    an.CheckedChanged -= タブ_書き込み中に照合_CheckedChanged;
+                if(_タブ_書き込み中に照合 != null) {
+                    _タブ_書き込み中に照合.CheckedChanged -= タブ_書き込み中に照合_CheckedChanged;
                 }
-                an = value;
-                if(an != null) {
-                    an.CheckedChanged += タブ_書き込み中に照合_CheckedChanged;
+                _タブ_書き込み中に照合 = value;
+                if(_タブ_書き込み中に照合 != null) {
+                    _タブ_書き込み中に照合.CheckedChanged += タブ_書き込み中に照合_CheckedChanged;
                 }
             }
         }
 
         internal virtual Label ラベル_補正値
         {
-            get { return ao; }
+            get { return _ラベル_補正値; }
             [MethodImpl(MethodImplOptions.Synchronized)]
-            set { ao = value; }
+            set { _ラベル_補正値 = value; }
         }
 
         internal virtual MenuItem MenuItem23
@@ -389,87 +389,87 @@ namespace PICProg4U
 
         internal virtual MenuItem メニュー_設定の保存
         {
-            get { return ap; }
+            get { return _メニュー_設定の保存; }
             [MethodImpl(MethodImplOptions.Synchronized)]
-            set { ap = value; }
+            set { _メニュー_設定の保存 = value; }
         }
 
         internal virtual MenuItem メニュー_使用言語
         {
-            get { return aq; }
+            get { return _メニュー_使用言語; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(aq != null) {
-                    aq.Click -= メニュー_使用言語_Click;
+                if(_メニュー_使用言語 != null) {
+                    _メニュー_使用言語.Click -= メニュー_使用言語_Click;
                 }
-                aq = value;
-                if(aq != null) {
-                    aq.Click += メニュー_使用言語_Click;
+                _メニュー_使用言語 = value;
+                if(_メニュー_使用言語 != null) {
+                    _メニュー_使用言語.Click += メニュー_使用言語_Click;
                 }
             }
         }
 
         internal virtual MenuItem メニュー_使用プログラマ
         {
-            get { return ar; }
+            get { return _メニュー_使用プログラマ; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(ar != null) {
-                    ar.Click -= メニュー_使用プログラマ_Click;
+                if(_メニュー_使用プログラマ != null) {
+                    _メニュー_使用プログラマ.Click -= メニュー_使用プログラマ_Click;
                 }
-                ar = value;
-                if(ar != null) {
-                    ar.Click += メニュー_使用プログラマ_Click;
+                _メニュー_使用プログラマ = value;
+                if(_メニュー_使用プログラマ != null) {
+                    _メニュー_使用プログラマ.Click += メニュー_使用プログラマ_Click;
                 }
             }
         }
 
         internal virtual MenuItem メニュー_使用デバイス
         {
-            get { return at; }
+            get { return _メニュー_使用デバイス; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(at != null) {
-                    at.Click -= メニュー_使用デバイス_Click;
+                if(_メニュー_使用デバイス != null) {
+                    _メニュー_使用デバイス.Click -= メニュー_使用デバイス_Click;
                 }
-                at = value;
-                if(at != null) {
-                    at.Click += メニュー_使用デバイス_Click;
+                _メニュー_使用デバイス = value;
+                if(_メニュー_使用デバイス != null) {
+                    _メニュー_使用デバイス.Click += メニュー_使用デバイス_Click;
                 }
             }
         }
 
         internal virtual MenuItem メニュー_使用ファイル
         {
-            get { return au; }
+            get { return _メニュー_使用ファイル; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(au != null) {
-                    au.Click -= メニュー_使用ファイル_Click;
+                if(_メニュー_使用ファイル != null) {
+                    _メニュー_使用ファイル.Click -= メニュー_使用ファイル_Click;
                 }
-                au = value;
-                if(au != null) {
-                    au.Click += メニュー_使用ファイル_Click;
+                _メニュー_使用ファイル = value;
+                if(_メニュー_使用ファイル != null) {
+                    _メニュー_使用ファイル.Click += メニュー_使用ファイル_Click;
                 }
             }
         }
 
         internal virtual MenuItem メニュー_目次
         {
-            get { return av; }
+            get { return _メニュー_目次; }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                if(av != null) {
-                    av.Click -= メニュー_目次_Click;
+                if(_メニュー_目次 != null) {
+                    _メニュー_目次.Click -= メニュー_目次_Click;
                 }
-                av = value;
-                if(av != null) {
-                    av.Click += メニュー_目次_Click;
+                _メニュー_目次 = value;
+                if(_メニュー_目次 != null) {
+                    _メニュー_目次.Click += メニュー_目次_Click;
                 }
             }
         }

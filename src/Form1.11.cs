@@ -330,7 +330,7 @@ namespace PICProg4U {
 			Module1.情報取得(148, ref Module1.情報);
 			情報ボックス更新();
 			詳細情報更新();
-			if ((cx.Checked == false))
+			if ((WriteProgramMemoryCheck.Checked == false))
 				Module1.プログラムメモリに書き込む = true;
 //フラッシュメモリを12ビットコアタイプに書き込む
 			if (Module1.コアタイプ == 12)
@@ -390,7 +390,7 @@ namespace PICProg4U {
 			情報ボックス更新();
 			詳細情報更新();
 
-			if ((cx.Checked == false))
+			if ((WriteProgramMemoryCheck.Checked == false))
 				Module1.プログラムメモリに書き込む = false;
 
 		}
@@ -422,7 +422,7 @@ namespace PICProg4U {
 				return;
 			}
 
-			if ((cv.Checked == false))
+			if ((WriteDataMemoryCheck.Checked == false))
 				Module1.データメモリに書き込む = true;
 
 			if ((Module1.回数 % 10) == 0)
@@ -449,7 +449,7 @@ namespace PICProg4U {
 			情報ボックス更新();
 			詳細情報更新();
 
-			if ((cv.Checked == false))
+			if ((WriteDataMemoryCheck.Checked == false))
 				Module1.データメモリに書き込む = false;
 		}
 

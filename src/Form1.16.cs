@@ -70,12 +70,12 @@ namespace PICProg4U
 			Label25.Font = new Font("MS UI Gothic", 8.25f);
 			Label26.Font = new Font("MS UI Gothic", 8.25f);
 			Label27.Font = new Font("MS UI Gothic", 8.25f);
-			dg.Font = new Font("MS UI Gothic", 8.25f);
-			co.Font = new Font("MS UI Gothic", 8.25f);
-			cp.Font = new Font("MS UI Gothic", 8.25f);
-			cq.Font = new Font("MS UI Gothic", 8.25f);
-			cs.Font = new Font("MS UI Gothic", 8.25f);
-			cr.Font = new Font("MS UI Gothic", 8.25f);
+			CalibrationBitsLabel.Font = new Font("MS UI Gothic", 8.25f);
+			FcalLabel.Font = new Font("MS UI Gothic", 8.25f);
+			PorLabel.Font = new Font("MS UI Gothic", 8.25f);
+			BorLabel.Font = new Font("MS UI Gothic", 8.25f);
+			WurLabel.Font = new Font("MS UI Gothic", 8.25f);
+			LvdLabel.Font = new Font("MS UI Gothic", 8.25f);
 			GroupBox1.Font = new Font("MS UI Gothic", 8.25f);
 			
 			TabPage1.Font = new Font("MS UI Gothic", 8.25f);
@@ -111,8 +111,8 @@ namespace PICProg4U
 			ComboBox24.Font = new Font("MS UI Gothic", 8.25f);
 			ComboBox25.Font = new Font("MS UI Gothic", 8.25f);
 			コンフィグメモリボックス.Font = new Font("MS Gothic", 8.25f);
-			ca.Font = new Font("MS UI Gothic", 8.25f);
-			cb.Font = new Font("MS UI Gothic", 8.25f);
+			SettingsHardwareSelect.Font = new Font("MS UI Gothic", 8.25f);
+			ComPortSelect.Font = new Font("MS UI Gothic", 8.25f);
 			再検索.Font = new Font("MS UI Gothic", 8.25f);
 			ＣＯＭポート手動選択.Font = new Font("MS UI Gothic", 8.25f);
 			詳細情報.Font = new Font("MS Gothic", 8.25f);
@@ -122,7 +122,7 @@ namespace PICProg4U
 
 			
 			MenuItem1.Text = "ファイル(&F)";
-			cc.Text = "ファイルを開く(&O)";
+			OpenMenuItem.Text = "ファイルを開く(&O)";
 			MenuItem11.Text = "名前をつけて保存(&S)";
 			this.最近使ったファイル.Text = "最近使ったファイル(&R)";
 			this.履歴をクリア.Text = "ファイル履歴をクリア(&C)";
@@ -142,16 +142,16 @@ namespace PICProg4U
 			MenuItem30.Text = "コンフィグワード(&C)";
 			MenuItem31.Text = "ユーザーＩＤ(&U)";
 			MenuItem10.Text = "周波数補正値(&F)";
-			this.ce.Text = "読み込む(&R)";
+			this.ReadDeviceMenuItem.Text = "読み込む(&R)";
 			MenuItem33.Text = "照合する(&V)";
 			MenuItem34.Text = "ブランクチェック(&B)";
 			MenuItem35.Text = "消去する(&E)";
 			MenuItem4.Text = "設定(&S)";
-			this.dh.Text = "次回起動時に読み込む(&N)";
-			this.di.Text = "選択した言語(&L)";
-			this.dj.Text = "選択したプログラマ(&P)";
-			this.dk.Text = "最後に使用したデバイス(&D)";
-			this.dl.Text = "最後に開いたHexファイル(&F)";
+			this.ReloadSettingsMenuItem.Text = "次回起動時に読み込む(&N)";
+			this.LanguageSettingMenuItem.Text = "選択した言語(&L)";
+			this.HardwareSettingMenuItem.Text = "選択したプログラマ(&P)";
+			this.LastDeviceMenuItem.Text = "最後に使用したデバイス(&D)";
+			this.LastHexFileMenuItem.Text = "最後に開いたHexファイル(&F)";
 			MenuItem24.Text = "言語の選択(&L)";
 			MenuItem25.Text = "日本語(&J)";
 			MenuItem32.Text = "英語(&E)";
@@ -167,16 +167,16 @@ namespace PICProg4U
 			MenuItem9.Text = "コンフィグ定義ファイルの編集";
 			MenuItem15.Text = "アルゴリズム定義ファイルの編集";
 			MenuItem7.Text = "ヘルプ(&H)";
-			this.dm.Text = "目次(&I)";
+			this.HelpIndexMenuItem.Text = "目次(&I)";
 			MenuItem21.Text = "PICProg4Uについて(&A)";
 
 			
-			cd.ToolTipText = "Hexファイルを開きます";
-			cf.ToolTipText = "デバイスから読み込みます";
-			cg.ToolTipText = "デバイスに書き込みます";
-			ch.ToolTipText = "デバイスの内容を照合します";
-			cj.ToolTipText = "デバイスがブランクかどうかチェックします";
-			ci.ToolTipText = "デバイスを消去します";
+			OpenToolBarButton.ToolTipText = "Hexファイルを開きます";
+			ReadToolBarButton.ToolTipText = "デバイスから読み込みます";
+			WriteToolBarButton.ToolTipText = "デバイスに書き込みます";
+			VerifyToolBarButton.ToolTipText = "デバイスの内容を照合します";
+			BlankCheckToolBarButton.ToolTipText = "デバイスがブランクかどうかチェックします";
+			EraseToolBarButton.ToolTipText = "デバイスを消去します";
 
 			
 			コンフィグワード１ラベル.Text = "コンフィグワード";
@@ -195,10 +195,10 @@ namespace PICProg4U
 			ToolTip1.SetToolTip(this.リビジョン番号ラベル, "リビジョン番号です");
 			TabPage1.Text = "データメモリ";
 			TabPage3.Text = "コンフィグメモリ";
-			dg.Text = "補正値ビット";
-			ToolTip1.SetToolTip(this.dg, "コンフィグメモリにおかれている補正値のビット");
-			ToolTip1.SetToolTip(this.ct, "ウェイクアップリセット電圧補正値のビット");
-			cs.Text = "WUR";
+			CalibrationBitsLabel.Text = "補正値ビット";
+			ToolTip1.SetToolTip(this.CalibrationBitsLabel, "コンフィグメモリにおかれている補正値のビット");
+			ToolTip1.SetToolTip(this.WurCalibrationBox, "ウェイクアップリセット電圧補正値のビット");
+			WurLabel.Text = "WUR";
 			Label27.Text = "ユーザーＩＤロケーション";
 			Label26.Text = "コンフィグメモリ（テストメモリ）";
 			ユーザーＩＤ８ラベル.Text = "ID8";
@@ -208,45 +208,45 @@ namespace PICProg4U
 			ユーザーＩＤ４ラベル.Text = "ID4";
 			ユーザーＩＤ３ラベル.Text = "ID3";
 			ユーザーＩＤ２ラベル.Text = "ID2";
-			cp.Text = "POR";
-			ToolTip1.SetToolTip(this.cp, "パワーオンリセット電圧補正値のビット");
-			co.Text = "FCAL";
-			ToolTip1.SetToolTip(this.co, "内蔵クロック周波数補正値のビット");
-			cq.Text = "BOR";
-			ToolTip1.SetToolTip(this.cq, "ブラウンアウトリセット電圧補正値のビット");
-			cr.Text = "LVD";
-			ToolTip1.SetToolTip(this.cr, "低電圧検出電圧補正値のビット");
+			PorLabel.Text = "POR";
+			ToolTip1.SetToolTip(this.PorLabel, "パワーオンリセット電圧補正値のビット");
+			FcalLabel.Text = "FCAL";
+			ToolTip1.SetToolTip(this.FcalLabel, "内蔵クロック周波数補正値のビット");
+			BorLabel.Text = "BOR";
+			ToolTip1.SetToolTip(this.BorLabel, "ブラウンアウトリセット電圧補正値のビット");
+			LvdLabel.Text = "LVD";
+			ToolTip1.SetToolTip(this.LvdLabel, "低電圧検出電圧補正値のビット");
 			TabPage2.Text = "コンフィグビット";
 			TabPage5.Text = "オプション";
 			GroupBox4.Text = "その他";
 			二重起動を許可する.Text = "二重起動を許可する";
 			ToolTip1.SetToolTip(this.二重起動を許可する, "PICProg4Uの複数の起動を許可します");
 			GroupBox3.Text = "照合";
-			cy.Text = "プログラムメモリ";
-			ToolTip1.SetToolTip(this.cy, "プログラムメモリを照合します");
-			df.Text = "書き込み中に照合";
-			ToolTip1.SetToolTip(this.df, "書き込みながら照合します");
-			cz.Text = "書き込み後に照合";
-			ToolTip1.SetToolTip(this.cz, "すべてのデータを書き込んでから照合します");
-			cw.Text = "データメモリ";
-			ToolTip1.SetToolTip(this.cw, "データメモリを照合します");
-			dd.Text = "コンフィグワード";
-			ToolTip1.SetToolTip(this.dd, "コンフィギュレーションワードを照合します");
-			de.Text = "ユーザーＩＤ";
-			ToolTip1.SetToolTip(this.de, "ユーザーＩＤを照合します");
+			VerifyProgramMemoryCheck.Text = "プログラムメモリ";
+			ToolTip1.SetToolTip(this.VerifyProgramMemoryCheck, "プログラムメモリを照合します");
+			VerifyDuringWriteCheck.Text = "書き込み中に照合";
+			ToolTip1.SetToolTip(this.VerifyDuringWriteCheck, "書き込みながら照合します");
+			VerifyAfterWriteCheck.Text = "書き込み後に照合";
+			ToolTip1.SetToolTip(this.VerifyAfterWriteCheck, "すべてのデータを書き込んでから照合します");
+			VerifyDataMemoryCheck.Text = "データメモリ";
+			ToolTip1.SetToolTip(this.VerifyDataMemoryCheck, "データメモリを照合します");
+			VerifyConfigWordCheck.Text = "コンフィグワード";
+			ToolTip1.SetToolTip(this.VerifyConfigWordCheck, "コンフィギュレーションワードを照合します");
+			VerifyUserIdCheck.Text = "ユーザーＩＤ";
+			ToolTip1.SetToolTip(this.VerifyUserIdCheck, "ユーザーＩＤを照合します");
 			GroupBox2.Text = "プログラム書き込み";
-			db.Text = "コンフィグワード";
-			ToolTip1.SetToolTip(this.db, "コンフィギュレーションワードを書き込みます");
-			cv.Text = "データメモリ";
-			ToolTip1.SetToolTip(this.cv, "データメモリ（ＥＥＰＲＯＭ）にデータを書き込みます");
-			cx.Text = "プログラムメモリ";
-			ToolTip1.SetToolTip(this.cx, "プログラムメモリにデータを書き込みます");
-			dc.Text = "ユーザーＩＤ";
-			ToolTip1.SetToolTip(this.dc, "ユーザーＩＤロケーションに書き込みます");
-			da.Text = "書き込む前に消去";
-			ToolTip1.SetToolTip(this.da, "プログラムを書き込む前にデバイスを消去します。通常はオンにしてください");
-			cu.Text = "デバイスＩＤを確認";
-			ToolTip1.SetToolTip(this.cu, "書き込む前にデバイスＩＤを確認します");
+			WriteConfigWordCheck.Text = "コンフィグワード";
+			ToolTip1.SetToolTip(this.WriteConfigWordCheck, "コンフィギュレーションワードを書き込みます");
+			WriteDataMemoryCheck.Text = "データメモリ";
+			ToolTip1.SetToolTip(this.WriteDataMemoryCheck, "データメモリ（ＥＥＰＲＯＭ）にデータを書き込みます");
+			WriteProgramMemoryCheck.Text = "プログラムメモリ";
+			ToolTip1.SetToolTip(this.WriteProgramMemoryCheck, "プログラムメモリにデータを書き込みます");
+			WriteUserIdCheck.Text = "ユーザーＩＤ";
+			ToolTip1.SetToolTip(this.WriteUserIdCheck, "ユーザーＩＤロケーションに書き込みます");
+			EraseBeforeWriteCheck.Text = "書き込む前に消去";
+			ToolTip1.SetToolTip(this.EraseBeforeWriteCheck, "プログラムを書き込む前にデバイスを消去します。通常はオンにしてください");
+			ConfirmDeviceIdCheck.Text = "デバイスＩＤを確認";
+			ToolTip1.SetToolTip(this.ConfirmDeviceIdCheck, "書き込む前にデバイスＩＤを確認します");
 			GroupBox1.Text = "デバイスの消去";
 			ラジオボタン消去.Text = "補正値も消去する";
 			ToolTip1.SetToolTip(this.ラジオボタン消去, "補正値は永久に失われます(予備の補正値があればそれも失われます！)");
@@ -266,16 +266,16 @@ namespace PICProg4U
 			ＣＯＭポート手動選択.Text = "選択";
 			ToolTip1.SetToolTip(this.ＣＯＭポート手動選択, "ＣＯＭポート番号を手動で選択します。通常は自動的に検出されます。");
 
-			cb.Text = "ＣＯＭポートの選択";
+			ComPortSelect.Text = "ＣＯＭポートの選択";
 			再検索.Text = "再検索";
 			ToolTip1.SetToolTip(this.再検索, "ハードウェアの再検索をおこないます。");
 
-			ca.Items.Clear();
-			this.ca.Items.AddRange(new object[] {
+			SettingsHardwareSelect.Items.Clear();
+			this.SettingsHardwareSelect.Items.AddRange(new object[] {
 			"ハードウェアの選択",
 			"ＲＣＤライタ",
 			"ＪＤＭプログラマ"});
-			this.ca.Text = "ハードウェアの選択";
+			this.SettingsHardwareSelect.Text = "ハードウェアの選択";
 
 			TabPage6.Text = "詳細情報";
 			詳細情報クリアボタン.Text = "詳細情報をクリア";

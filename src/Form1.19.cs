@@ -66,34 +66,34 @@ namespace PICProg4U
 			Label26.Font = new Font("Microsoft Sans Serif", 7.0F);
 			Label27.Font = new Font("Microsoft Sans Serif", 7.0F);
 
-			dg.Font = new Font("Microsoft Sans Serif", 7.0F);
-			co.Font = new Font("Microsoft Sans Serif", 7.0F);
-			cp.Font = new Font("Microsoft Sans Serif", 7.0F);
-			cq.Font = new Font("Microsoft Sans Serif", 7.0F);
-			cs.Font = new Font("Microsoft Sans Serif", 7.0F);
-			cr.Font = new Font("Microsoft Sans Serif", 7.0F);
-			db.Font = new Font("Microsoft Sans Serif", 7.0F);
-			dd.Font = new Font("Microsoft Sans Serif", 7.0F);
-			cu.Font = new Font("Microsoft Sans Serif", 7.0F);
-			cw.Font = new Font("Microsoft Sans Serif", 7.0F);
-			cx.Font = new Font("Microsoft Sans Serif", 7.0F);
-			cy.Font = new Font("Microsoft Sans Serif", 7.0F);
-			dc.Font = new Font("Microsoft Sans Serif", 7.0F);
-			de.Font = new Font("Microsoft Sans Serif", 7.0F);
-			df.Font = new Font("Microsoft Sans Serif", 7.0F);
-			cz.Font = new Font("Microsoft Sans Serif", 7.0F);
-			da.Font = new Font("Microsoft Sans Serif", 7.0F);
+			CalibrationBitsLabel.Font = new Font("Microsoft Sans Serif", 7.0F);
+			FcalLabel.Font = new Font("Microsoft Sans Serif", 7.0F);
+			PorLabel.Font = new Font("Microsoft Sans Serif", 7.0F);
+			BorLabel.Font = new Font("Microsoft Sans Serif", 7.0F);
+			WurLabel.Font = new Font("Microsoft Sans Serif", 7.0F);
+			LvdLabel.Font = new Font("Microsoft Sans Serif", 7.0F);
+			WriteConfigWordCheck.Font = new Font("Microsoft Sans Serif", 7.0F);
+			VerifyConfigWordCheck.Font = new Font("Microsoft Sans Serif", 7.0F);
+			ConfirmDeviceIdCheck.Font = new Font("Microsoft Sans Serif", 7.0F);
+			VerifyDataMemoryCheck.Font = new Font("Microsoft Sans Serif", 7.0F);
+			WriteProgramMemoryCheck.Font = new Font("Microsoft Sans Serif", 7.0F);
+			VerifyProgramMemoryCheck.Font = new Font("Microsoft Sans Serif", 7.0F);
+			WriteUserIdCheck.Font = new Font("Microsoft Sans Serif", 7.0F);
+			VerifyUserIdCheck.Font = new Font("Microsoft Sans Serif", 7.0F);
+			VerifyDuringWriteCheck.Font = new Font("Microsoft Sans Serif", 7.0F);
+			VerifyAfterWriteCheck.Font = new Font("Microsoft Sans Serif", 7.0F);
+			EraseBeforeWriteCheck.Font = new Font("Microsoft Sans Serif", 7.0F);
 			cm.Font = new Font("Microsoft Sans Serif", 7.0F);
-			cq.Font = new Font("Microsoft Sans Serif", 7.0F);
-			cv.Font = new Font("Microsoft Sans Serif", 7.0F);
+			BorLabel.Font = new Font("Microsoft Sans Serif", 7.0F);
+			WriteDataMemoryCheck.Font = new Font("Microsoft Sans Serif", 7.0F);
 			cn.Font = new Font("Microsoft Sans Serif", 7.0F);
-			cr.Font = new Font("Microsoft Sans Serif", 7.0F);
+			LvdLabel.Font = new Font("Microsoft Sans Serif", 7.0F);
 			ck.Font = new Font("Microsoft Sans Serif", 7.0F);
-			co.Font = new Font("Microsoft Sans Serif", 7.0F);
+			FcalLabel.Font = new Font("Microsoft Sans Serif", 7.0F);
 			cl.Font = new Font("Microsoft Sans Serif", 7.0F);
-			cp.Font = new Font("Microsoft Sans Serif", 7.0F);
-			ct.Font = new Font("Microsoft Sans Serif", 7.0F);
-			cs.Font = new Font("Microsoft Sans Serif", 7.0F);
+			PorLabel.Font = new Font("Microsoft Sans Serif", 7.0F);
+			WurCalibrationBox.Font = new Font("Microsoft Sans Serif", 7.0F);
+			WurLabel.Font = new Font("Microsoft Sans Serif", 7.0F);
 
 			チェックサムテキストボックス.Font = new Font("Microsoft Sans Serif", 7.0F);
 			チェックサムラベル.Font = new Font("Microsoft Sans Serif", 7.0F);
@@ -139,8 +139,8 @@ namespace PICProg4U
 			ComboBox24.Font = new Font("Courier New", 8.25F);
 			ComboBox25.Font = new Font("Courier New", 8.25F);
 			コンフィグメモリボックス.Font = new Font("Courier New", 8.25F);
-			ca.Font = new Font("Microsoft Sans Serif", 8.25F);
-			cb.Font = new Font("Microsoft Sans Serif", 8.25F);
+			SettingsHardwareSelect.Font = new Font("Microsoft Sans Serif", 8.25F);
+			ComPortSelect.Font = new Font("Microsoft Sans Serif", 8.25F);
 			
 			再検索.Font = new Font("Microsoft Sans Serif", 8.25F);
 			ＣＯＭポート手動選択.Font = new Font("Microsoft Sans Serif", 8.25F);
@@ -209,12 +209,12 @@ namespace PICProg4U
 			Label26.Font = new Font("SimHei", 8.25F);
 			Label27.Font = new Font("SimHei", 8.25F);
 
-			dg.Font = new Font("SimHei", 9F);
-			co.Font = new Font("SimHei", 9F);
-			cp.Font = new Font("SimHei", 9F);
-			cq.Font = new Font("SimHei", 9F);
-			cs.Font = new Font("SimHei", 9F);
-			cr.Font = new Font("SimHei", 9F);
+			CalibrationBitsLabel.Font = new Font("SimHei", 9F);
+			FcalLabel.Font = new Font("SimHei", 9F);
+			PorLabel.Font = new Font("SimHei", 9F);
+			BorLabel.Font = new Font("SimHei", 9F);
+			WurLabel.Font = new Font("SimHei", 9F);
+			LvdLabel.Font = new Font("SimHei", 9F);
 			GroupBox1.Font = new Font("SimHei", 8.25F);
 
 			TabPage1.Font = new Font("SimHei", 9F);
@@ -252,8 +252,8 @@ namespace PICProg4U
 			ComboBox25.Font = new Font("SimHei", 8.25F);
 			コンフィグメモリボックス.Font = new Font("Courier New", 8.25F);
 
-			ca.Font = new Font("SimHei", 8.25F);
-			cb.Font = new Font("SimHei", 8.25F);
+			SettingsHardwareSelect.Font = new Font("SimHei", 8.25F);
+			ComPortSelect.Font = new Font("SimHei", 8.25F);
 			
 			再検索.Font = new Font("SimHei", 8.25F);
 			ＣＯＭポート手動選択.Font = new Font("SimHei", 8.25F);
@@ -375,17 +375,17 @@ namespace PICProg4U
 
 
 		// 使用言語を保存するかの切り替え
-		private void bu(System.Object sender, System.EventArgs e)
+		private void LanguageSettingMenuItem_Click(System.Object sender, System.EventArgs e)
 		{
 
-			if (di.Checked == false)
+			if (LanguageSettingMenuItem.Checked == false)
 			{
-				di.Checked = true;
+				LanguageSettingMenuItem.Checked = true;
 				Module1.使用言語を保存する = true;
 			}
 			else
 			{
-				di.Checked = false;
+				LanguageSettingMenuItem.Checked = false;
 				Module1.使用言語を保存する = false;
 			}
 		}

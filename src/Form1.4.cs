@@ -147,7 +147,7 @@ namespace PICProg4U
         }
 
 
-        private void aw(object sender, EventArgs e)
+        private void HexFileOpen_Click(object sender, EventArgs e)
         {
             HexFileOpen();
         }
@@ -188,11 +188,11 @@ namespace PICProg4U
                     詳細情報更新();
                     if ((((String.Compare(ユーザーＩＤテキスト.Text, "FFFF", false) == 0) | (String.Compare(ユーザーＩＤテキスト.Text, "7F7F7F7F", false) == 0)) | (String.Compare(ユーザーＩＤテキスト.Text, "FFFFFFFF", false) == 0)))
                     {
-                        dc.Checked = false;
+                        WriteUserIdCheck.Checked = false;
                     }
                     else
                     {
-                        dc.Checked = true;
+                        WriteUserIdCheck.Checked = true;
                     }
                 }
             }

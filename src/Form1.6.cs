@@ -111,14 +111,14 @@ namespace PICProg4U
                 | LikeOperator.LikeString(Module1.デバイス名, "PIC16F7*7", CompareMethod.Binary))))
             {
                 Module1.ＣＰ = 8192;
-                cv.Checked = false;
+                WriteDataMemoryCheck.Checked = false;
                 ラジオボタンデフォルト.Visible = false;
                 ラジオボタン修正.Visible = false;
                 ラジオボタン消去.Visible = false;
             }
             else
             {
-                cv.Checked = true;
+                WriteDataMemoryCheck.Checked = true;
             }
 
             if (((Operators.CompareString(Module1.デバイス名, "PIC16F72", false) == 0
@@ -129,7 +129,7 @@ namespace PICProg4U
             {
                 アダプタ使用();
                 Module1.ＣＰ = 16;
-                cv.Checked = false;
+                WriteDataMemoryCheck.Checked = false;
                 ラジオボタンデフォルト.Visible = false;
                 ラジオボタン修正.Visible = false;
                 ラジオボタン消去.Visible = false;
@@ -137,7 +137,7 @@ namespace PICProg4U
             else if (!((Operators.CompareString(Module1.デバイス名, "PIC16F716", false) == 0
                 | LikeOperator.LikeString(Module1.デバイス名, "PIC16F7*7", CompareMethod.Binary))))
             {
-                cv.Checked = true;
+                WriteDataMemoryCheck.Checked = true;
             }
 
 

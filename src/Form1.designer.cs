@@ -9,9 +9,9 @@ namespace PICProg4U {
 
         private void 再検索_Click(object sender, EventArgs e)
         {
-            Module1.ハードウェア = Conversions.ToString(ca.SelectedItem);
+            Module1.ハードウェア = Conversions.ToString(SettingsHardwareSelect.SelectedItem);
             // ＪＤＭ未接続
-            if (ca.SelectedIndex == 0)
+            if (SettingsHardwareSelect.SelectedIndex == 0)
             {
                 Module1.情報取得(27, ref Module1.情報);
                 Module1.情報ボックス背景色 = "注意";
@@ -19,7 +19,7 @@ namespace PICProg4U {
                 return;
             }
             // ＪＤＭワールドワイドを検索
-            if (ca.SelectedIndex == 2)
+            if (SettingsHardwareSelect.SelectedIndex == 2)
             {
                 Module1.情報取得(28, ref Module1.情報);
                 Module1.情報ボックス背景色 = "情報";
@@ -28,7 +28,7 @@ namespace PICProg4U {
                 ＪＤＭを検索();
             }
             // ＪＤＭクラシックを検索
-            if (ca.SelectedIndex == 1)
+            if (SettingsHardwareSelect.SelectedIndex == 1)
             {
                 Module1.情報取得(28, ref Module1.情報);
                 Module1.情報ボックス背景色 = "情報";
@@ -39,9 +39,9 @@ namespace PICProg4U {
             // ＪＤＭ情報更新
             if (Module1.ＪＤＭ発見)
             {
-                if (ca.SelectedIndex == 1)
+                if (SettingsHardwareSelect.SelectedIndex == 1)
                     Module1.ハードウェア番号 = 1;
-                if (ca.SelectedIndex == 2)
+                if (SettingsHardwareSelect.SelectedIndex == 2)
                     Module1.ハードウェア番号 = 2;
                 ハードウェアの選択.SelectedItem = Module1.ハードウェア;
                 Module1.プログラマ = Module1.ハードウェア;
@@ -91,7 +91,7 @@ namespace PICProg4U {
                 Module1.ハードウェア = ""; // ハードウェア指定解除
                 Module1.ハードウェア番号 = 0; // ハードウェア番号
                 ハードウェアの選択.SelectedIndex = 0;
-                ca.SelectedIndex = 0;
+                SettingsHardwareSelect.SelectedIndex = 0;
             }
         }
 
@@ -105,7 +105,7 @@ namespace PICProg4U {
             }
             // 入力データ有効性チェック
             obuff = Module1.接続ポート番号;
-            Module1.接続ポート番号 = cb.SelectedIndex + 1;
+            Module1.接続ポート番号 = ComPortSelect.SelectedIndex + 1;
             try
             {
                 // 選択ポート接続確認
@@ -122,7 +122,7 @@ namespace PICProg4U {
                 Interaction.MsgBox(Module1.情報, MsgBoxStyle.Exclamation);
                 Module1.ポートオープン = false;
                 Module1.接続ポート番号 = obuff;
-                cb.SelectedIndex = Module1.接続ポート番号 - 1;
+                ComPortSelect.SelectedIndex = Module1.接続ポート番号 - 1;
                 return;
             }
 
@@ -225,8 +225,8 @@ namespace PICProg4U {
                     情報ボックス更新();
                     詳細情報更新();
                     Interaction.MsgBox(Module1.情報, MsgBoxStyle.Information);
-                    cb.Enabled = true;
-                    cb.SelectedIndex = Module1.接続ポート番号 - 1;
+                    ComPortSelect.Enabled = true;
+                    ComPortSelect.SelectedIndex = Module1.接続ポート番号 - 1;
                     return;
                 }
 

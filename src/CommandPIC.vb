@@ -1,7 +1,7 @@
 Namespace PICProg4U
 ''' <summary>
-''' Low-level command layer shared by the serial programmer (ProgType 1) and the bit-banged
-''' interfaces (ProgType 4/8 drive pins directly, 16/32 build a USB bit-bang buffer). Every serial
+''' Low-level command layer shared by the serial programmer (W509) and the bit-banged
+''' interfaces (JDM/RCD drive pins directly, LVP/HVP build a USB bit-bang buffer). Every serial
 ''' byte is echoed, and any mismatch aborts with a message.
 ''' </summary>
 Module CommandPIC
@@ -101,7 +101,7 @@ Module CommandPIC
 
 
     ''' <summary>
-    ''' Clocks a 6-bit ICSP command out LSB first. ProgType 1 is not handled here; its callers send
+    ''' Clocks a 6-bit ICSP command out LSB first. W509 is not handled here; its callers send
     ''' commands through Writer instead.
     ''' </summary>
     Public Sub Send_ICSP_Command(ByVal CmdByte As Byte)
@@ -109,7 +109,7 @@ Module CommandPIC
         Dim i As Integer
         CMD = CmdByte
         Select Case Writer.ProgType
-            Case 4, 8  'P10F200/220, P12F510/519
+            Case JDM, RCD  'P10F200/220, P12F510/519
                 ' Data is set while the clock is high and held across the falling edge, so the
                 ' chip samples a stable bit.
                 For i = 0 To 5
@@ -126,7 +126,7 @@ Module CommandPIC
                 ' bus.
                 Writer.Clock_Low() : Writer.Data_Low()
                 Exit Select
-            Case 16, 32
+            Case LVP, HVP
 
                 ' --------------------------------------
                 ' FTDI Synchronous Bit-Bang 
@@ -159,7 +159,7 @@ Module CommandPIC
     ''' </summary>
     Public Function CommandLoadConfig(ByVal data As Integer) As Boolean
         Dim temp As String
-        If Writer.ProgType = 1 Then
+        If Writer.ProgType = W509 Then
             Writer.Send_W509(4)
             Writer.受信()
             If Writer.受信データ <> 4 Then
@@ -211,7 +211,7 @@ Module CommandPIC
     ''' data word. CommandLoadData uses the same timing.
     ''' </summary>
     Public Function CommandLoadProg(ByVal data As Integer) As Boolean
-        If Writer.ProgType = 1 Then
+        If Writer.ProgType = W509 Then
             If Writer.SendData(LoadProg, data) = False Then
                 Return (False)
             End If
@@ -465,9 +465,9 @@ Module CommandPIC
     '--------------------------------------------------------------------
 
     Public Function CommandLoadData(ByVal data As Integer) As Boolean
-        ' ProgType 1 hands the whole load to Writer.SendData. Its False result is passed back to
+        ' W509 hands the whole load to Writer.SendData. Its False result is passed back to
         ' the caller unchanged.
-        If Writer.ProgType = 1 Then
+        If Writer.ProgType = W509 Then
             If Writer.SendData(LoadData, data) = False Then
                 Return (False)
             End If
@@ -481,7 +481,7 @@ Module CommandPIC
     End Function
 
     Public Function CommandReadProg() As Boolean
-        If Writer.ProgType = 1 Then
+        If Writer.ProgType = W509 Then
             If Writer.ReceiveDataP() = False Then
                 Return (False)
             End If
@@ -569,7 +569,7 @@ Module CommandPIC
     End Function
 
     Public Function CommandReadData() As Boolean
-        If Writer.ProgType = 1 Then
+        If Writer.ProgType = W509 Then
             If Writer.ReceiveDataD() = False Then
                 Return (False)
             End If
@@ -583,7 +583,7 @@ Module CommandPIC
     End Function
 
     Public Function CommandIncrement() As Boolean                              'increment
-        If Writer.ProgType = 1 Then
+        If Writer.ProgType = W509 Then
             ' The serial programmer takes 01 then 06, each of which must come back as its own
             ' echo.
             Writer.Send_W509(1)
@@ -617,7 +617,7 @@ Module CommandPIC
         Dim i As Integer
         Dim temp As String
 
-        If Writer.ProgType = 1 Then
+        If Writer.ProgType = W509 Then
             ' Serial form: 06, 06, then the count as LSB and MSB, all four echoed.
             Writer.Send_W509(Increment)
             '----------------------------------------------------
@@ -663,14 +663,14 @@ Module CommandPIC
         End If
 
         ' Pin interfaces send n separate Increment commands. For n = 0 nothing is sent.
-        If Writer.ProgType = 4 Or Writer.ProgType = 8 Then    'P10F200/220, P12F510/519
+        If Writer.ProgType = JDM Or Writer.ProgType = RCD Then    'P10F200/220, P12F510/519
             For i = 0 To (n - 1)
                 Send_ICSP_Command(Increment)
             Next
         End If
 
         'CommandIncrementN BB
-        If Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+        If Writer.ProgType = LVP Or Writer.ProgType = HVP Then
             Dim CMD_Buf As Byte
             Dim j As Integer
 
@@ -700,7 +700,7 @@ Module CommandPIC
     End Function
 
     Public Function CommandInternalTiming(ByVal Cmd As Byte, ByVal CycleTime As Integer) As Boolean
-        If Writer.ProgType = 1 Then
+        If Writer.ProgType = W509 Then
             Dim wait As Byte
 
             ' The serial programmer counts the wait in 100 µs units, rounding down. For example,
@@ -747,7 +747,7 @@ Module CommandPIC
     End Function
 
     Public Function CommandExternalTiming(ByVal Cmd1 As Byte, ByVal Cmd2 As Byte, ByVal CycleTime As Integer) As Boolean
-        If Writer.ProgType = 1 Then
+        If Writer.ProgType = W509 Then
             Dim wait As Byte
 
             ' Same 100 µs unit and Byte range as CommandInternalTiming. The serial form sends both
@@ -815,7 +815,7 @@ Module CommandPIC
                 kazu = 16
         End Select
         Select Case Writer.ProgType
-            Case 4, 8  'P10F200/220, P12F510/519
+            Case JDM, RCD  'P10F200/220, P12F510/519
                 ' LSB first, one clock per bit, with data changed only while the clock is high.
                 For i = 0 To (kazu - 1)                              'for 16F
                     If (word And &H1) = &H1 Then
@@ -825,7 +825,7 @@ Module CommandPIC
                     End If
                     word = word >> 1
                 Next
-            Case 16, 32
+            Case LVP, HVP
                 ' --------------------------------------
                 ' FTDI Synchronous Bit-Bang 
                 ' --------------------------------------
@@ -857,7 +857,7 @@ Module CommandPIC
         '--------------------------------------------------
         '   仕様書 2.1.4.1 Serial Execution　読み込み
         '--------------------------------------------------
-        If Writer.ProgType = 4 Then  'TX/RX間接続(未使用)
+        If Writer.ProgType = JDM Then  'TX/RX間接続(未使用)
             ' The first clock is the start bit and is not sampled.
             Writer.Clock_High() : Writer.Clock_Low()
             For i = 0 To 13
@@ -879,7 +879,7 @@ Module CommandPIC
             Exit Sub
         End If
 
-        If Writer.ProgType = 8 Then
+        If Writer.ProgType = RCD Then
             Writer.Clock_High() : Writer.Clock_Low()
             For i = 0 To 13
                 Writer.Clock_High()
@@ -894,7 +894,7 @@ Module CommandPIC
             Writer.Clock_High() : Writer.Clock_Low()
         End If
 
-        If Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+        If Writer.ProgType = LVP Or Writer.ProgType = HVP Then
             Dim CMD_Buf As Byte
             Dim pin_temp As Byte
             Dim j As Integer
@@ -939,7 +939,7 @@ Module CommandPIC
         Dim j As Integer
         Dim k As Integer
 
-        If Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+        If Writer.ProgType = LVP Or Writer.ProgType = HVP Then
             ' Both USB buffers are purged first, so earlier bytes do not mix with the samples this
             ' write produces.
             SerialPort.Purge_USB_Device_In()
@@ -1174,7 +1174,7 @@ Module CommandPIC
     Public Sub Send_ICSP_Command_16(ByVal Command As Byte)                         'PIC18FTDI     
         Dim i As Integer
 
-        If Writer.ProgType = 4 Or Writer.ProgType = 8 Then    'P10F200/220, P12F510/519
+        If Writer.ProgType = JDM Or Writer.ProgType = RCD Then    'P10F200/220, P12F510/519
             For i = 0 To 3
                 If (Command And &H1) = &H1 Then
                     Writer.Clock_High() : Writer.Data_High() : Writer.Clock_Low()
@@ -1185,7 +1185,7 @@ Module CommandPIC
             Next
         End If
 
-        If Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+        If Writer.ProgType = LVP Or Writer.ProgType = HVP Then
             ' --------------------------------------
             ' FTDI Synchronous Bit Bang （32ch）
             ' --------------------------------------
@@ -1212,7 +1212,7 @@ Module CommandPIC
         Dim k As Integer
 
         ' On USB each instruction takes a 40-byte slot: command 0-7, Data 8-23, Instruction 24-39.
-        If Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+        If Writer.ProgType = LVP Or Writer.ProgType = HVP Then
             ' --------------------------------------
             ' FTDI Synchronous Bit Bang （32ch）
             ' --------------------------------------
@@ -1266,7 +1266,7 @@ Module CommandPIC
         ' --------------------------------------
         '       旧製品用
         ' --------------------------------------
-        If Writer.ProgType = 4 Or Writer.ProgType = 8 Then    'P10F200/220, P12F510/519
+        If Writer.ProgType = JDM Or Writer.ProgType = RCD Then    'P10F200/220, P12F510/519
             For i = 0 To 3
                 If (Command And &H1) = &H1 Then
                     Writer.Clock_High() : Writer.Data_High() : Writer.Clock_Low()
@@ -1326,7 +1326,7 @@ Module CommandPIC
 
         SUM = 0                             'SUM=0;
 
-        If Writer.ProgType = 1 Then
+        If Writer.ProgType = W509 Then
 
             ' The serial programmer answers the address with an 8-bit sum of the three bytes. For
             ' example, L=&HF0, H=&H20, U=&H01 gives &H110-256+&H01 = &H11.
@@ -1379,7 +1379,7 @@ Module CommandPIC
             Send_Instruction(&H0, &HE, Address_charLower, 0, 5)
             Send_Instruction(&H0, &H6E, &HF6, 0, 6)
 
-            If Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+            If Writer.ProgType = LVP Or Writer.ProgType = HVP Then
                 If NeedWrite = True Then
                     ' Six slots of 40 bytes give 240 bytes.
                     SerialPort.Write_Data_Bytes(240)
@@ -1425,7 +1425,7 @@ Module CommandPIC
         '--------------------------------------------------
         '   仕様書 2.1.7 Internally Timed Write Cycle (Low-Voltage ICSP)
         '--------------------------------------------------
-        If Writer.ProgType = 4 Or Writer.ProgType = 8 Then    'P10F200/220, P12F510/519
+        If Writer.ProgType = JDM Or Writer.ProgType = RCD Then    'P10F200/220, P12F510/519
             ' Data stays low, so all four command bits are 0.
             Writer.Data_Low()
             For i = 0 To 2
@@ -1446,7 +1446,7 @@ Module CommandPIC
         ' --------------------------------------
         ' FTDI Synchronous Bit Bang （32ch）
         ' --------------------------------------
-        If Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+        If Writer.ProgType = LVP Or Writer.ProgType = HVP Then
             ' Three full clocks fill bytes 0-5. Byte 6 raises the fourth clock, and only 7 bytes
             ' are sent, so the clock stays high during the wait.
             For i = 0 To 2

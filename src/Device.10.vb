@@ -21,13 +21,13 @@ Partial Module Device
         ' The flags are added, not Or'ed, so no two of them may share a bit. Their sum must also
         ' fit in a Byte.
         Dim ProgMode0 As Byte
-        ' If ProgType is neither 16 nor 32, ProgMode and All_Off are left unchanged.
+        ' If ProgType is neither LVP nor HVP, ProgMode and All_Off are left unchanged.
         Select Case Writer.ProgType
-            Case 16
+            Case LVP
                 ProgMode0 = Writer._MCLR_Hi + Writer._PGM_Lo
                 Writer.ProgMode = ProgMode0
                 Writer.All_Off = Writer._MCLR_Lo + Writer._PGM_Lo + Writer._Data_Lo + Writer._Clock_Lo
-            Case 32
+            Case HVP
                 ProgMode0 = Writer._HVP_En + Writer._Vpp_On + Writer._Vdd_On + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Data_Lo + Writer._Clock_Lo
                 Writer.ProgMode = ProgMode0
                 Writer.All_Off = Writer._HVP_Dis + Writer._Vpp_Off + Writer._Vdd_Off + Writer._MCLR_Lo + Writer._PGM_Lo + Writer._Data_Lo + Writer._Clock_Lo
@@ -309,11 +309,11 @@ Partial Module Device
         DevType = "PIC"
         Dim ProgMode0 As Byte
         Select Case Writer.ProgType
-            Case 16
+            Case LVP
                 ProgMode0 = Writer._MCLR_Hi + Writer._PGM_Lo
                 Writer.ProgMode = ProgMode0
                 Writer.All_Off = Writer._MCLR_Lo + Writer._PGM_Lo + Writer._Data_Lo + Writer._Clock_Lo
-            Case 32
+            Case HVP
                 ProgMode0 = Writer._HVP_En + Writer._Vpp_On + Writer._Vdd_On + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Data_Lo + Writer._Clock_Lo
                 Writer.ProgMode = ProgMode0
                 Writer.All_Off = Writer._HVP_Dis + Writer._Vpp_Off + Writer._Vdd_Off + Writer._MCLR_Lo + Writer._PGM_Lo + Writer._Data_Lo + Writer._Clock_Lo

@@ -9,17 +9,17 @@ Partial Module Device
 
         DevType = "PIC"
 
-        ' Only ProgType 16 and 32 are handled, and any other value leaves ProgMode and All_Off
+        ' Only ProgType LVP and HVP are handled, and any other value leaves ProgMode and All_Off
         ' unchanged. Type 32 also switches HVP, Vpp and Vdd, while type 16 drives only MCLR and
         ' PGM.
         Select Case ProgType
-            Case 16
+            Case LVP
                 ' The pin constants are added, and the sum equals a bitwise Or only while each
                 ' constant is a separate bit. Two constants sharing a bit would carry into the
                 ' next bit.
                 ProgMode = _MCLR_Hi + _PGM_Lo
                 All_Off = _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
-            Case 32
+            Case HVP
                 ProgMode = _HVP_En + _Vpp_On + _Vdd_On + _MCLR_Hi + _PGM_Lo + _Data_Lo + _Clock_Lo
                 All_Off = _HVP_Dis + _Vpp_Off + _Vdd_Off + _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
         End Select
@@ -91,10 +91,10 @@ Partial Module Device
         DevType = "PIC"
 
         Select Case ProgType
-            Case 16
+            Case LVP
                 ProgMode = _MCLR_Hi + _PGM_Lo
                 All_Off = _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
-            Case 32
+            Case HVP
                 ProgMode = _HVP_En + _Vpp_On + _Vdd_On + _MCLR_Hi + _PGM_Lo + _Data_Lo + _Clock_Lo
                 All_Off = _HVP_Dis + _Vpp_Off + _Vdd_Off + _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
         End Select
@@ -174,10 +174,10 @@ Partial Module Device
             DevType = "PIC"
 
             Select Case ProgType
-                Case 16
+                Case LVP
                     ProgMode = _MCLR_Hi + _PGM_Lo
                     All_Off = _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
-                Case 32
+                Case HVP
                     ProgMode = _HVP_En + _Vpp_On + _Vdd_On + _MCLR_Hi + _PGM_Lo + _Data_Lo + _Clock_Lo
                     All_Off = _HVP_Dis + _Vpp_Off + _Vdd_Off + _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
             End Select
@@ -267,10 +267,10 @@ Partial Module Device
             DevType = "PIC"
 
             Select Case ProgType
-                Case 16
+                Case LVP
                     ProgMode = _MCLR_Hi + _PGM_Lo
                     All_Off = _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
-                Case 32
+                Case HVP
                     ProgMode = _HVP_En + _Vpp_On + _Vdd_On + _MCLR_Hi + _PGM_Lo + _Data_Lo + _Clock_Lo
                     All_Off = _HVP_Dis + _Vpp_Off + _Vdd_Off + _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
             End Select
@@ -592,10 +592,10 @@ Partial Module Device
         DevType = "PIC"
 
         Select Case ProgType
-            Case 16
+            Case LVP
                 ProgMode = _MCLR_Hi + _PGM_Lo
                 All_Off = _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
-            Case 32
+            Case HVP
                 ProgMode = _HVP_En + _Vpp_On + _Vdd_On + _MCLR_Hi + _PGM_Lo + _Data_Lo + _Clock_Lo
                 All_Off = _HVP_Dis + _Vpp_Off + _Vdd_Off + _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
         End Select

@@ -26,19 +26,19 @@ Partial Module Device
             ' Get16F5XXInfo.
             DevType = "PIC"
 
-            ' Msg is built once. Only the cases that test Writer.ProgType = 8 show it.
+            ' Msg is built once. Only the cases that test Writer.ProgType = RCD show it.
             Dim Msg As String
 
-            ' Only ProgType values 16 and 32 assign the masks. Any other value leaves ProgMode and
+            ' Only ProgType values LVP and HVP assign the masks. Any other value leaves ProgMode and
             ' All_Off as the last call set them, so a new programmer type needs its own Case here.
             Select Case Writer.ProgType
-                Case 16 'シリアルライタ（ICSPなど）
+                Case LVP 'シリアルライタ（ICSPなど）
                     ' The bit constants are joined with +. This equals Or only while each constant
                     ' uses bits no other constant in the sum uses. A constant that shared a bit
                     ' would carry into the next bit up and set a line nobody asked for.
                     Writer.ProgMode = Writer._MCLR_Hi + Writer._PGM_Hi   'プログラミングモード設定ビット
                     Writer.All_Off = Writer._MCLR_Lo + Writer._PGM_Lo + Writer._Data_Lo + Writer._Clock_Lo    'ロー・アクティブを確実に出力するためのビットマスク
-                Case 32 'RCDライタ
+                Case HVP 'RCDライタ
                     ' For this programmer the mode word also drives the high-voltage enable, Vpp
                     ' and Vdd. Data and clock are held low on entry.
                     Writer.ProgMode = Writer._HVP_En + Writer._Vpp_On + Writer._Vdd_On + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Data_Lo + Writer._Clock_Lo 'プログラミングモード設定ビット
@@ -747,10 +747,10 @@ Partial Module Device
 
                     EraseAlgo = "16F716"
 
-                    ' The warning depends on ProgType 8 only, not on the 16 or 32 masks set above.
+                    ' The warning depends on ProgType RCD only, not on the LVP or HVP masks set above.
                     ' Execution goes on after the message, and the settings assigned in this case
                     ' stay in place.
-                    If Writer.ProgType = 8 Then
+                    If Writer.ProgType = RCD Then
 
                         Language.Info = Msg
                         Language.UpdateInfo()
@@ -1153,7 +1153,7 @@ Partial Module Device
 
                     EraseAlgo = "16F7X"
 
-                    If Writer.ProgType = 8 Then
+                    If Writer.ProgType = RCD Then
 
                         Language.Info = Msg
                         Language.UpdateInfo()
@@ -1216,7 +1216,7 @@ Partial Module Device
 
                     EraseAlgo = "16F7X"
 
-                    If Writer.ProgType = 8 Then
+                    If Writer.ProgType = RCD Then
 
                         Language.Info = Msg
                         Language.UpdateInfo()
@@ -1278,7 +1278,7 @@ Partial Module Device
 
                     EraseAlgo = "16F7X"
 
-                    If Writer.ProgType = 8 Then
+                    If Writer.ProgType = RCD Then
 
                         Language.Info = Msg
                         Language.UpdateInfo()
@@ -1341,7 +1341,7 @@ Partial Module Device
 
                     EraseAlgo = "16F7X"
 
-                    If Writer.ProgType = 8 Then
+                    If Writer.ProgType = RCD Then
 
                         Language.Info = Msg
                         Language.UpdateInfo()

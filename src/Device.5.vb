@@ -8,10 +8,10 @@ Partial Module Device
         ' models.
         DevType = "PIC"
         'PICPgm mode commands
-        If ProgType = 16 Then
+        If ProgType = LVP Then
             ProgMode = _MCLR_Hi + _PGM_Hi
             All_Off = _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
-        ElseIf ProgType = 32 Then
+        ElseIf ProgType = HVP Then
             ' Type 32 switches on the high-voltage path, Vpp and Vdd together with MCLR high. PGM,
             ' data and clock are held low. Type 16 raises only MCLR and PGM and switches no
             ' supply.

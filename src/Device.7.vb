@@ -14,14 +14,14 @@ Partial Module Device
 
         DevType = "PIC"
 
-        ' For any ProgType other than 16 or 32, ProgMode and All_Off keep their previous values.
+        ' For any ProgType other than LVP or HVP, ProgMode and All_Off keep their previous values.
         ' With 16, this family drives PGM high together with MCLR, while Get30FInfo drives PGM
         ' low.
         Select Case ProgType
-            Case 16
+            Case LVP
                 ProgMode = _MCLR_Hi + _PGM_Hi
                 All_Off = _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
-            Case 32
+            Case HVP
                 ProgMode = _HVP_En + _Vpp_On + _Vdd_On + _MCLR_Hi + _PGM_Lo + _Data_Lo + _Clock_Lo
                 All_Off = _HVP_Dis + _Vpp_Off + _Vdd_Off + _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
         End Select
@@ -166,10 +166,10 @@ Partial Module Device
         DevType = "PIC"
 
         Select Case ProgType
-            Case 16
+            Case LVP
                 ProgMode = _MCLR_Hi + _PGM_Lo
                 All_Off = _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
-            Case 32
+            Case HVP
                 ProgMode = _HVP_En + _Vpp_On + _Vdd_On + _MCLR_Hi + _PGM_Lo + _Data_Lo + _Clock_Lo
                 All_Off = _HVP_Dis + _Vpp_Off + _Vdd_Off + _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
         End Select

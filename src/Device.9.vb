@@ -15,10 +15,10 @@ Partial Module Device
         '信号線のビットをセット
         '------------------------------------------------
         Select Case ProgType
-            Case 16
+            Case LVP
                 ProgMode = _MCLR_Hi + _PGM_Lo
                 All_Off = _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
-            Case 32
+            Case HVP
                 ProgMode = _HVP_En + _Vpp_On + _Vdd_On + _MCLR_Hi + _PGM_Lo + _Data_Lo + _Clock_Lo
                 All_Off = _HVP_Dis + _Vpp_Off + _Vdd_Off + _MCLR_Lo + _PGM_Lo + _Data_Lo + _Clock_Lo
         End Select

@@ -19,9 +19,9 @@ Partial Public Class Main
         ProgType = CByte({1, 2, 4, 8, 32, 32, 32, 16, 16, 16}(Array.IndexOf(プログラマメニュー(), Chosen)))
         HW_Name = System.Text.RegularExpressions.Regex.Replace(Chosen.Text, " ?\(&.\)", "")
         ComboBoxBitBangWriter.SelectedItem = Chosen.Text
-        If ProgType = 32 Then FT_HVP_SignalDef()
+        If ProgType = HVP Then FT_HVP_SignalDef()
         If Chosen Is menuSettingspicburn Then プリセットピン定義("picburn")
-        If ProgType = 16 Then プリセットピン定義("LVP-245")
+        If ProgType = LVP Then プリセットピン定義("LVP-245")
         デバイス情報再取得()
         プログラマを検索()
     End Sub

@@ -25,7 +25,7 @@ Module Prog12
             PrgTiming = TprogC
         End If
 
-        If ProgType = 16 Or ProgType = 32 Then
+        If ProgType = LVP Or ProgType = HVP Then
             CommandLoadProgFT245(ワード, False)       'ワードをロード（注）FT245Rでは制御信号(False)と送信データ(ワード)をMSB(False)先出しで送信している。（正確にはバイト反転したデータをLSB(True)先出しで送信している。）
             CommandBeginProgFT245(PrgTiming)                    'プログラム開始（PrgTimingマイクロ秒待機）
         Else
@@ -312,7 +312,7 @@ Module Prog12
     ''' Programs the word at the current address with retries. It gives up to 8 pulses of 1000 each
     ''' and reads back after every one. On the first 12-bit match it repeats load and pulse 11 more
     ''' times and returns True; after 8 mismatches it returns False. It always uses CommandLoadProg
-    ''' and CommandExternalTiming, even for ProgType 16 or 32, and it verifies whatever
+    ''' and CommandExternalTiming, even for ProgType LVP or HVP, and it verifies whatever
     ''' VerifyDuringW is.
     ''' </summary>
     Public Function プログラムサイクル１２Ｃ(ByVal データ As Short) As Boolean
@@ -443,7 +443,7 @@ Module Prog12
         End If
 
         'Readig the Osccal value of PIC12C508 which is stored in the 511th word.
-        If ProgType = 1 Then
+        If ProgType = W509 Then
             If Not CommandIncrementN(CodeMem + 1) Then  'Incrementing and reading the 511th word.
                 Info = "Reading OSCCAL error! (CommandIncrementN)"
                 UpdateInfo()
@@ -452,7 +452,7 @@ Module Prog12
         End If
 
         'Readig the Osccal value of PIC16C5x,54,70 which is stored in the last word of code memory.
-        If ProgType = 4 Or ProgType = 8 Then
+        If ProgType = JDM Or ProgType = RCD Then
             If Not CommandIncrementN(CodeMem + 1) Then  'Incrementing and reading the last word.
                 Info = "Reading OSCCAL error! (CommandIncrementN)"
                 UpdateInfo()
@@ -460,7 +460,7 @@ Module Prog12
             End If
         End If
 
-        If ProgType = 16 Or ProgType = 32 Then
+        If ProgType = LVP Or ProgType = HVP Then
             'アドレスを進めると回路の周波数校正値が読み出せる。
             If Not CommandIncrementN(CodeMem + 1) Then  'Incrementing and reading the last word.
                 Info = "Reading OSCCAL error! (CommandIncrementN)"
@@ -910,7 +910,7 @@ Module Prog12
         End If
 
         '-------↓program auto-increment is used
-        If ProgType = 16 Or ProgType = 32 Then
+        If ProgType = LVP Or ProgType = HVP Then
             Dim address As Integer
             If EndAddr = DataMem Then
                 ' Code holds two bytes per word, so data memory starts at byte DataMemAdr * 2.
@@ -966,7 +966,7 @@ Module Prog12
             Main.ProgBarStop()
         End If
 
-        If ProgType = 1 Or ProgType = 4 Or ProgType = 8 Then  'PIC12C5xx,16C5x,16C5xx
+        If ProgType = W509 Or ProgType = JDM Or ProgType = RCD Then  'PIC12C5xx,16C5x,16C5xx
             Dim address As Integer
             address = 0
 
@@ -1250,7 +1250,7 @@ Module Prog12
                 Return False
             End If
 
-            If ProgType = 1 Then
+            If ProgType = W509 Then
                 If Not Writer.ReceiveDataPN(endaddress + 1) Then Return False
                 Main.ProgBarSet(0, endaddress, 0, 1)
                 For i = 0 To endaddress
@@ -1271,7 +1271,7 @@ Module Prog12
                 Main.ProgBarStop()
             End If
 
-            If ProgType = 4 Or ProgType = 8 Then
+            If ProgType = JDM Or ProgType = RCD Then
                 Main.ProgBarSet(0, endaddress, 0, 1)
                 For i = 0 To endaddress
                     CommandReadProg()
@@ -1290,7 +1290,7 @@ Module Prog12
                 Main.ProgBarStop()
             End If
 
-            If ProgType = 16 Or ProgType = 32 Then
+            If ProgType = LVP Or ProgType = HVP Then
                 ' CInt rounds, and each batch returns 64 words, so batches times 64 must cover
                 ' endaddress + 1. Example: endaddress 511 gives 511 / 63 = 8.1, so 8 batches and
                 ' 512 words. Endaddress 1023 gives 16.2, so 16 batches and 1024 words.
@@ -1345,7 +1345,7 @@ Module Prog12
                 add = 31
             End If
 
-            If ProgType = 16 Or ProgType = 32 Then
+            If ProgType = LVP Or ProgType = HVP Then
                 ' With add = 31 this is one batch of 32 words; 1792 = 32 times 56 bytes.
                 Dim 読出回数 As Integer = CInt(add / 31)
                 Dim HiDtyCare As Byte
@@ -1487,7 +1487,7 @@ Module Prog12
                 add = 31
             End If
 
-            If ProgType = 16 Or ProgType = 32 Then
+            If ProgType = LVP Or ProgType = HVP Then
                 Dim 読出回数 As Integer = CInt(add / 31)
                 Dim HiDtyCare As Byte
                 If _Data_Out_Hi > 0 Then HiDtyCare = _Data_Out_Hi Else HiDtyCare = _Data_Out_Lo

@@ -179,8 +179,8 @@ Module Prog14
                 UpdateMsg("OK")
             End If
             If CommandPIC.ED Then
-                ' ProgType 8 waits ms(1000) before starting the data EEPROM session.
-                If Writer.ProgType = 8 Then ms(1000)
+                ' RCD waits ms(1000) before starting the data EEPROM session.
+                If Writer.ProgType = RCD Then ms(1000)
                 If Not スタート() Then Return False
                 SendCommand(11)
                 us(Tera)
@@ -757,7 +757,7 @@ Module Prog14
 
             End If
             If CommandPIC.ED Then
-                If Writer.ProgType = 8 Then ms(1000)
+                If Writer.ProgType = RCD Then ms(1000)
                 If Not スタート() Then Return False
                 SendCommand(11)
                 us(Tera)
@@ -809,7 +809,7 @@ Module Prog14
     Public Function 読み取る１４() As Boolean
         If Not スタート() Then Return False
         'Read Program Memory
-        If Writer.ProgType = 1 Then
+        If Writer.ProgType = W509 Then
             ' CodeMem is the last word address, so CodeMem + 1 words are requested, two bytes
             ' each, low byte first.
             If Not Writer.ReceiveDataPN(Device.CodeMem + 1) Then
@@ -831,7 +831,7 @@ Module Prog14
                 Main.ProgBarStart(i)
             Next
             Main.ProgBarStop()
-        ElseIf Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+        ElseIf Writer.ProgType = LVP Or Writer.ProgType = HVP Then
             Dim j, Addr As Integer
             Dim Buf1 As Byte
             Dim k1, k2 As Integer
@@ -1817,10 +1817,10 @@ Module Prog14
     Public Sub データメモリ読み取り()
         Dim j, ck, Addr As Integer
         Dim B, C As Byte
-        ' ProgType 8 waits ms(500) before opening the session.
-        If Writer.ProgType = 8 Then ms(500)
+        ' RCD waits ms(500) before opening the session.
+        If Writer.ProgType = RCD Then ms(500)
         If Not スタート() Then Exit Sub
-        If Writer.ProgType = 1 Then
+        If Writer.ProgType = W509 Then
             ' Each data location arrives as two bytes, and the low byte is the stored value.
             Writer.ReceiveDataDN(Device.DataMem + 1)
             Main.ProgBarSet(0, Device.DataMem, 0, 2)
@@ -1834,7 +1834,7 @@ Module Prog14
                 Main.ProgBarStart(Addr)
             Next
             Main.ProgBarStop()
-        ElseIf Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+        ElseIf Writer.ProgType = LVP Or Writer.ProgType = HVP Then
             If Writer._Data_Out_Hi > 0 Then
                 B = Writer._Data_Out_Hi
             Else
@@ -1944,11 +1944,11 @@ Module Prog14
     End Function
 
     Public Function プログラムメモリ書き込み方法選択１４() As Boolean
-        ' Latch 8, 4, 2 or 1 picks the matching routine. ProgType 1 uses the packet-based 高速
+        ' Latch 8, 4, 2 or 1 picks the matching routine. W509 uses the packet-based 高速
         ' routines and other types the command-level ones; any other Latch aborts with False. The
         ' write routines report their own failures in Info, and this function returns True once
         ' one has run.
-        If Writer.ProgType = 1 Then
+        If Writer.ProgType = W509 Then
             Select Case Device.Latch
                 Case 8
                     プログラムメモリ高速書き込み８ワード()
@@ -2146,7 +2146,7 @@ Module Prog14
             Return False
         End If
         '並列書き込みする場合（F508,509以外）
-        If Writer.ProgType = 4 Or Writer.ProgType = 8 Then 'PIC12F629,675,16F630,676:ProgTypeは４
+        If Writer.ProgType = JDM Or Writer.ProgType = RCD Then 'PIC12F629,675,16F630,676:ProgTypeは４
             If Not スタート() Then Return False
             Dim AddrLow As Integer = 0
             Main.ProgBarSet(0, j, 0, 3)
@@ -2226,7 +2226,7 @@ Module Prog14
             End If
             エンド()
         End If
-        If Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+        If Writer.ProgType = LVP Or Writer.ProgType = HVP Then
             If Not スタート() Then Return False
             Dim AddrLow As Integer = 0
             Main.ProgBarSet(0, j, 0, 3)
@@ -2425,7 +2425,7 @@ Module Prog14
         UpdateInfo()
         UpdateMsg("I")
 
-        If Writer.ProgType = 4 Or Writer.ProgType = 8 Then
+        If Writer.ProgType = JDM Or Writer.ProgType = RCD Then
             Dim p As Integer = 0
             If Not スタート() Then Return
             Try
@@ -2487,7 +2487,7 @@ Module Prog14
                 Exit Sub
             End Try
         End If
-        If Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+        If Writer.ProgType = LVP Or Writer.ProgType = HVP Then
             Dim p As Integer = 0
             If Not スタート() Then Return
             Try
@@ -2662,7 +2662,7 @@ Module Prog14
             Code(2 * FillStop - 1) = &H3F
             Code(2 * FillStop - 2) = &HFF
         End If
-        If Writer.ProgType = 4 Or Writer.ProgType = 8 Then
+        If Writer.ProgType = JDM Or Writer.ProgType = RCD Then
             If Not スタート() Then Return
             ms(20)
             Try
@@ -2723,7 +2723,7 @@ Module Prog14
                 Exit Sub
             End Try
         End If
-        If Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+        If Writer.ProgType = LVP Or Writer.ProgType = HVP Then
             If Not スタート() Then Return
             Try
                 Dim DataDoubleWord As Short
@@ -2861,7 +2861,7 @@ Module Prog14
             Code(2 * k - 1) = &H3F
             Code(2 * k - 2) = &HFF
         End If
-        If Writer.ProgType = 4 Or Writer.ProgType = 8 Then
+        If Writer.ProgType = JDM Or Writer.ProgType = RCD Then
 
             '４命令をひとまとめにカウント。途中がブランクならそこをかぶせるだけ。
             Try
@@ -2918,7 +2918,7 @@ Module Prog14
                 Exit Sub
             End Try
         End If
-        If Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+        If Writer.ProgType = LVP Or Writer.ProgType = HVP Then
             If Not スタート() Then Return
             Try
                 j = 0
@@ -2975,7 +2975,7 @@ Module Prog14
         UpdateInfo()
         UpdateMsg("I")
         If Not スタート() Then Exit Sub
-        If Writer.ProgType = 1 Then
+        If Writer.ProgType = W509 Then
             Main.ProgBarSet(0, Device.DataMem, 0, 4)
             For i = 0 To Device.DataMem
                 Info = "データEEPROMに書き込み中…… " & (i + 1).ToString & " / " & Device.DataMem + 1 & " Bytes"
@@ -3002,7 +3002,7 @@ Module Prog14
                 End If
             Next i
             Main.ProgBarStop()
-        ElseIf Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+        ElseIf Writer.ProgType = LVP Or Writer.ProgType = HVP Then
             Main.ProgBarSet(0, Device.DataMem, 0, 4)
             For i = 0 To Device.DataMem
                 Info = "データEEPROMに書き込み中…… " & (i + 1).ToString & " / " & Device.DataMem + 1 & " Bytes"

@@ -692,26 +692,26 @@ Import_Program_Success:
 
                 Select Case Device.Family
                     Case &H30F
-                        If (Writer.ProgType = 16) Or (Writer.ProgType = 32) Then
+                        If (Writer.ProgType = LVP) Or (Writer.ProgType = HVP) Then
                             SIX_Read_Code_Memory_BB()
                         Else
                             SIX_Read_Code_Memory()
                         End If
                     Case &H33F, &H241
-                        If (Writer.ProgType = 16) Or (Writer.ProgType = 32) Then
+                        If (Writer.ProgType = LVP) Or (Writer.ProgType = HVP) Then
                             SIX_Read_Code_Memory_BB()
                         Else
                             SIX_Read_Code_Memory()
                         End If
                         Exit_ICSP_Mode_24H()
                     Case &H24F
-                        If (Writer.ProgType = 16) Or (Writer.ProgType = 32) Then
+                        If (Writer.ProgType = LVP) Or (Writer.ProgType = HVP) Then
                             SIX_Read_Code_Memory_24FBB()
                         Else
                             SIX_Read_Code_Memory()
                         End If
                     Case &H24D
-                        If (Writer.ProgType = 16) Or (Writer.ProgType = 32) Then
+                        If (Writer.ProgType = LVP) Or (Writer.ProgType = HVP) Then
                             SIX_Read_Code_Memory_24FBB()
                         Else
                             SIX_Read_Code_Memory_24FK()
@@ -801,12 +801,12 @@ Import_Program_Success:
 
             If Enter_ICSP_Mode() = False Then Return False
 
-            ' ProgType 4 uses the generic reader. Types 16 and 32 only have readers for &H30F and
+            ' JDM uses the generic reader. LVP and HVP only have readers for &H30F and
             ' &H24D, so other families read nothing here.
             Select Case Writer.ProgType
-                Case 4
+                Case JDM
                     SIX_Read_Data_EEPROM()
-                Case 16, 32
+                Case LVP, HVP
                     If Device.Family = &H30F Then
                         SIX_Read_Data_EEPROM_BB()
                     ElseIf Device.Family = &H24D Then
@@ -851,18 +851,18 @@ Import_Program_Success:
                 Select Case Device.Family
                     Case &H30F
                         Select Case Writer.ProgType
-                            Case 4
+                            Case JDM
                                 SIX_Read_UnitID()
-                            Case 16, 32
+                            Case LVP, HVP
                                 SIX_Read_UnitID_BB()
                         End Select
                     ' For &H33F and &H241 the unit ID comes in with the configuration read,
                     ' whatever the ProgType.
                     Case &H33F, &H241
                         Select Case Writer.ProgType
-                            Case 4
+                            Case JDM
                                 SIX_Read_Configuration_Memory_24H()
-                            Case 16, 32
+                            Case LVP, HVP
                                 SIX_Read_Configuration_Memory_24H()
                         End Select
                 End Select
@@ -891,21 +891,21 @@ Import_Program_Success:
 
             Select Case Device.Family
                 Case &H30F
-                    ' On &H30F only ProgType 32 uses the _BB reader. Other families use it for
+                    ' On &H30F only HVP uses the _BB reader. Other families use it for
                     ' both 16 and 32.
-                    If Writer.ProgType = 32 Then
+                    If Writer.ProgType = HVP Then
                         SIX_Read_Exec_BB()
                     Else
                         SIX_Read_Exec()
                     End If
                 Case &H33F, &H241
-                    If (Writer.ProgType = 16) Or (Writer.ProgType = 32) Then
+                    If (Writer.ProgType = LVP) Or (Writer.ProgType = HVP) Then
                         SIX_Read_Exec_BB()
                     Else
                         SIX_Read_Exec()
                     End If
                 Case &H24F, &H24D
-                    If (Writer.ProgType = 16) Or (Writer.ProgType = 32) Then
+                    If (Writer.ProgType = LVP) Or (Writer.ProgType = HVP) Then
                         SIX_Read_Exec_24F_BB()
                     Else
                         SIX_Read_Exec()
@@ -1565,9 +1565,9 @@ Import_Program_Success:
         ' Four reads of two bytes each fill UserID(0) to UserID(7), which are compared with
         ' UserID1 to UserID8.
         For i = 0 To 3
-            ' ProgType 1 receives the two bytes separately. Other types read one 16-bit word,
+            ' W509 receives the two bytes separately. Other types read one 16-bit word,
             ' which is split into Lsb then Msb.
-            If ProgType = 1 Then
+            If ProgType = W509 Then
                 If Receive8(9) = False Then Return False
                 UserID(i * 2) = 受信データ
                 If Receive8(9) = False Then Return False

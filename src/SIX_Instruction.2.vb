@@ -15,7 +15,7 @@ Partial Module SIX_Instruction
         ' Each branch drives the same key in its own way. Type 4 toggles single lines, while types
         ' 16 and 32 build a byte image of all lines in FT_Out_Buffer and send it in one write.
         Select Case Writer.ProgType
-            Case 4
+            Case JDM
                 ' An already open port is reused as is. The bit rate below only matters when this
                 ' call opens the port itself.
                 If Not Writer.ポートオープン Then
@@ -63,7 +63,7 @@ Partial Module SIX_Instruction
 
                 Writer.Vpp_High()
 
-            Case 16
+            Case LVP
 
                 If Not Writer.ポートオープン Then
                     If Not Writer.接続(921600) Then Return False
@@ -118,7 +118,7 @@ Partial Module SIX_Instruction
 
                 Write_Data_Bytes(20)
 
-            Case 32
+            Case HVP
                 If Not Writer.ポートオープン Then
                     If Not Writer.接続(1843200) Then Return False
                 End If
@@ -190,7 +190,7 @@ Partial Module SIX_Instruction
 
 
         Select Case Writer.ProgType
-            Case 4
+            Case JDM
                 If Not Writer.ポートオープン Then
                     If Not Writer.接続(115200) Then Return False
                 End If
@@ -226,7 +226,7 @@ Partial Module SIX_Instruction
 
                 Writer.Vpp_High()
 
-            Case 16
+            Case LVP
 
                 If Not Writer.ポートオープン Then
                     ' 57600 here, where the 24F routine uses 921600 for the same programmer type.
@@ -272,7 +272,7 @@ Partial Module SIX_Instruction
 
                 Write_Data_Bytes(20)
 
-            Case 32
+            Case HVP
                 If Not Writer.ポートオープン Then
                     If Not Writer.接続(1843200) Then Return False
                 End If

@@ -73,8 +73,8 @@ Partial Module SIX_Instruction
     ''' <remarks>1つのコマンドを送る度に「ByVal WriteCount」は「0」</remarks>
     Public Function REGOUT(ByVal WriteCount As Integer) As Integer
 
-        ' Families other than 783, 831, 577, 591 and 589, and ProgType values other than 4, 8, 16
-        ' and 32, fall through and return 0.
+        ' Families other than 783, 831, 577, 591 and 589, and ProgType values other than JDM, RCD, LVP
+        ' and HVP, fall through and return 0.
         Dim Reg As String
         Dim myCount As Integer
         Dim mt As Byte = &H1
@@ -104,7 +104,7 @@ Partial Module SIX_Instruction
 
             Case 783
 
-                If Writer.ProgType = 4 Or Writer.ProgType = 8 Then
+                If Writer.ProgType = JDM Or Writer.ProgType = RCD Then
                     Writer.Clock_High()
                     Writer.Data_High()
 
@@ -147,7 +147,7 @@ Partial Module SIX_Instruction
                     Next b1
                     D = Convert.ToInt32(BitDataPin, 2)
                     Return D
-                ElseIf Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+                ElseIf Writer.ProgType = LVP Or Writer.ProgType = HVP Then
                     If WriteCount = 0 Then Writer.FT_Reset() ' Clear Buffer
 
                     For b1 = 0 To 3
@@ -202,7 +202,7 @@ Partial Module SIX_Instruction
                 'ProgType End
 
             Case 831, 577
-                If Writer.ProgType = 4 Or Writer.ProgType = 8 Then
+                If Writer.ProgType = JDM Or Writer.ProgType = RCD Then
                     Writer.Clock_High()
                     Writer.Data_High()
 
@@ -242,7 +242,7 @@ Partial Module SIX_Instruction
                     Next b1
                     D = Convert.ToInt32(BitDataPin, 2)
                     Return D
-                ElseIf Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+                ElseIf Writer.ProgType = LVP Or Writer.ProgType = HVP Then
                     If WriteCount = 0 Then Writer.FT_Reset() ' Clear Buffer
 
                     For b1 = 0 To 3
@@ -300,7 +300,7 @@ Partial Module SIX_Instruction
                 End If
 
             Case 591, 589
-                If Writer.ProgType = 4 Or Writer.ProgType = 8 Then
+                If Writer.ProgType = JDM Or Writer.ProgType = RCD Then
                     Writer.Clock_High()
                     Writer.Data_High()
 
@@ -340,7 +340,7 @@ Partial Module SIX_Instruction
                     Next b1
                     D = Convert.ToInt32(BitDataPin, 2)
                     Return D
-                ElseIf Writer.ProgType = 16 Or Writer.ProgType = 32 Then
+                ElseIf Writer.ProgType = LVP Or Writer.ProgType = HVP Then
                     If WriteCount = 0 Then Writer.FT_Reset() ' Clear Buffer
 
                     For b1 = 0 To 3

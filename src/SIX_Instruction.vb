@@ -53,12 +53,12 @@ Partial Module SIX_Instruction
     End Function
 
     ''' <summary>
-    ''' ProgType selects how pins are driven. Type 4 toggles single pins through Writer calls. Type
-    ''' 32 streams prebuilt state bytes through SerialPort. Type 16 is rejected for this family.
+    ''' ProgType selects how pins are driven. JDM toggles single pins through Writer calls. HVP
+    ''' streams prebuilt state bytes through SerialPort. LVP is rejected for this family.
     ''' </summary>
     Public Function Enter_ICSP_Mode_dsPIC30F() As Boolean
         Select Case Writer.ProgType
-            Case 4
+            Case JDM
                 ' The port is opened only if it is not already open, so a port opened earlier
                 ' keeps its current speed.
                 If Writer.ポートオープン = False Then
@@ -85,11 +85,11 @@ Partial Module SIX_Instruction
                 ' Vpp_Low, Vpp_High and SIX must stay as it is.
                 Writer.Vpp_Low()
                 Writer.Vpp_High()
-            Case 16
+            Case LVP
                 Language.Info = "Entering ICSP Mode error; undefined programmer."
                 Language.UpdateInfo()
                 Return False
-            Case 32
+            Case HVP
                 If Writer.ポートオープン = False Then
                     If 接続(1843200) = False Then
                         Return False
@@ -135,7 +135,7 @@ Partial Module SIX_Instruction
     Public Function Enter_ICSP_Mode_24H() As Boolean
         Dim i As Integer
         Select Case Writer.ProgType
-            Case 4
+            Case JDM
                 If Writer.ポートオープン = False Then
                     If 接続(115200) = False Then
                         Return False
@@ -165,7 +165,7 @@ Partial Module SIX_Instruction
                 Next
                 Writer.Vpp_High()
 
-            Case 16
+            Case LVP
                 If Writer.ポートオープン = False Then
                     If 接続(1843200) = False Then
                         Return False
@@ -214,7 +214,7 @@ Partial Module SIX_Instruction
                 Next
                 SerialPort.Write_Data_Bytes(20)
 
-            Case 32
+            Case HVP
                 If Writer.ポートオープン = False Then
                     If 接続(1843200) = False Then
                         Return False

@@ -108,15 +108,15 @@ Public Class Toolbar
     End Sub
 
     Private Sub btnOpen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOpen.Click
-        ' Commands run only when ProgType is 1, 4, 8, 16 or 32. Any other value makes the click do
+        ' Commands run only when ProgType is W509, JDM, RCD, LVP or HVP. Any other value makes the click do
         ' nothing, with no message.
-        If ProgType = 1 Or ProgType = 4 Or ProgType = 8 Or ProgType = 16 Or ProgType = 32 Then
+        If ProgType = W509 Or ProgType = JDM Or ProgType = RCD Or ProgType = LVP Or ProgType = HVP Then
             Main.ファイルを読み込む()
         End If
     End Sub
 
     Private Sub btnRead_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRead.Click
-        If ProgType = 1 Or ProgType = 4 Or ProgType = 8 Or ProgType = 16 Or ProgType = 32 Then
+        If ProgType = W509 Or ProgType = JDM Or ProgType = RCD Or ProgType = LVP Or ProgType = HVP Then
             ' The Information window is shown before the device call and hidden only after
             ' ms(5000) returns.
             Information.Show()
@@ -127,7 +127,7 @@ Public Class Toolbar
     End Sub
 
     Private Sub btnVerify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVerify.Click
-        If ProgType = 1 Or ProgType = 4 Or ProgType = 8 Or ProgType = 16 Or ProgType = 32 Then
+        If ProgType = W509 Or ProgType = JDM Or ProgType = RCD Or ProgType = LVP Or ProgType = HVP Then
             Information.Show()
             Main.デバイスを照合する()
             ms(5000)
@@ -136,7 +136,7 @@ Public Class Toolbar
     End Sub
 
     Private Sub btnErase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnErase.Click
-        If ProgType = 1 Or ProgType = 4 Or ProgType = 8 Or ProgType = 16 Or ProgType = 32 Then
+        If ProgType = W509 Or ProgType = JDM Or ProgType = RCD Or ProgType = LVP Or ProgType = HVP Then
             Information.Show()
             Main.デバイスを消去する()
             ms(5000)
@@ -145,7 +145,7 @@ Public Class Toolbar
     End Sub
 
     Private Sub btnBlank_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBlank.Click
-        If ProgType = 1 Or ProgType = 4 Or ProgType = 8 Or ProgType = 16 Or ProgType = 32 Then
+        If ProgType = W509 Or ProgType = JDM Or ProgType = RCD Or ProgType = LVP Or ProgType = HVP Then
             Information.Show()
             Main.ブランクチェック()
             ms(5000)
@@ -154,7 +154,7 @@ Public Class Toolbar
     End Sub
 
     Private Sub ToolStripMenuWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuWrite.Click
-        If ProgType = 1 Or ProgType = 4 Or ProgType = 8 Or ProgType = 16 Or ProgType = 32 Then
+        If ProgType = W509 Or ProgType = JDM Or ProgType = RCD Or ProgType = LVP Or ProgType = HVP Then
             Information.Show()
             Main.デバイスに書き込む()
             ms(5000)
@@ -163,7 +163,7 @@ Public Class Toolbar
     End Sub
 
     Private Sub ToolStripMenuReload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuReload.Click
-        If ProgType = 1 Or ProgType = 4 Or ProgType = 8 Or ProgType = 16 Or ProgType = 32 Then
+        If ProgType = W509 Or ProgType = JDM Or ProgType = RCD Or ProgType = LVP Or ProgType = HVP Then
             Information.Show()
             Main.再度読み込んで書き込む()
             ms(5000)
@@ -172,7 +172,7 @@ Public Class Toolbar
     End Sub
 
     Private Sub ToolStripMenuNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuNew.Click
-        If ProgType = 1 Or ProgType = 4 Or ProgType = 8 Or ProgType = 16 Or ProgType = 32 Then
+        If ProgType = W509 Or ProgType = JDM Or ProgType = RCD Or ProgType = LVP Or ProgType = HVP Then
             Information.Show()
             ' Writing happens only after a file loads successfully. On failure the status window
             ' is still hidden the same way before leaving.

@@ -444,7 +444,7 @@ Module Writer
     Public Function 接続(ByVal BaudRate As Integer) As Boolean
         ' The MCLR checkbox is cleared on every connect attempt, including attempts that fail.
         Main.CheckBoxMCLR.Checked = False                           'MCLR Chekbox Uncheck
-        ' Only ProgType 1, 4, 8, 16 and 32 are handled. Any other nonzero value falls through and
+        ' Only ProgType W509, JDM, RCD, LVP and HVP are handled. Any other nonzero value falls through and
         ' returns False.
         If ProgType = 0 Then
             Info = "プログラマが指定されていません。"
@@ -453,7 +453,7 @@ Module Writer
             接続 = False
             Exit Function
 
-        ElseIf ProgType = 1 Then
+        ElseIf ProgType = W509 Then
             ポート番号 = Val(Mid$(接続ポート名, 4, Len(接続ポート名) - 3))
             ' ポート番号 is the text after the first three characters. For example, "COM12" gives Mid
             ' from position 4 with length 2, which is "12", so 12. 接続ポート名 must have at least three
@@ -488,7 +488,7 @@ Module Writer
                 接続 = False
             End Try
 
-        ElseIf ProgType = 4 Or ProgType = 8 Then
+        ElseIf ProgType = JDM Or ProgType = RCD Then
             ポート番号 = Val(Mid$(接続ポート名, 4, Len(接続ポート名) - 3))
             Try                                                            'ポートオープン
                 With Rs232
@@ -518,7 +518,7 @@ Module Writer
                 接続 = False
             End Try
 
-        ElseIf ProgType = 16 Then                                       'LVP
+        ElseIf ProgType = LVP Then                                       'LVP
 
             ' PinMode is the pin direction mask for bit-bang mode, so the pin map (for HVP,
             ' FT_HVP_SignalDef) must be set before connecting. The status bar shows only HW_Name
@@ -536,7 +536,7 @@ Module Writer
                 Return True
             End If
 
-        ElseIf ProgType = 32 Then                                       'HVP
+        ElseIf ProgType = HVP Then                                       'HVP
             If (FT_Open_HVP(PinMode, BaudRate) = False) Then
                 ポートオープン = False
                 Return False
@@ -1317,7 +1317,7 @@ Module Writer
             UpdateInfo()
             UpdateMsg("N")
             Exit Sub
-        ElseIf ProgType = 1 Then
+        ElseIf ProgType = W509 Then
             Try
                 Rs232.Close()
                 Main.btnConnect.Visible = True
@@ -1333,8 +1333,8 @@ Module Writer
             End Try
         End If
 
-        ' ProgType 16 and 32 are not closed here; エンド closes them with FT_Device_Close.
-        If ProgType = 4 Or ProgType = 8 Then '  JDM or RCD
+        ' LVP and HVP are not closed here; エンド closes them with FT_Device_Close.
+        If ProgType = JDM Or ProgType = RCD Then '  JDM or RCD
             Try
                 Rs232.Close()
                 Main.btnConnect.Visible = True
@@ -1359,7 +1359,7 @@ Module Writer
     ''' left untouched.
     ''' </summary>
     Public Sub FT_Reset()
-        If ProgType = 16 Or ProgType = 32 Then                          'LVP/HVP
+        If ProgType = LVP Or ProgType = HVP Then                          'LVP/HVP
             FT_Status = FT_ResetDevice(FT_Handle)                       'FTDIデバイスをリセットする
             Purge_USB_Device_In()
             Purge_USB_Device_Out()
@@ -1762,7 +1762,7 @@ Module Writer
             UpdateMsg("N")
             Exit Sub
 
-        ElseIf ProgType = 1 Then        'W509 commands
+        ElseIf ProgType = W509 Then        'W509 commands
             Send_W509(1)                'ExecCmd
             受信()
             If 受信データ <> 1 Then
@@ -2427,15 +2427,15 @@ Module Writer
         ' ProgType picks the entry routine, whose result is returned. A ProgType of 0 or an unknown
         ' value runs none of them.
         Select Case ProgType
-            Case 1
+            Case W509
                 Return W509Start()         'W509 Entering ICSP Mode
-            Case 4
+            Case JDM
                 Return JDMStart()          'JDM Entering ICSP Mode
-            Case 8
+            Case RCD
                 Return RCDStart()          'RCD Entering ICSP Mode
-            Case 16
+            Case LVP
                 Return LVPStart()          'LVP Entering ICSP Mode
-            Case 32
+            Case HVP
                 Return HVPStart()          'HVP Entering ICSP Mode
         End Select
         Info = "プログラマが指定されていません。"
@@ -3030,7 +3030,7 @@ Module Writer
         ' True.
         Select Case ProgType
 
-            Case &H4    'JDM
+            Case JDM
 
                 If Not ポートオープン Then
                     If (接続(115200) = False) Then
@@ -3064,7 +3064,7 @@ Module Writer
 
                 Vpp_High()
 
-            Case &H10
+            Case LVP
                 If Not ポートオープン Then
                     If (接続(57600) = False) Then
                         Return False
@@ -3118,7 +3118,7 @@ Module Writer
 
                 Write_Data_Bytes(20)
 
-            Case &H20
+            Case HVP
                 If Not ポートオープン Then
                     If (接続(1843200) = False) Then
                         Return False
@@ -3177,7 +3177,7 @@ Module Writer
     Private Function Exit_ICSP_Mode_18FJ() As Boolean
 
         Select Case ProgType
-            Case 4
+            Case JDM
                 If Not ポートオープン Then
                     If (接続(115200) = False) Then
                         Return False
@@ -3189,7 +3189,7 @@ Module Writer
                 Data_Low()
                 Vpp_Low()
 
-            Case 16
+            Case LVP
 
                 If Not ポートオープン Then
                     If (接続(921600) = False) Then
@@ -3207,7 +3207,7 @@ Module Writer
                 FT_Device_Close()
                 ms(100)
 
-            Case 32
+            Case HVP
                 If Not ポートオープン Then
                     If (接続(1843200) = False) Then
                         Return False
@@ -3241,7 +3241,7 @@ Module Writer
         ErrInfo = "an error occurred while exiting ICSP mode ("
 
         Select Case ProgType
-            Case 1
+            Case W509
 
                 If Not ポートオープン Then
                     If (接続(38400) = False) Then                                           '  ポートが開かれなかった
@@ -3273,7 +3273,7 @@ Module Writer
                 End If
                 ms(100)
 
-            Case 4
+            Case JDM
                 If Not ポートオープン Then
                     If (接続(115200) = False) Then                                          '  ポートが開かれなかった
                         Exit Sub
@@ -3287,7 +3287,7 @@ Module Writer
                 ms(10)
                 切断()
 
-            Case 8
+            Case RCD
                 If Not ポートオープン Then
                     If (接続(115200) = False) Then                                          '  ポートが開かれなかった
                         Exit Sub
@@ -3300,7 +3300,7 @@ Module Writer
                 ms(10)
                 切断()
 
-            Case 16
+            Case LVP
                 If Not ポートオープン Then
                     If (接続(1843200) = False) Then                                         '  ポートが開かれなかった
                         Exit Sub
@@ -3320,7 +3320,7 @@ Module Writer
                 FT_Device_Close()
                 ms(10)                                                                  'LVPStartに向けて
 
-            Case 32
+            Case HVP
                 If Not ポートオープン Then
                     If (接続(1843200) = False) Then                                         '  ポートが開かれなかった
                         Exit Sub

@@ -76,7 +76,7 @@ Partial Public Class Main
                     For Each Item As ToolStripMenuItem In プログラマメニュー()
                         If Item.Checked Then writer.WriteElementString("Programmer", Item.Name)
                     Next
-                    If ProgType >= 16 Then writer.WriteElementString("Pins", ピンマップ())
+                    If ProgType >= LVP Then writer.WriteElementString("Pins", ピンマップ())
                 End If
                 If menuSettingsSaveLanguage.Checked AndAlso システムの言語 <> "" Then writer.WriteElementString("Language", システムの言語)
                 For i As Integer = 0 To 4

@@ -239,7 +239,7 @@ Partial Public Class Main
 #Region "ラインのテスト"
     ''' <summary>JDM/RCD line tests: a ticked box drives its line high, an unticked one low.</summary>
     Private Sub CheckBoxLineTest_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxVppTest.CheckedChanged, CheckBoxClockTest.CheckedChanged, CheckBoxDataTest.CheckedChanged
-        If ProgType >= 16 Then Exit Sub     ' a bit-bang programmer has no serial lines
+        If ProgType >= LVP Then Exit Sub     ' a bit-bang programmer has no serial lines
         Select Case True
             Case sender Is CheckBoxVppTest : If CheckBoxVppTest.Checked Then Vpp_High() Else Vpp_Low()
             Case sender Is CheckBoxClockTest : If CheckBoxClockTest.Checked Then Clock_High() Else Clock_Low()
@@ -254,9 +254,9 @@ Partial Public Class Main
     ''' </summary>
     Private Sub CheckBoxMCLR_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxMCLR.CheckedChanged, CheckBoxVDD.CheckedChanged
         Dim MCLR As Boolean = CheckBoxMCLR.Checked
-        If Not ポートオープン AndAlso Not (CType(sender, CheckBox).Checked AndAlso 接続(If(ProgType < 16, 115200, 1843200))) Then Exit Sub
+        If Not ポートオープン AndAlso Not (CType(sender, CheckBox).Checked AndAlso 接続(If(ProgType < LVP, 115200, 1843200))) Then Exit Sub
         If CheckBoxMCLR.Checked <> MCLR Then CheckBoxMCLR.Checked = MCLR : Exit Sub
-        If ProgType >= 16 Then
+        If ProgType >= LVP Then
             Write_Data_Bits(_HVP_Dis + _Vpp_Off + _PGM_Lo + _Clock_Lo + _Data_Lo + If(CheckBoxVDD.Checked, _Vdd_On, _Vdd_Off) + If(CheckBoxMCLR.Checked, _MCLR_Hi, _MCLR_Lo), 1)
         ElseIf CheckBoxMCLR.Checked Then
             Vpp_High()

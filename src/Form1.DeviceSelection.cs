@@ -480,7 +480,6 @@ namespace PICProg4U
             int k;
             string b;
             int i;
-            TextBox localコードメモリボックス = コードメモリボックス;
 
             if (Module1.コアタイプ == 12)
             {
@@ -549,7 +548,7 @@ namespace PICProg4U
                     }
                 }
 
-                localコードメモリボックス.Text = exp;
+                コードメモリボックス.Text = exp;
             }
 
 
@@ -620,7 +619,7 @@ namespace PICProg4U
                     }
                 }
 
-                localコードメモリボックス.Text = exp;
+                コードメモリボックス.Text = exp;
             }
 
             if (Module1.コアタイプ == 16)
@@ -709,7 +708,7 @@ namespace PICProg4U
                     exp = exp + rows[adr] + " " + Module1.アスキーコード + "\r\n";
                 }
 
-                localコードメモリボックス.Text = exp;
+                コードメモリボックス.Text = exp;
             }
         }
 

@@ -20,7 +20,7 @@ Module Checksum
         ' box as the most significant digit. Example: boxes ending in 1, 2, A and F give 12AFh =
         ' 4783. An empty box adds no digit, so the other digits shift down. Each last character
         ' must be a hex digit for CInt to accept the string.
-        SumID = CInt("&H" & Right(Main.txtUserID1.Text, 1) & Right(Main.txtUserID2.Text, 1) & Right(Main.txtUserID3.Text, 1) & Right(Main.txtUserID4.Text, 1))
+        SumID = CInt("&H0" & Right(Main.txtUserID1.Text, 1) & Right(Main.txtUserID2.Text, 1) & Right(Main.txtUserID3.Text, 1) & Right(Main.txtUserID4.Text, 1))
 
     End Sub
 
@@ -169,8 +169,8 @@ Module Checksum
                 '
                 Data = Data + (Device.Config1 And &H3DFFS)
 
-                ' For the 627 every CP value continues to the program loop at the end of this
-                ' block. Only E, the ID and the early Sum2 differ between settings.
+                ' For the 627 every CP value other than all clear continues to the program loop at
+                ' the end of this block. Only E, the ID and the early Sum2 differ between settings.
                 If Device.DevName = "PIC16F627" Then
                     If ((Device.Config1 And Device.CP) = &H3C00S) Or ((Device.Config1 And Device.CP) = &H2800S) Then
                         'all off 完全解除状態
@@ -194,6 +194,7 @@ Module Checksum
                         Call SumUserID()
                         Data = Sum(Data + SumID Mod 65535)
                         ChkSum = Dec2Hex(Sum2(Data), 4) 'Sum→16進法文字列
+                        Exit Sub
                     End If
 
                     'プログラム領域を入れる

@@ -28,6 +28,14 @@ Public Class DeviceTests
         CType(Form.PanelCB.Controls(0), ComboBox).SelectedItem = "INTOSC_NOCLKOUT"
         Assert.Equal(&H21FC, Device.Config1)
         Assert.NotEqual(Sum, Form.StatusCheckSum.Text)
+        ' A protected part sums the configuration and the user IDs; empty ID boxes count as 0.
+        Form.CheckBoxUserIDEdit.Checked = True
+        For Each Box As TextBox In {Form.txtUserID1, Form.txtUserID2, Form.txtUserID3, Form.txtUserID4}
+            Box.Text = ""
+        Next
+        Form.btnUserID.PerformClick()
+        CType(Form.PanelCB.Controls(7), ComboBox).SelectedItem = "ON"
+        Assert.Equal("01FC", Form.StatusCheckSum.Text)
         Form.PIC18Ffamily.SelectedItem = "PIC18F452"
         CType(Form.PanelCB.Controls(0), ComboBox).SelectedItem = "HS"
         Assert.Equal(&H22, Device.CfgH(0))

@@ -25,19 +25,19 @@ Namespace PICProg4U
                 Case "ReadProgramMemoryLow"
                     CharBin = "0010000010000000"
             End Select
-            ' Characters go out right to left: i = 15 sends the 16th character first, since Mid is
+            ' Characters go out left to right: i = 15 sends the 1st character first, since Mid is
             ' 1-based.
             For i As Integer = 15 To 0 Step -1
-                Writer.Clock_High()
-                If Mid(CharBin, i + 1, 1) = "1" Then
+                If Mid(CharBin, 16 - i, 1) = "1" Then
                     Writer.Data_High()
                 Else
                     Writer.Data_Low()
                 End If
+                Writer.Clock_High()
 
                 Writer.Clock_Low()
-                ' Mid(CharBin, i, 1) is the next bit to send, so data drops early when it is 0.
-                If i <> 0 AndAlso Mid(CharBin, i, 1) = "0" Then
+                ' Mid(CharBin, 17 - i, 1) is the next bit to send, so data drops early when it is 0.
+                If i <> 0 AndAlso Mid(CharBin, 17 - i, 1) = "0" Then
                     Writer.Data_Low()
                 End If
                 If i = 0 Then

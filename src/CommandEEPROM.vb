@@ -96,9 +96,9 @@ Module CommandEEPROM
                 '   フォーマットを消去しておく
                 '----------------------------------------------------
                 For i = 0 To Device.EE_MemSize - 1
-                    ' In selected-block mode, EEData is reset to &HFF over the whole memory, not
-                    ' just over the selected block.
-                    EEData(i) = &HFF
+                    ' In selected-block mode, EEDataInDevice is reset to &HFF over the whole memory,
+                    ' not just over the selected block.
+                    EEDataInDevice(i) = &HFF
                 Next
 
 
@@ -148,7 +148,7 @@ Module CommandEEPROM
                 '------------------------------------------------
                 If Not Writer.スタート() Then Return False
                 ' Only this block's slice of EEDataInDevice, starting at Block_Num * EE_BlockSize,
-                ' is refreshed. All other positions keep their earlier content.
+                ' is refreshed. All other positions keep the &HFF set above.
                 If Not I2C_SequentialRead(CByte(Device.Block_Num << _
                                         (Device.Block_Mask And &H7))) Then
                     Call エンド()
@@ -176,7 +176,7 @@ Module CommandEEPROM
             ' The byte path always uses select bits 7, and AddressH is not sent because of the
             ' memory size check.
             If Not I2C_RandomRead(7, AddressH, _
-                        CByte(AddressL - 1), True) Then
+                        CByte((AddressL - 1) And &HFF), True) Then
                 Call エンド()
                 Info = "デバイスから応答がありません！"
                 Call UpdateInfo()
@@ -223,7 +223,7 @@ Module CommandEEPROM
                 Next
                 ' Whole-chip erase goes through the normal write path after EEData is filled with
                 ' &HFF, so the data held in EEData is replaced.
-                Call 書き込むＩ２Ｃ()
+                If Not 書き込むＩ２Ｃ() Then Return False
 
             Else
                 '-----------------------------------------------------
@@ -424,7 +424,7 @@ Module CommandEEPROM
             '---------------------------------------------------------
             For i = 0 To Device.EE_MemSize - 1
                 ' The byte path always writes with select bits 7.
-                If Not I2C_ByteWrite(7, (i And &HFF) + &HF0, EEData(i)) Then
+                If Not I2C_ByteWrite(7, i And &HFF, EEData(i)) Then
                     Call エンド()
                     Info = "デバイスから応答がありません！"
                     Call UpdateInfo()

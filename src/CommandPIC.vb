@@ -420,10 +420,10 @@ Module CommandPIC
     End Sub
 
     ''' <summary>
-    ''' Externally timed cycle: BeginProgOnly, a wait of Device.Tprog µs, then an end command chosen
-    ''' by device name.
+    ''' Externally timed cycle: BeginProgOnly, a wait of wait µs (Device.Tprog when left out), then
+    ''' an end command chosen by device name.
     ''' </summary>
-    Public Sub CommandBeginProgOnlyFT245()
+    Public Sub CommandBeginProgOnlyFT245(Optional ByVal wait As Integer = 0)
         Dim CMD As Byte
         Dim i As Integer
 
@@ -440,7 +440,8 @@ Module CommandPIC
         Next
         SerialPort.Write_Data_Bytes(12)
 
-        Timing.us(Device.Tprog)
+        If wait = 0 Then wait = Device.Tprog
+        Timing.us(wait)
 
         ' Like-pattern match. For example, "PIC16F877A" gets &H17 (EndProg_17), while "PIC16F877"
         ' without the trailing A gets &HA (EndProg_A).
@@ -1037,9 +1038,13 @@ Module CommandPIC
         ' and optional verify run.
         If PayLoad = True Then
             If MemType = "D" Then
-                CommandLoadData(ワード)
+                If CommandLoadData(ワード) = False Then
+                    Return (False)
+                End If
             Else
-                CommandLoadProg(ワード)
+                If CommandLoadProg(ワード) = False Then
+                    Return (False)
+                End If
             End If
         End If
 
@@ -1114,7 +1119,9 @@ Module CommandPIC
     Public Function ProgCycleData14(ByVal ワード As Short, ByVal ExtTiming As Boolean) As Boolean
         Dim TimeOut As Integer
         TimeOut = Device.TprogD
-        CommandLoadData(ワード)
+        If CommandLoadData(ワード) = False Then
+            Return (False)
+        End If
 
         If Device.ProgCycle <> 0 Then
             ' &H18 is BeginProgOnly and &H8 is BeginProg. This matches the external/internal
@@ -1156,10 +1163,9 @@ Module CommandPIC
             CommandLoadDataFT245(data, NeedIncrement)
         End If
 
-        ' `wait` is used only on the internal path. The external path times itself from
-        ' Device.Tprog.
+        ' Both paths wait `wait`: Device.Tprog for program memory, Device.TprogD for data memory.
         If Device.ProgCycle <> 0 Then
-            CommandBeginProgOnlyFT245()
+            CommandBeginProgOnlyFT245(wait)
         Else
             CommandBeginProgFT245(wait)
         End If

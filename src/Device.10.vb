@@ -386,14 +386,14 @@ Partial Module Device
                 DeviceID = &HB090000
                 DataMemAdr = &H7FFE00
                 DataMem = &H200
-                NumRows = 176
+                NumRows = 352
                 CommandPIC.ProtectType = "TABLE 3-7B"     'ブートセグメント、セキュリティセグメントあり
             Case "PIC24F32KA102"
                 CodeMem = &H57FE
                 DeviceID = &HB0B0000
                 DataMemAdr = &H7FFE00
                 DataMem = &H200
-                NumRows = 176
+                NumRows = 352
                 CommandPIC.ProtectType = "TABLE 3-7B"     'ブートセグメント、セキュリティセグメントあり
         End Select
         ' All protect bits are zeroed first, and the ProtectType switch below then overrides some

@@ -136,7 +136,7 @@ Partial Module Device
                     FamilyTmp = PIC16C
 
 
-                Case &HC00
+                Case &HC80
                     DevNameTmp = "PIC16CR73"
                     FamilyTmp = PIC16C
 

@@ -1358,6 +1358,8 @@ Partial Module Device
                     DataMem = &HFF
                     TestMem = &HFF
                     DeviceID = &H1200
+                    CP = &H40
+                    CPD = &H80
                     CFG1 = &HFFF
 
                     Tprog = 2500

@@ -291,8 +291,8 @@ Partial Module Device
                 ' &H7F, which is 128 bytes.
                 EraseAlgo = "Write0F87h"                        'Erase algorithm
                 BootBlock = &H0                                 'BootBlock size
-                Block0 = &HFFF                                  'BLOCK0 size in bytes
-                Block1 = &H1FFF                                 'BLOCK1 size in bytes
+                Block0 = &H7FF                                  'BLOCK0 size in bytes
+                Block1 = &HFFF                                  'BLOCK1 size in bytes
                 'No BLOCK2
                 'No BLOCK3
                 'No BLOCK4
@@ -308,8 +308,8 @@ Partial Module Device
                 DevID2 = &H1E
                 EraseAlgo = "Write0F87h"
                 BootBlock = &H0
-                Block0 = &H7FF
-                Block1 = &HFFF
+                Block0 = &HFFF
+                Block1 = &H1FFF
                 Latch = 8
             Case "PIC18F2221"
                 CodeMem = &HFFF
@@ -687,7 +687,7 @@ Partial Module Device
                 DataMem = &HFF
                 TestMem = &H3F
                 DevID1 = &H20
-                DevID2 = &H12
+                DevID2 = &H2A
                 EraseAlgo = "Write3F8Fh"
                 BootBlock = &H7FF
                 Block0 = &H1FFF

@@ -92,6 +92,7 @@ Partial Module Device
                 CodeMem = &H3FFF
                 DevID2 = &H1D
                 DevID1 = &H0
+                Tprog = 10000
                 TprogD = 4000
                 TprogC = 5000
                 AddrL(0) = &H3FF8
@@ -138,8 +139,7 @@ Partial Module Device
                 DevID2 = &H1C
                 DevID1 = &H0
                 ' This Case sets only Tprog, so TprogD and TprogC stay at the 10000 defaults.
-                ' PIC18F24J10 above does the opposite: it sets TprogD and TprogC and keeps Tprog
-                ' at 1000.
+                ' PIC18F24J10 above sets the same Tprog and also sets TprogD and TprogC.
                 Tprog = 10000
                 AddrL(0) = &H7FF8
                 AddrH(0) = &H7FF9

@@ -100,12 +100,12 @@ Partial Module Device
                 Latch = 8
             Case "PIC18F14K50"
                 CodeMem = &H3FFF& : DataMem = &HFF : TestMem = &H3F : DevID1 = &H60 : DevID2 = &H47
-                BootBlock = &H0& : Block0 = &H1FFF& : Block1 = &H3FFF& : Block2 = &H5FFF& : Block3 = &H7FFF& : TprogD = 5000
+                BootBlock = &H0& : Block0 = &H1FFF& : Block1 = &H3FFF& : TprogD = 5000
                 Latch = 16
             Case "PIC18LF14K50"
                 CodeMem = &H3FFF& : DataMem = &HFF : TestMem = &H3F : DevID1 = &H20 : DevID2 = &H47
                 CfgFileName = "PIC18F14K50"
-                BootBlock = &H0& : Block0 = &H1FFF& : Block1 = &H3FFF& : Block2 = &H5FFF& : Block3 = &H7FFF& : TprogD = 5000
+                BootBlock = &H0& : Block0 = &H1FFF& : Block1 = &H3FFF& : TprogD = 5000
                 Latch = 16
             Case "PIC18F23K20"
                 CodeMem = &H1FFF& : DataMem = &HFF : TestMem = &H3F : DevID1 = &HE0 : DevID2 = &H20

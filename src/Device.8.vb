@@ -123,7 +123,7 @@ Partial Module Device
 
             Case "dsPIC33FJ32GS406"
                 ' From here on the GS models use TestMem 4094 and TABLE 3-5 instead of TABLE 3-3.
-                CodeMem = &H2BFE : TestMem = 2047 * 2 : DeviceID = &H40000000 : NumRows = 176
+                CodeMem = &H57FE : TestMem = 2047 * 2 : DeviceID = &H40000000 : NumRows = 176
                 CfgFileName = "dsPIC33FJ16GS504"
                 ' TabApp107 
                 UserIDsize = 4
@@ -132,7 +132,7 @@ Partial Module Device
 
 
             Case "dsPIC33FJ32GS606"
-                CodeMem = &H2BFE : TestMem = 2047 * 2 : DeviceID = &H40020000 : NumRows = 176
+                CodeMem = &H57FE : TestMem = 2047 * 2 : DeviceID = &H40020000 : NumRows = 176
                 CfgFileName = "dsPIC33FJ16GS504"
                 ' TabApp107 
                 UserIDsize = 4
@@ -141,7 +141,7 @@ Partial Module Device
 
 
             Case "dsPIC33FJ32GS608"
-                CodeMem = &H2BFE : TestMem = 2047 * 2 : DeviceID = &H40040000 : NumRows = 176
+                CodeMem = &H57FE : TestMem = 2047 * 2 : DeviceID = &H40040000 : NumRows = 176
                 CfgFileName = "dsPIC33FJ16GS504"
                 ' TabApp107 
                 UserIDsize = 4
@@ -150,7 +150,7 @@ Partial Module Device
 
 
             Case "dsPIC33FJ32GS610"
-                CodeMem = &H2BFE : TestMem = 2047 * 2 : DeviceID = &H40080000 : NumRows = 176
+                CodeMem = &H57FE : TestMem = 2047 * 2 : DeviceID = &H40080000 : NumRows = 176
                 CfgFileName = "dsPIC33FJ16GS504"
                 ' TabApp107 
                 UserIDsize = 4
@@ -159,7 +159,7 @@ Partial Module Device
 
 
             Case "dsPIC33FJ64GS406"
-                CodeMem = &H2BFE : TestMem = 2047 * 2 : DeviceID = &H40010000 : NumRows = 344
+                CodeMem = &HABFE : TestMem = 2047 * 2 : DeviceID = &H40010000 : NumRows = 344
                 CfgFileName = "dsPIC33FJ16GS504"
                 ' TabApp107 
                 UserIDsize = 4
@@ -168,7 +168,7 @@ Partial Module Device
 
 
             Case "dsPIC33FJ64GS606"
-                CodeMem = &H2BFE : TestMem = 2047 * 2 : DeviceID = &H40030000 : NumRows = 344
+                CodeMem = &HABFE : TestMem = 2047 * 2 : DeviceID = &H40030000 : NumRows = 344
                 CfgFileName = "dsPIC33FJ16GS504"
                 ' TabApp107 
                 UserIDsize = 4
@@ -177,7 +177,7 @@ Partial Module Device
 
 
             Case "dsPIC33FJ64GS608"
-                CodeMem = &H2BFE : TestMem = 2047 * 2 : DeviceID = &H40050000 : NumRows = 344
+                CodeMem = &HABFE : TestMem = 2047 * 2 : DeviceID = &H40050000 : NumRows = 344
                 CfgFileName = "dsPIC33FJ16GS504"
                 ' TabApp107 
                 UserIDsize = 4
@@ -186,7 +186,7 @@ Partial Module Device
 
 
             Case "dsPIC33FJ64GS610"
-                CodeMem = &H2BFE : TestMem = 2047 * 2 : DeviceID = &H40090000 : NumRows = 344
+                CodeMem = &HABFE : TestMem = 2047 * 2 : DeviceID = &H40090000 : NumRows = 344
                 CfgFileName = "dsPIC33FJ16GS504"
                 ' TabApp107 
                 UserIDsize = 4

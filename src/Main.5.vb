@@ -121,15 +121,15 @@ Partial Public Class Main
             txtCW2.Text = Routine.Dec2Hex(Device.Config2 And Device.MaskConfig2, 4)
             txtCW3.Text = Routine.Dec2Hex(Device.Config3 And Device.MaskConfig3, 4)
 
-            ' The tooltips mask with &HFFFF rather than MaskConfig1 to 3. Bits cleared by the mask
-            ' still appear in the tooltip even though the text box hides them.
-            s = Convert.ToString((Device.Config1 And &HFFFF), 2) + "b"
+            ' The tooltips use the same MaskConfig1 to 3 masks as the text boxes, so both show the
+            ' same bits.
+            s = Convert.ToString((Device.Config1 And Device.MaskConfig1), 2) + "b"
             Routine.ビット整形(s, 16)
             Me.ToolTipCW.SetToolTip(Me.txtCW1, s)
-            s = Convert.ToString((Device.Config2 And &HFFFF), 2) + "b"
+            s = Convert.ToString((Device.Config2 And Device.MaskConfig2), 2) + "b"
             Routine.ビット整形(s, 16)
             Me.ToolTipCW.SetToolTip(Me.txtCW2, s)
-            s = Convert.ToString((Device.Config3 And &HFFFF), 2) + "b"
+            s = Convert.ToString((Device.Config3 And Device.MaskConfig3), 2) + "b"
             Routine.ビット整形(s, 16)
             Me.ToolTipCW.SetToolTip(Me.txtCW3, s)
         Else

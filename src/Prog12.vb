@@ -953,13 +953,17 @@ Module Prog12
 
                 ' This path calls no CommandIncrement; the address moves forward within the
                 ' per-word FT245 sequence. The second of the two reads is the one compared. A
-                ' mismatch is only logged: writing continues and the function still returns True.
+                ' mismatch is logged and writing stops with a False result.
                 If VerifyDuringW Then    'Verifyしながら書き込む
                     Call CommandReadFT245(4)
                     readdata = CommandReadFT245(4)      '2語目を読む
                     If readdata <> WordData Then 'プログラムメモリ・コンフィグメモリ共通
                         Info = Dec2Hex(i, 3) & "h番地で書き込みエラーがありました。正：" & Dec2Hex(WordData, 3) & "h、誤：" & Dec2Hex(readdata, 3) & "h"
                         UpdateInfo()
+                        UpdateMsg("C")
+                        Main.ProgBarStop()
+                        If NeedEnd Then エンド()
+                        Return False
                     End If
                 End If
             Next i
@@ -1187,7 +1191,7 @@ Module Prog12
         If CalMem > 0 Then CodeMem += 1
 
         For i = 0 To 3
-            If ((TestMemData(i * 2 + 1) * 256 + TestMemData(i * 2)) And &H0) <> 0 Then
+            If ((TestMemData(i * 2 + 1) * 256 + TestMemData(i * 2)) And &HFFF) <> &HFFF Then
                 Info = "ユーザーID" & (i + 1).ToString & "はブランクではありません(" & Dec2Hex((TestMemData(i * 2 + 1) * 256 + TestMemData(i * 2)) And &HFFF, 3) & "hが書き込まれています）。"
                 UpdateInfo()
                 UpdateMsg("C")
@@ -1473,9 +1477,9 @@ Module Prog12
 
             If Not スタート() Then Return False
 
-            ' Moves the counter endaddress words from the entry address, then reads test memory
+            ' Moves the counter endaddress + 2 words from the entry address, then reads test memory
             ' only; neither program memory nor the config word is read.
-            If Not CommandIncrementN(endaddress) Then
+            If Not CommandIncrementN(endaddress + 2) Then
                 Info = "Incrementing PC error."
                 UpdateInfo()
                 Return False

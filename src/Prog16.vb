@@ -826,7 +826,7 @@ Module Prog16
             Main.ProgBarSet(0, CodeMem, 0, 1)
 
             ' Each call reads one word, stored low byte first: Lsb at 2*j and Msb at 2*j + 1.
-            For j = 0 To CodeMem
+            For j = 0 To CodeMem \ 2
                 メモリ読み取り１６(&H9)
                 CodeInDevice(2 * j) = Lsb : CodeInDevice(2 * j + 1) = Msb
                 Main.ProgBarStart(j)
@@ -1268,12 +1268,13 @@ SkipMe:
 
             For B = 0 To 7
                 ' Panels are 8192 bytes apart, so B = 0..7 spans offsets 0 to 57344 from the row
-                ' base.
-                Set_Table_Pointer((A * 8) + (B * 8192), False)
-                Send_Instruction(&HD, Code(A + 1), Code(A), 0, 7)
-                Send_Instruction(&HD, Code(A + 3), Code(A + 2), 0, 8)
-                Send_Instruction(&HD, Code(A + 5), Code(A + 4), 0, 9)
-                Send_Instruction(&HC, Code(A + 7), Code(A + 6), 0, 10)
+                ' base. Each pass of A loads 8 bytes into each of the 8 panels, so the row base
+                ' inside a panel is A \ 8.
+                Set_Table_Pointer((A \ 8) + (B * 8192), False)
+                Send_Instruction(&HD, Code((A \ 8) + (B * 8192) + 1), Code((A \ 8) + (B * 8192)), 0, 7)
+                Send_Instruction(&HD, Code((A \ 8) + (B * 8192) + 3), Code((A \ 8) + (B * 8192) + 2), 0, 8)
+                Send_Instruction(&HD, Code((A \ 8) + (B * 8192) + 5), Code((A \ 8) + (B * 8192) + 4), 0, 9)
+                Send_Instruction(&HC, Code((A \ 8) + (B * 8192) + 7), Code((A \ 8) + (B * 8192) + 6), 0, 10)
             Next
 
             Write_Data_Bytes(400)
@@ -1372,6 +1373,7 @@ SkipMe:
 
             For B = 0 To 15 'B = Latch needs to be 0 to 7
 
+                CHcode = 0
                 For D = A To A + (16 * Latch) - 1
 
                     CHcode += Code(D)
@@ -2689,72 +2691,72 @@ SkipMe:
         コンフィグメモリ読み取り１６()
 
         If (Cfg(0) And MaskL(0)) <> (MaskL(0) And DefL(0)) Then
-            Info = "CONFIG1Lはブランク時の状態ではありません（" & Dec2Hex(CfgL(0), 2) & "hに設定されています）。"
+            Info = "CONFIG1Lはブランク時の状態ではありません（" & Dec2Hex(Cfg(0), 2) & "hに設定されています）。"
             UpdateInfo() : UpdateMsg("N")
             Exit Sub
         End If
         If (Cfg(1) And MaskH(0)) <> (MaskH(0) And DefH(0)) Then
-            Info = "CONFIG1Hはブランク時の状態ではありません（" & Dec2Hex(CfgH(0), 2) & "hに設定されています）。"
+            Info = "CONFIG1Hはブランク時の状態ではありません（" & Dec2Hex(Cfg(1), 2) & "hに設定されています）。"
             UpdateInfo() : UpdateMsg("N")
             Exit Sub
         End If
         If (Cfg(2) And MaskL(1)) <> (MaskL(1) And DefL(1)) Then
-            Info = "CONFIG2Lはブランク時の状態ではありません（" & Dec2Hex(CfgL(1), 2) & "hに設定されています）。"
+            Info = "CONFIG2Lはブランク時の状態ではありません（" & Dec2Hex(Cfg(2), 2) & "hに設定されています）。"
             UpdateInfo() : UpdateMsg("N")
             Exit Sub
         End If
         If (Cfg(3) And MaskH(1)) <> (MaskH(1) And DefH(1)) Then
-            Info = "CONFIG2Hはブランク時の状態ではありません（" & Dec2Hex(CfgH(1), 2) & "hに設定されています）。"
+            Info = "CONFIG2Hはブランク時の状態ではありません（" & Dec2Hex(Cfg(3), 2) & "hに設定されています）。"
             UpdateInfo() : UpdateMsg("N")
             Exit Sub
         End If
         If (Cfg(4) And MaskL(2)) <> (MaskL(2) And DefL(2)) Then
-            Info = "CONFIG3Lはブランク時の状態ではありません（" & Dec2Hex(CfgL(2), 2) & "hに設定されています）。"
+            Info = "CONFIG3Lはブランク時の状態ではありません（" & Dec2Hex(Cfg(4), 2) & "hに設定されています）。"
             UpdateInfo() : UpdateMsg("N")
             Exit Sub
         End If
         If (Cfg(5) And MaskH(2)) <> (MaskH(2) And DefH(2)) Then
-            Info = "CONFIG3Hはブランク時の状態ではありません（" & Dec2Hex(CfgH(2), 2) & "hに設定されています）。"
+            Info = "CONFIG3Hはブランク時の状態ではありません（" & Dec2Hex(Cfg(5), 2) & "hに設定されています）。"
             UpdateInfo() : UpdateMsg("N")
             Exit Sub
         End If
         If (Cfg(6) And MaskL(3)) <> (MaskL(3) And DefL(3)) Then
-            Info = "CONFIG4Lはブランク時の状態ではありません（" & Dec2Hex(CfgL(3), 2) & "hに設定されています）。"
+            Info = "CONFIG4Lはブランク時の状態ではありません（" & Dec2Hex(Cfg(6), 2) & "hに設定されています）。"
             UpdateInfo() : UpdateMsg("N")
             Exit Sub
         End If
         If (Cfg(7) And MaskH(3)) <> (MaskH(3) And DefH(3)) Then
-            Info = "CONFIG4Hはブランク時の状態ではありません（" & Dec2Hex(CfgH(3), 2) & "hに設定されています）。"
+            Info = "CONFIG4Hはブランク時の状態ではありません（" & Dec2Hex(Cfg(7), 2) & "hに設定されています）。"
             UpdateInfo() : UpdateMsg("N")
             Exit Sub
         End If
         If (Cfg(8) And MaskL(4)) <> (MaskL(4) And DefL(4)) Then
-            Info = "CONFIG5Lはブランク時の状態ではありません（" & Dec2Hex(CfgL(4), 2) & "hに設定されています）。"
+            Info = "CONFIG5Lはブランク時の状態ではありません（" & Dec2Hex(Cfg(8), 2) & "hに設定されています）。"
             UpdateInfo() : UpdateMsg("N")
             Exit Sub
         End If
         If (Cfg(9) And MaskH(4)) <> (MaskH(4) And DefH(4)) Then
-            Info = "CONFIG5Hはブランク時の状態ではありません（" & Dec2Hex(CfgH(4), 2) & "hに設定されています）。"
+            Info = "CONFIG5Hはブランク時の状態ではありません（" & Dec2Hex(Cfg(9), 2) & "hに設定されています）。"
             UpdateInfo() : UpdateMsg("N")
             Exit Sub
         End If
         If (Cfg(10) And MaskL(5)) <> (MaskL(5) And DefL(5)) Then
-            Info = "CONFIG6Lはブランク時の状態ではありません（" & Dec2Hex(CfgL(5), 2) & "hに設定されています）。"
+            Info = "CONFIG6Lはブランク時の状態ではありません（" & Dec2Hex(Cfg(10), 2) & "hに設定されています）。"
             UpdateInfo() : UpdateMsg("N")
             Exit Sub
         End If
         If (Cfg(11) And MaskH(5)) <> (MaskH(5) And DefH(5)) Then
-            Info = "CONFIG6Hはブランク時の状態ではありません（" & Dec2Hex(CfgH(5), 2) & "hに設定されています）。"
+            Info = "CONFIG6Hはブランク時の状態ではありません（" & Dec2Hex(Cfg(11), 2) & "hに設定されています）。"
             UpdateInfo() : UpdateMsg("N")
             Exit Sub
         End If
         If (Cfg(12) And MaskL(6)) <> (MaskL(6) And DefL(6)) Then
-            Info = "CONFIG7Lはブランク時の状態ではありません（" & Dec2Hex(CfgL(6), 2) & "hに設定されています）。"
+            Info = "CONFIG7Lはブランク時の状態ではありません（" & Dec2Hex(Cfg(12), 2) & "hに設定されています）。"
             UpdateInfo() : UpdateMsg("N")
             Exit Sub
         End If
         If (Cfg(13) And MaskH(6)) <> (MaskH(6) And DefH(6)) Then
-            Info = "CONFIG7Hはブランク時の状態ではありません（" & Dec2Hex(CfgH(6), 2) & "hに設定されています）。"
+            Info = "CONFIG7Hはブランク時の状態ではありません（" & Dec2Hex(Cfg(13), 2) & "hに設定されています）。"
             UpdateInfo() : UpdateMsg("N")
             Exit Sub
         End If

@@ -147,20 +147,20 @@ Partial Module SIX_Instruction
                 ' Vdd stays on throughout.
                 For i = 1 To 32
                     If Mid(ICSP_Key_tmp_dic, i, 1) = "1" Then
-                        FT_Out_Buffer(i * 2 + 3) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Hi
-                        FT_Out_Buffer(i * 2 + 4) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Hi
-                        FT_Out_Buffer(i * 2 + 5) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Hi
-                        FT_Out_Buffer(i * 2 + 6) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
+                        FT_Out_Buffer(i * 4 + 3) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Hi
+                        FT_Out_Buffer(i * 4 + 4) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Hi
+                        FT_Out_Buffer(i * 4 + 5) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Hi
+                        FT_Out_Buffer(i * 4 + 6) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
                     Else
-                        FT_Out_Buffer(i * 2 + 3) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
-                        FT_Out_Buffer(i * 2 + 4) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Lo
-                        FT_Out_Buffer(i * 2 + 5) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Lo
-                        FT_Out_Buffer(i * 2 + 6) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
+                        FT_Out_Buffer(i * 4 + 3) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
+                        FT_Out_Buffer(i * 4 + 4) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Lo
+                        FT_Out_Buffer(i * 4 + 5) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Lo
+                        FT_Out_Buffer(i * 4 + 6) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
                     End If
                 Next
 
                 FT_Out_Buffer(135) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
-                Write_Data_Bytes(135)
+                Write_Data_Bytes(136)
                 Timing.ms(30)
 
                 ' Same five clock pulses as type 16, with Vdd kept on, sent as 20 bytes.
@@ -295,20 +295,20 @@ Partial Module SIX_Instruction
 
                 For i = 1 To 32
                     If Mid(ICSP_Key_tmp_dic, i, 1) = "1" Then
-                        FT_Out_Buffer(i * 2 + 3) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Hi
-                        FT_Out_Buffer(i * 2 + 4) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Hi
-                        FT_Out_Buffer(i * 2 + 5) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Hi
-                        FT_Out_Buffer(i * 2 + 6) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
+                        FT_Out_Buffer(i * 4 + 3) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Hi
+                        FT_Out_Buffer(i * 4 + 4) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Hi
+                        FT_Out_Buffer(i * 4 + 5) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Hi
+                        FT_Out_Buffer(i * 4 + 6) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
                     Else
-                        FT_Out_Buffer(i * 2 + 3) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
-                        FT_Out_Buffer(i * 2 + 4) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Lo
-                        FT_Out_Buffer(i * 2 + 5) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Lo
-                        FT_Out_Buffer(i * 2 + 6) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
+                        FT_Out_Buffer(i * 4 + 3) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
+                        FT_Out_Buffer(i * 4 + 4) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Lo
+                        FT_Out_Buffer(i * 4 + 5) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Lo
+                        FT_Out_Buffer(i * 4 + 6) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
                     End If
                 Next
 
                 FT_Out_Buffer(135) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
-                Write_Data_Bytes(135)
+                Write_Data_Bytes(136)
                 Timing.ms(30)
 
                 For i = 0 To 4

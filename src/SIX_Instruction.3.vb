@@ -527,7 +527,7 @@ Partial Module SIX_Instruction
                 ' Blocks for 330 ms after the burst is sent.
                 ms(330)
 
-            Case 591
+            Case 591, 589
                 'Modified 7/30/2009
                 SIX(&HA8E761, 1)
                 SIX(&H0, 2)

@@ -54,8 +54,8 @@ Partial Module SIX_Instruction
 
             '000000          NOP
             SIX(&H0, 6)
-            'EB0300          CLR W6
-            SIX(&HEB0300, 7)
+            '000000          NOP
+            SIX(&H0, 7)
             'BB1B86          TBLWTL W6,[W7++]
             SIX(&HBB1B86, 8)
             '000000          NOP
@@ -711,7 +711,7 @@ Partial Module SIX_Instruction
             ' used as a pointer, so the table writes take W0 to W5 in turn, the working registers
             ' starting at data address 0.
             For instr = 0 To 7
-                Main.ProgBarStart(row * 32 + instr)
+                Main.ProgBarStart((row - StartRow) * 32 + instr)
                 Application.DoEvents()
                 ' A row spans 64 program addresses, which is 32 instructions. Each pass covers 4
                 ' instructions, or 8 addresses. Row 3, pass 5 starts at 3 * 64 + 5 * 8 = 232

@@ -85,7 +85,7 @@ Partial Module SIX_Instruction
                 Else
                     ' Writing starts at BS_END and covers only what lies between it and CodeMem.
                     ' For example, CodeMem 4096 and iw 1024 give 48 rows.
-                    J = iw
+                    J = iw * 2
                     IDMax = CInt((Device.CodeMem - iw) / 64)
                 End If
             End If
@@ -140,7 +140,7 @@ Partial Module SIX_Instruction
             Application.DoEvents()
 
             For I = 0 To 7
-                Addr = (J + md * 64 + I * 8) And &HFFFFFF
+                Addr = (J \ 2 + md * 64 + I * 8) And &HFFFFFF
                 ' Bits 16–23 of the address move into bits 4–11, and Temp holds the low 16 bits in
                 ' bits 4–19. For example, Addr &H012340 gives &H010 here and &H23400 in Temp.
                 Addr1F = (Addr >> &HC) And &HFF0
@@ -604,8 +604,8 @@ Partial Module SIX_Instruction
                 SIX(&HBA1B37, I * 12 + 10)
                 SIX(&H0, I * 12 + 11)
                 SIX(&H0, I * 12 + 12)
-                SIX_NTime(36)
             Next I
+            SIX_NTime(36)
         End If
 
         SIX(&H24042A, 1)

@@ -76,7 +76,7 @@ Partial Module SIX_Instruction
             SIX(&HBA0BB6, 2)
             SIX(&H0, 3) 'NOP
             SIX(&H0, 4) 'NOP
-            SIX_NTime(3)
+            SIX_NTime(4)
             Register_value = REGOUT(0)
             FileOpenSave.CodeInDevice(x + 4) = Register_value And &HFF
             FileOpenSave.CodeInDevice(x + 5) = (Register_value >> 8) And &HFF

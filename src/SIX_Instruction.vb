@@ -234,19 +234,19 @@ Partial Module SIX_Instruction
                 SerialPort.FT_Out_Buffer(2) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Lo + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
                 For i = 1 To 32
                     If Mid(Key, i, 1) = "1" Then
-                        SerialPort.FT_Out_Buffer(i * 2 + 3) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Hi
-                        SerialPort.FT_Out_Buffer(i * 2 + 4) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Hi
-                        SerialPort.FT_Out_Buffer(i * 2 + 5) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Hi
-                        SerialPort.FT_Out_Buffer(i * 2 + 6) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
+                        SerialPort.FT_Out_Buffer(i * 4 + 3) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Hi
+                        SerialPort.FT_Out_Buffer(i * 4 + 4) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Hi
+                        SerialPort.FT_Out_Buffer(i * 4 + 5) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Hi
+                        SerialPort.FT_Out_Buffer(i * 4 + 6) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
                     Else
-                        SerialPort.FT_Out_Buffer(i * 2 + 3) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
-                        SerialPort.FT_Out_Buffer(i * 2 + 4) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Lo
-                        SerialPort.FT_Out_Buffer(i * 2 + 5) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Lo
-                        SerialPort.FT_Out_Buffer(i * 2 + 6) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
+                        SerialPort.FT_Out_Buffer(i * 4 + 3) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
+                        SerialPort.FT_Out_Buffer(i * 4 + 4) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Lo
+                        SerialPort.FT_Out_Buffer(i * 4 + 5) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Hi + Writer._Data_Lo
+                        SerialPort.FT_Out_Buffer(i * 4 + 6) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
                     End If
                 Next
                 SerialPort.FT_Out_Buffer(135) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo
-                SerialPort.Write_Data_Bytes(135)
+                SerialPort.Write_Data_Bytes(136)
                 ms(30)
                 For i = 0 To 4
                     SerialPort.FT_Out_Buffer(i * 4) = Writer._HVP_Dis + Writer._Vdd_On + Writer._Vpp_Off + Writer._MCLR_Hi + Writer._PGM_Lo + Writer._Clock_Lo + Writer._Data_Lo

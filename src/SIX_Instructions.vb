@@ -656,7 +656,7 @@ Partial Module SIX_Instruction
 
                     Next
 
-                Case 831, 577
+                Case 831, 577, 591, 589
 
                     ' The same byte count here is 368 slots * 112 bytes. REGOUT slots 29 to 44
                     ' start at 28 * 112 = 3136 through 43 * 112 = 4816.

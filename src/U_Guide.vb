@@ -210,6 +210,7 @@ Public Class U_Guide
         ' Must be cleared before ReadHelpFile runs, because that call only assigns it when the
         ' section has an image line.
         ImgFileName = ""
+        If PictureBox.Image IsNot Nothing Then PictureBox.Image.Dispose()
         PictureBox.Image = Nothing
         LabelTitle.Text = Title
         SplitContainerR.SplitterDistance = 50
@@ -322,9 +323,7 @@ Public Class U_Guide
 
     Private Sub ButtonNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonNext.Click
         Dim OriginalNode As TreeNode = TreeView.SelectedNode
-
-        MsgBox(OriginalNode.Nodes.Count().ToString)
-        MsgBox(OriginalNode.Index.ToString)
+        If OriginalNode Is Nothing Then Exit Sub
 
         ' NextNode moves among siblings only and never into children. On the last sibling it is
         ' Nothing, which clears the selection.
@@ -334,6 +333,7 @@ Public Class U_Guide
 
     Private Sub ButtonPrev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrev.Click
         Dim OriginalNode As TreeNode = TreeView.SelectedNode
+        If OriginalNode Is Nothing Then Exit Sub
 
         ' PrevNode is Nothing on the first sibling, which clears the selection.
         TreeView.SelectedNode = OriginalNode.PrevNode
@@ -341,8 +341,8 @@ Public Class U_Guide
     End Sub
 
     Private Sub ButtonLast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonLast.Click
-        ' Selects root index 5 by position, which is "ステータスバー" in the order built in Load.
-        TreeView.SelectedNode = TreeView.Nodes(5)
+        ' Selects the last root node, which is "よくある質問" in the order built in Load.
+        TreeView.SelectedNode = TreeView.Nodes(TreeView.Nodes.Count - 1)
         TreeView.Focus()
     End Sub
 End Class

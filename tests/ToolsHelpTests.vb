@@ -114,6 +114,15 @@ Public Class ToolsHelpTests
             Assert.Equal("ステータスバー", Guide.LabelTitle.Text)
             Assert.StartsWith("左から、プログラマ、デバイス名", Guide.Desc.Text)
             Assert.NotNull(Guide.PictureBox.Image)
+            Guide.ButtonLast.PerformClick()
+            Assert.Equal("よくある質問", Guide.LabelTitle.Text)
+            ' Past the last topic nothing is selected, and Next and Prev then do nothing.
+            Assert.Empty(WithDialogs(Sub()
+                                         Guide.ButtonNext.PerformClick()
+                                         Guide.ButtonNext.PerformClick()
+                                         Guide.ButtonPrev.PerformClick()
+                                     End Sub))
+            Assert.Null(Guide.TreeView.SelectedNode)
         Finally
             Guide.Close()
         End Try

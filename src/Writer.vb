@@ -3143,21 +3143,21 @@ Module Writer
 
                 For I = 1 To 32
                     If Mid(Text, I, 1) = "1" Then
-                        FT_Out_Buffer(I * 2 + 3) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Hi
-                        FT_Out_Buffer(I * 2 + 4) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Hi + _Data_Hi
-                        FT_Out_Buffer(I * 2 + 5) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Hi + _Data_Hi
-                        FT_Out_Buffer(I * 2 + 6) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Lo
+                        FT_Out_Buffer(I * 4 + 3) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Hi
+                        FT_Out_Buffer(I * 4 + 4) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Hi + _Data_Hi
+                        FT_Out_Buffer(I * 4 + 5) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Hi + _Data_Hi
+                        FT_Out_Buffer(I * 4 + 6) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Lo
                     Else
-                        FT_Out_Buffer(I * 2 + 3) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Lo
-                        FT_Out_Buffer(I * 2 + 4) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Hi + _Data_Lo
-                        FT_Out_Buffer(I * 2 + 5) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Hi + _Data_Lo
-                        FT_Out_Buffer(I * 2 + 6) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Lo
+                        FT_Out_Buffer(I * 4 + 3) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Lo
+                        FT_Out_Buffer(I * 4 + 4) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Hi + _Data_Lo
+                        FT_Out_Buffer(I * 4 + 5) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Hi + _Data_Lo
+                        FT_Out_Buffer(I * 4 + 6) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Lo
                     End If
                 Next
 
                 FT_Out_Buffer(135) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Lo
 
-                Write_Data_Bytes(135)
+                Write_Data_Bytes(136)
 
                 ms(30)
                 For I = 0 To 4

@@ -600,7 +600,7 @@ Module Checksum
         Select Case Device.Family
             ' A protected part reports a checksum of 0. The boot segment bit is tested only when
             ' BSS_BIT is nonzero.
-            Case 589
+            Case PIC24FK
                 If (Device.Config(CommandPIC.FGS) And CommandPIC.GSS_BIT) <> CommandPIC.GSS_BIT Then
                     ChkSum = Dec2Hex(0, 4)
                     Exit Sub
@@ -613,7 +613,7 @@ Module Checksum
                     End If
                 End If
 
-            Case 591
+            Case PIC24FJ
                 If (Device.Config1 And CommandPIC.GCP_OFF) <> CommandPIC.GCP_OFF Then
                     ChkSum = Dec2Hex(0, 4)
                     Exit Sub
@@ -623,7 +623,7 @@ Module Checksum
 
         '特定のPICだけ ConfigがあればSUMする
         Select Case Device.Family
-            Case 783, 831, 577, 589
+            Case dsPIC30F, dsPIC33F, PIC24H, PIC24FK
                 For Addr = 0 To 7
                     ' Only slots with a real name are summed. Blank, reserved and unimplemented
                     ' slots are skipped.
@@ -635,7 +635,7 @@ Module Checksum
                     End If
                 Next
 
-            Case 591
+            Case PIC24FJ
 
             Case Else
 
@@ -647,7 +647,7 @@ Module Checksum
         Select Case Device.Family
             ' When any tested segment is protected, the checksum is the config sum alone, without
             ' program memory.
-            Case 831, 577
+            Case dsPIC33F, PIC24H
                 If (Device.Config(CommandPIC.FGS) And CommandPIC.GSS_BIT) <> CommandPIC.GSS_BIT Then
                     ChkSum = Dec2Hex(Data, 4)
                     Exit Sub
@@ -665,7 +665,7 @@ Module Checksum
                     End If
                 End If
 
-            Case 783
+            Case dsPIC30F
 
                 ' A ProtectType not listed here skips the protection test and goes on to sum
                 ' program memory.
@@ -736,8 +736,8 @@ Module Checksum
         End Select
 
         Select Case Device.Family
-            Case 591
-                ' Family 591 ends at Config3Mem when it is set, otherwise at Config2Mem, with the
+            Case PIC24FJ
+                ' Family PIC24FJ ends at Config3Mem when it is set, otherwise at Config2Mem, with the
                 ' same three-of-four byte layout.
                 If Device.Config3Mem > 0 Then
                     For Addr = 0 To (Device.Config3Mem + 2) * 2 - 1 Step 4

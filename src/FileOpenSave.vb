@@ -192,7 +192,7 @@ Module FileOpenSave
                     ' physical end of the file.
                     Select Case Device.Family
                         '*** 30F ****
-                        Case 783
+                        Case dsPIC30F
                             Select Case Typ
                                 Case 0  '通常データ
                                     For i = 0 To Hi - 1
@@ -203,7 +203,7 @@ Module FileOpenSave
                                         BaseAdr = BaseAdrO + Adr + i
                                         Data = Val("&H" & Mid(st, 10 + 2 * i, 2))
                                         ' The window is &HC00 (3072) bytes here. It is &H2000
-                                        ' (8192) for 831/577 and &H1000 (4096) for 591/589, all
+                                        ' (8192) for dsPIC33F/PIC24H and &H1000 (4096) for PIC24FJ/PIC24FK, all
                                         ' within TestMemData's 10240 bytes.
                                         If BaseAdr >= &H1000000 And BaseAdr < &H1000C00 Then
                                             TestMemData(BaseAdr - &H1000000) = Data
@@ -219,7 +219,7 @@ Module FileOpenSave
                                 Case 4
                                     BaseAdrO = Convert.ToInt32(Mid(st, 10, 4), 16) * &H10000
                             End Select
-                        Case 831, 577
+                        Case dsPIC33F, PIC24H
                             Select Case Typ
                                 Case 0  '通常データ
                                     For i = 0 To Hi - 1
@@ -235,7 +235,7 @@ Module FileOpenSave
                                 Case 4
                                     BaseAdrO = Convert.ToInt32(Mid(st, 10, 4), 16) * &H10000
                             End Select
-                        Case 591
+                        Case PIC24FJ
                             Select Case Typ
                                 Case 0  '通常データ
                                     For i = 0 To Hi - 1
@@ -251,7 +251,7 @@ Module FileOpenSave
                                 Case 4
                                     BaseAdrO = Convert.ToInt32(Mid(st, 10, 4), 16) * &H10000
                             End Select
-                        Case 589
+                        Case PIC24FK
                             Select Case Typ
                                 Case 0  '通常データ
                                     For i = 0 To Hi - 1
@@ -679,7 +679,7 @@ Module FileOpenSave
                         Adr = System.Convert.ToInt32(Mid(st, 4, 4), 16)
                         Lo = Val("&H" & Mid(st, 8, 2))
                         Select Case Device.Family
-                            Case 783
+                            Case dsPIC30F
                                 Select Case Lo
                                     Case 0  '通常データ
                                         For i = 0 To Hi - 1
@@ -785,7 +785,7 @@ Module FileOpenSave
                                     Case 4
                                         BaseAdrO = Convert.ToInt32(Mid(st, 10, 4), 16) * &H10000
                                 End Select
-                            Case 831, 577
+                            Case dsPIC33F, PIC24H
                                 Select Case Lo
                                     Case 0  '通常データ
                                         For i = 0 To Hi - 1
@@ -864,7 +864,7 @@ Module FileOpenSave
                                     Case 4
                                         BaseAdrO = Convert.ToInt32(Mid(st, 10, 4), 16) * &H10000
                                 End Select
-                            Case 591
+                            Case PIC24FJ
                                 Select Case Lo
                                     Case 0  '通常データ
                                         For i = 0 To Hi - 1
@@ -902,7 +902,7 @@ Module FileOpenSave
                                     Case 4
                                         BaseAdrO = Convert.ToInt32(Mid(st, 10, 4), 16) * &H10000
                                 End Select
-                            Case 589
+                            Case PIC24FK
                                 Select Case Lo
                                     Case 0  '通常データ
                                         For i = 0 To Hi - 1
@@ -979,9 +979,9 @@ Module FileOpenSave
                 Loop
 
                 ' Defaults apply only when no config byte arrived. Every BufL/BufH entry becomes
-                ' &HFF: seven words for 783 and eight for 831, 577 and 589.
+                ' &HFF: seven words for dsPIC30F and eight for dsPIC33F, PIC24H and PIC24FK.
                 Select Case Device.Family
-                    Case 783
+                    Case dsPIC30F
                         If ConfigExist = False Then
                             Language.Info = "Hexファイル中にコンフィギュレーション・ワードの記述がありません！"
                             Language.UpdateInfo()
@@ -1001,7 +1001,7 @@ Module FileOpenSave
                             Device.BufL(6) = &HFF
                             Device.BufH(6) = &HFF
                         End If
-                    Case 831, 577, 589
+                    Case dsPIC33F, PIC24H, PIC24FK
                         If ConfigExist = False Then
                             Language.Info = "Hexファイル中にコンフィギュレーション・ワードの記述がありません！"
                             Language.UpdateInfo()
@@ -1027,7 +1027,7 @@ Module FileOpenSave
                     ' the high byte at +1. These bytes are read even if the file had no data
                     ' there, so they then reflect whatever CodeInHex held before. Config3 is
                     ' &HFFFF when Config3Mem is 0.
-                    Case 591
+                    Case PIC24FJ
                         If Device.Config3Mem > 0 Then
                             Device.bufConfig3 = CodeInHex(Device.Config3Mem * 2 + 1) * 256 + CodeInHex(Device.Config3Mem * 2)
                         Else
@@ -1581,7 +1581,7 @@ Module FileOpenSave
                 ' ConfigNMem (low) and +1 (high), masked with MaskConfigN, and the next two bytes
                 ' are set to zero as padding. After a load Code shares its array with CodeInHex,
                 ' so these writes change CodeInHex too.
-                If Device.Family = 591 Then
+                If Device.Family = PIC24FJ Then
                     If Device.Config3Mem > 0 Then
                         Code(Device.Config3Mem * 2) = Device.Config3 And Device.MaskConfig3 And &HFF
                         Code(Device.Config3Mem * 2 + 1) = (Device.Config3 And Device.MaskConfig3) >> 8 And &HFF
@@ -1705,7 +1705,7 @@ Module FileOpenSave
                 ' Output therefore ends here with its own EOF record and close. The &H01F0 config
                 ' block, user IDs and UnitIDs below are not written, and because of Exit Sub the
                 ' close at the end of the Try is not reached.
-                If Device.Family = 591 Then
+                If Device.Family = PIC24FJ Then
                     If SaveFile Then
                         PrintLine(1, ":00000001FF")
                         FileClose(1) '*** ファイルをクローズ ***
@@ -1761,7 +1761,7 @@ Module FileOpenSave
 
                 ' The length depends on how many words this record carries: 10 means four words
                 ' (Cfg 4..7), 0C means three words (Cfg 4..6).
-                If Device.Family = 783 Then         'dsPIC30F10x0/20x0/30x0
+                If Device.Family = dsPIC30F Then         'dsPIC30F10x0/20x0/30x0
                     If Device.DevName = "dsPIC30F1010" Or Device.DevName = "dsPIC30F2020" Or Device.DevName = "dsPIC30F2023" Then
                         sRec = "10"
                     Else
@@ -1794,7 +1794,7 @@ Module FileOpenSave
 
                 ' This condition must pick the same devices as the sRec choice above, or the
                 ' length field will not match the data.
-                If (Device.Family <> 783) Or (Device.DevName = "dsPIC30F1010" Or Device.DevName = "dsPIC30F2020" Or Device.DevName = "dsPIC30F2023") Then
+                If (Device.Family <> dsPIC30F) Or (Device.DevName = "dsPIC30F1010" Or Device.DevName = "dsPIC30F2020" Or Device.DevName = "dsPIC30F2023") Then
                     sDat = sDat & Dec2Hex(Device.CfgL(7), 2) : Chk += Device.CfgL(7)
                     sDat = sDat & Dec2Hex(Device.CfgH(7), 2) : Chk += Device.CfgH(7)
                     sDat = sDat & Dec2Hex(0 And &HFF, 4) : Chk += 0 + 0
@@ -1810,7 +1810,7 @@ Module FileOpenSave
                 End If
 
                 ' This family stops after the config block, with no user ID record.
-                If Device.Family = 589 Then
+                If Device.Family = PIC24FK Then
                     If SaveFile Then
                         PrintLine(1, ":00000001FF")
                         FileClose(1) '*** ファイルをクローズ ***
@@ -1823,7 +1823,7 @@ Module FileOpenSave
                     Exit Sub
                 End If
 
-                If Device.Family <> 783 Then
+                If Device.Family <> dsPIC30F Then
 
                     ' In Like, ? matches one character and * matches any run. Matching names get
                     ' an 08 record with two user IDs; all others get 10 with four.

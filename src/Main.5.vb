@@ -105,7 +105,7 @@ Partial Public Class Main
     End Sub
 
     ''' <summary>
-    ''' Refreshes the same fields for the 24-bit family. Family 591 uses three 16-bit words, and
+    ''' Refreshes the same fields for the 24-bit family. Family PIC24FJ uses three 16-bit words, and
     ''' every other family uses nine low/high byte pairs.
     ''' </summary>
     Private Sub コンフィグ表示２４ビット()
@@ -115,7 +115,7 @@ Partial Public Class Main
 
         Dim s As String
 
-        If Device.Family = 591 Then
+        If Device.Family = PIC24FJ Then
             ' Each word is shown as four hex digits after masking.
             txtCW1.Text = Routine.Dec2Hex(Device.Config1 And Device.MaskConfig1, 4)
             txtCW2.Text = Routine.Dec2Hex(Device.Config2 And Device.MaskConfig2, 4)

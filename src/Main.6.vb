@@ -9,7 +9,7 @@ Partial Public Class Main
     ''' Walks the loaded definition table row by row and builds, for each configuration word, a
     ''' running total, a default, a mask and a current value. Core picks the layout: 12 and 14 use
     ''' CONFIG1 and CONFIG2, 16 uses CONFIG1L to CONFIG7H by name, and 24 uses CW1 to CW3 for family
-    ''' 591 and column 4 addresses otherwise. For Core 16, and for Core 24 outside family 591, the
+    ''' PIC24FJ and column 4 addresses otherwise. For Core 16, and for Core 24 outside family PIC24FJ, the
     ''' matching txtCfg field shows the current value through Dec2Hex.
     ''' </summary>
     Private Sub コンフィグ定義ファイル初期設定()
@@ -21,7 +21,7 @@ Partial Public Class Main
         Dim tmp1, tmp2 As String
         ' Every field starts disabled, and only a matching row with a nonzero group number enables
         ' one, so words the table never names stay disabled. For Core 12 and 14, and for family
-        ' 591, this method enables no field at all.
+        ' PIC24FJ, this method enables no field at all.
         txtCfg1L.Enabled = False
         txtCfg2L.Enabled = False
         txtCfg3L.Enabled = False
@@ -275,9 +275,9 @@ Partial Public Class Main
                     End If
                 End If
                 If Core = 24 Then
-                    ' Family 591 matches rows by the names CW1 to CW3 and only fills Config1 to
+                    ' Family PIC24FJ matches rows by the names CW1 to CW3 and only fills Config1 to
                     ' Config3, without touching any field.
-                    If Family = 591 Then
+                    If Family = PIC24FJ Then
                         'CSVの特定の場所に記述してあるコンフィグの値を取得
                         If コンフィグワード(側II, 0) = "CW1" Then
                             ' CW1's default is the running total alone, while CW2 and CW3 add
@@ -315,7 +315,7 @@ Partial Public Class Main
                             DefL(0) = (VB.Val(コンフィグワード(側II, 5))) + TmpL(0)
                             ' Both mask forms give the same byte while column 5 lies in 0..255;
                             ' for example, 64 gives 191 either way.
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskL(0) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskL(0) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -334,7 +334,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF80001 Then
                             If tmp1 = "0" Then TmpH(0) = TmpH(0) + VB.Val(コンフィグワード(側II, 8))
                             DefH(0) = (VB.Val(コンフィグワード(側II, 5))) + TmpH(0)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskH(0) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskH(0) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -350,7 +350,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF80002 Then
                             If tmp1 = "0" Then TmpL(1) = TmpL(1) + VB.Val(コンフィグワード(側II, 8))
                             DefL(1) = (VB.Val(コンフィグワード(側II, 5))) + TmpL(1)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskL(1) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskL(1) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -372,7 +372,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF80003 Then
                             If tmp1 = "0" Then TmpH(1) = TmpH(1) + VB.Val(コンフィグワード(側II, 8))
                             DefH(1) = (VB.Val(コンフィグワード(側II, 5))) + TmpH(1)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskH(1) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskH(1) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -388,7 +388,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF80004 Then
                             If tmp1 = "0" Then TmpL(2) = TmpL(2) + VB.Val(コンフィグワード(側II, 8))
                             DefL(2) = (VB.Val(コンフィグワード(側II, 5))) + TmpL(2)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskL(2) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskL(2) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -404,7 +404,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF80005 Then
                             If tmp1 = "0" Then TmpH(2) = TmpH(2) + VB.Val(コンフィグワード(側II, 8))
                             DefH(2) = (VB.Val(コンフィグワード(側II, 5))) + TmpH(2)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskH(2) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskH(2) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -420,7 +420,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF80006 Then
                             If tmp1 = "0" Then TmpL(3) = TmpL(3) + VB.Val(コンフィグワード(側II, 8))
                             DefL(3) = (VB.Val(コンフィグワード(側II, 5))) + TmpL(3)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskL(3) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskL(3) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -436,7 +436,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF80007 Then
                             If tmp1 = "0" Then TmpH(3) = TmpH(3) + VB.Val(コンフィグワード(側II, 8))
                             DefH(3) = (VB.Val(コンフィグワード(側II, 5))) + TmpH(3)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskH(3) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskH(3) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -452,7 +452,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF80008 Then
                             If tmp1 = "0" Then TmpL(4) = TmpL(4) + VB.Val(コンフィグワード(側II, 8))
                             DefL(4) = (VB.Val(コンフィグワード(側II, 5))) + TmpL(4)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskL(4) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskL(4) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -468,7 +468,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF80009 Then
                             If tmp1 = "0" Then TmpH(4) = TmpH(4) + VB.Val(コンフィグワード(側II, 8))
                             DefH(4) = (VB.Val(コンフィグワード(側II, 5))) + TmpH(4)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskH(4) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskH(4) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -484,7 +484,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF8000A Then
                             If tmp1 = "0" Then TmpL(5) = TmpL(5) + VB.Val(コンフィグワード(側II, 8))
                             DefL(5) = (VB.Val(コンフィグワード(側II, 5))) + TmpL(5)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskL(5) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskL(5) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -500,7 +500,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF8000B Then
                             If tmp1 = "0" Then TmpH(5) = TmpH(5) + VB.Val(コンフィグワード(側II, 8))
                             DefH(5) = (VB.Val(コンフィグワード(側II, 5))) + TmpH(5)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskH(5) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskH(5) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -516,7 +516,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF8000C Then
                             If tmp1 = "0" Then TmpL(6) = TmpL(6) + VB.Val(コンフィグワード(側II, 8))
                             DefL(6) = (VB.Val(コンフィグワード(側II, 5))) + TmpL(6)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskL(6) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskL(6) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -532,7 +532,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF8000D Then
                             If tmp1 = "0" Then TmpH(6) = TmpH(6) + VB.Val(コンフィグワード(側II, 8))
                             DefH(6) = (VB.Val(コンフィグワード(側II, 5))) + TmpH(6)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskH(6) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskH(6) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -548,7 +548,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF8000E Then
                             If tmp1 = "0" Then TmpL(7) = TmpL(7) + VB.Val(コンフィグワード(側II, 8))
                             DefL(7) = (VB.Val(コンフィグワード(側II, 5))) + TmpL(7)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskL(7) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskL(7) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -564,7 +564,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF8000F Then
                             If tmp1 = "0" Then TmpH(7) = TmpH(7) + VB.Val(コンフィグワード(側II, 8))
                             DefH(7) = (VB.Val(コンフィグワード(側II, 5))) + TmpH(7)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskH(7) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskH(7) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -580,7 +580,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF80010 Then
                             If tmp1 = "0" Then TmpL(8) = TmpL(8) + VB.Val(コンフィグワード(側II, 8))
                             DefL(8) = (VB.Val(コンフィグワード(側II, 5))) + TmpL(8)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskL(8) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskL(8) = 255 - (VB.Val(コンフィグワード(側II, 5)))
@@ -596,7 +596,7 @@ Partial Public Class Main
                         If VB.Val(コンフィグワード(側II, 4) & "&") = &HF80011 Then
                             If tmp1 = "0" Then TmpH(8) = TmpH(8) + VB.Val(コンフィグワード(側II, 8))
                             DefH(8) = (VB.Val(コンフィグワード(側II, 5))) + TmpH(8)
-                            If (Family = 783) Then
+                            If (Family = dsPIC30F) Then
                                 MaskH(8) = Not (VB.Val(コンフィグワード(側II, 5))) And 255
                             Else
                                 MaskH(8) = 255 - (VB.Val(コンフィグワード(側II, 5)))

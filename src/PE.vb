@@ -1497,7 +1497,7 @@ Module PE
 
         ' 591 is &H24F. The same fixed values that Write_Code_EX puts in the write image replace
         ' whatever was read at the configuration word locations.
-        If Device.Family = 591 Then
+        If Device.Family = PIC24FJ Then
             If Device.Config3Mem > 0 Then
                 FileOpenSave.CodeInDevice(Device.Config3Mem * 2 + 0) = &HFF
                 FileOpenSave.CodeInDevice(Device.Config3Mem * 2 + 1) = &HFF
@@ -1734,7 +1734,7 @@ Module PE
         ' 591 is &H24F. The image bytes at the configuration word locations are overwritten with
         ' fixed values before rows are built, so rows never carry the file's configuration values.
         ' Those values are written by EX_PROGW in Write_Config_24F_EX.
-        If Device.Family = 591 Then
+        If Device.Family = PIC24FJ Then
             If Device.Config3Mem > 0 Then
                 ' Each location is four little-endian bytes; this one becomes &H00FFFF.
                 FileOpenSave.Code(Device.Config3Mem * 2 + 0) = &HFF
@@ -1881,7 +1881,7 @@ Module PE
             Case &H24F : DL = 128 : NB = &H40
         End Select
 
-        If Device.Family = 591 Then
+        If Device.Family = PIC24FJ Then
             If Device.Config3Mem > 0 Then
                 FileOpenSave.Code(Device.Config3Mem * 2 + 0) = &HFF
                 FileOpenSave.Code(Device.Config3Mem * 2 + 1) = &HFF

@@ -308,7 +308,7 @@ Partial Module SIX_Instruction
 
                 End Select
 
-            Case 831, 577
+            Case dsPIC33F, PIC24H
 
                 Select Case ProgType
                     Case STK200
@@ -356,7 +356,7 @@ Partial Module SIX_Instruction
                         If WriteCount = 0 Then Write_Data_Bytes(112)
                 End Select
 
-            Case 591, 589
+            Case PIC24FJ, PIC24FK
                 Select Case ProgType
                     Case STK200
                         For i = 0 To 3
@@ -404,7 +404,7 @@ Partial Module SIX_Instruction
     ''' <summary>
     ''' Sends slots 0 to Times-1 in one write. Times must equal the number of slots filled since the
     ''' last send, because unfilled slots still hold older bytes. The buffer must hold Times slots.
-    ''' For example, five 831/577 slots need 560 bytes.
+    ''' For example, five dsPIC33F/PIC24H slots need 560 bytes.
     ''' </summary>
     Public Sub SIX_NTime(ByVal Times As Integer)
         Select Case ProgType
@@ -413,10 +413,10 @@ Partial Module SIX_Instruction
                 Select Case Family
                     Case dsPIC30F
                         Write_Data_Bytes(56 * Times)
-                    Case 831, 577
+                    Case dsPIC33F, PIC24H
                         Write_Data_Bytes(112 * Times)
 
-                    Case 591, 589
+                    Case PIC24FJ, PIC24FK
                         Write_Data_Bytes(84 * Times)
 
                 End Select
@@ -471,7 +471,7 @@ Partial Module SIX_Instruction
                 SIX(&H0, 5)
                 SIX_NTime(5)
 
-            Case 831, 577
+            Case dsPIC33F, PIC24H
 
                 SIX(&HA8E761, 1)
                 SIX(&H0, 2)
@@ -483,7 +483,7 @@ Partial Module SIX_Instruction
                 ' continue until it has passed.
                 us(2000)
 
-            Case 591, 589
+            Case PIC24FJ, PIC24FK
 
                 SIX(&HA8E761, 1)
                 SIX(&H0, 2)
@@ -516,7 +516,7 @@ Partial Module SIX_Instruction
                 SIX(&H0, 5)
                 SIX_NTime(5)
 
-            Case 831, 577
+            Case dsPIC33F, PIC24H
 
                 SIX(&HA8E761, 1)
                 SIX(&H0, 2)
@@ -527,7 +527,7 @@ Partial Module SIX_Instruction
                 ' Blocks for 330 ms after the burst is sent.
                 ms(330)
 
-            Case 591, 589
+            Case PIC24FJ, PIC24FK
                 'Modified 7/30/2009
                 SIX(&HA8E761, 1)
                 SIX(&H0, 2)
@@ -568,14 +568,14 @@ Partial Module SIX_Instruction
                 End Select
                 'End Modified 7/30/2009
 
-            Case 831, 577
+            Case dsPIC33F, PIC24H
 
                 SIX(&H40200, 1)
                 SIX(&H40200, 2)
                 SIX(&H0, 3)
                 SIX_NTime(3)
 
-            Case 591, 589
+            Case PIC24FJ, PIC24FK
 
                 SIX(&H0, 1)
                 SIX(&H40200, 2)
@@ -599,12 +599,12 @@ Partial Module SIX_Instruction
                 SIX(&H40100, 1)
                 SIX(&H0, 2)
 
-            Case 831, 577
+            Case dsPIC33F, PIC24H
 
                 SIX(&H40200, 1)
                 SIX(&H0, 2)
 
-            Case 591, 589
+            Case PIC24FJ, PIC24FK
 
                 SIX(&H40200, 1)
                 SIX(&H0, 2)

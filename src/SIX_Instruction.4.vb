@@ -14,7 +14,7 @@ Partial Module SIX_Instruction
         ' limit, so if the bit stays set this never returns. Other families skip polling, and the
         ' result is always True.
         Select Case Device.Family
-            Case 831, 577
+            Case dsPIC33F, PIC24H
                 Do Until temp1 <> &H8000
                     ' Wn And &HF keeps only the low four bits, so only 0–15 are distinct and 16
                     ' acts as 0.
@@ -31,7 +31,7 @@ Partial Module SIX_Instruction
                     temp1 = ret And &H8000
                 Loop
 
-            Case 591
+            Case PIC24FJ
                 Do Until temp1 <> &H8000
                     SIX(&H40200, 1)
                     SIX(&H0, 2)
@@ -44,8 +44,8 @@ Partial Module SIX_Instruction
                     temp1 = ret And &H8000
                 Loop
 
-            Case 589
-                ' This differs from family 591 only by one more zero word in slot 6 before the
+            Case PIC24FK
+                ' This differs from family PIC24FJ only by one more zero word in slot 6 before the
                 ' read.
                 Do Until temp1 <> &H8000
                     SIX(&H40200, 1)
@@ -73,7 +73,7 @@ Partial Module SIX_Instruction
     ''' <remarks>1つのコマンドを送る度に「ByVal WriteCount」は「0」</remarks>
     Public Function REGOUT(ByVal WriteCount As Integer) As Integer
 
-        ' Families other than 783, 831, 577, 591 and 589, and ProgType values other than JDM, RCD, LVP
+        ' Families other than dsPIC30F, dsPIC33F, PIC24H, PIC24FJ and PIC24FK, and ProgType values other than JDM, RCD, LVP
         ' and HVP, fall through and return 0.
         Dim Reg As String
         Dim myCount As Integer
@@ -102,7 +102,7 @@ Partial Module SIX_Instruction
         'SIX命令で使うピンの設定
         Select Case Device.Family
 
-            Case 783
+            Case dsPIC30F
 
                 If Writer.ProgType = JDM Or Writer.ProgType = RCD Then
                     Writer.Clock_High()
@@ -201,7 +201,7 @@ Partial Module SIX_Instruction
                 End If
                 'ProgType End
 
-            Case 831, 577
+            Case dsPIC33F, PIC24H
                 If Writer.ProgType = JDM Or Writer.ProgType = RCD Then
                     Writer.Clock_High()
                     Writer.Data_High()
@@ -299,7 +299,7 @@ Partial Module SIX_Instruction
                     End If
                 End If
 
-            Case 591, 589
+            Case PIC24FJ, PIC24FK
                 If Writer.ProgType = JDM Or Writer.ProgType = RCD Then
                     Writer.Clock_High()
                     Writer.Data_High()

@@ -965,7 +965,7 @@ Partial Module SIX_Instruction
 
         ' The image is patched before programming, so the row holding the configuration words
         ' carries these values over whatever the loaded file had there.
-        If Device.Family = 591 Then
+        If Device.Family = PIC24FJ Then
             'Writes the default configuration words at the end of flash
             If Device.Config3Mem > 0 Then
                 ' Each instruction takes 2 addresses and 4 bytes in Code, so the word at address A
@@ -1112,12 +1112,12 @@ Partial Module SIX_Instruction
 
             Initiate_Write_Cycle()
 
-            ' Families 831 and 577 poll WR with 0 and keep the PC. Families 591 and 589 poll with
+            ' Families dsPIC33F and PIC24H poll WR with 0 and keep the PC. Families PIC24FJ and PIC24FK poll with
             ' 2 and then reset it. Any other family neither polls nor resets before the next row.
             Select Case Device.Family
-                Case 831, 577
+                Case dsPIC33F, PIC24H
                     Polling_WR_bit(0)
-                Case 591, 589
+                Case PIC24FJ, PIC24FK
                     Polling_WR_bit(2)
                     Reset_Device_Internal_PC()
             End Select

@@ -562,9 +562,9 @@ Partial Module SIX_Instruction
     Public Sub SIX_Write_Exec_24H()
         Dim Addr1F As Integer
         Dim I As Integer, J As Integer, K As Integer
-        ' The extra GS steps run only for family 831 parts whose name contains "GS".
+        ' The extra GS steps run only for family dsPIC33F parts whose name contains "GS".
         Dim GSFlag As Boolean = False
-        If Device.Family = 831 Then
+        If Device.Family = dsPIC33F Then
             If Device.DevName.Contains("GS") Then
                 GSFlag = True
             End If

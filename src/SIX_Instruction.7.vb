@@ -742,7 +742,7 @@ Partial Module SIX_Instruction
 
     ''' <summary>
     ''' Reads (CodeMem + 2) words into CodeInDevice, four instructions per pass in the same 16-byte
-    ''' layout the write routines use. For family 591 it then overwrites the configuration words
+    ''' layout the write routines use. For family PIC24FJ it then overwrites the configuration words
     ''' with fixed values.
     ''' </summary>
     Public Sub SIX_Read_Code_Memory()
@@ -771,10 +771,10 @@ Partial Module SIX_Instruction
             PICProg4U.Main.ProgBarStart(Bt2)
             System.Windows.Forms.Application.DoEvents()
 
-            If Device.Family <> 783 Then
+            If Device.Family <> dsPIC30F Then
                 ' W6 holds only 16 bits, so TBLPAG and W6 are reloaded every 131072 bytes, which
                 ' is 65536 words. At Bt2 = 131072, Lo = 0x10000, Hi = 0x010 (TBLPAG 1) and Bt1 = 0
-                ' (W6 0). Family 783 never reloads after the first setup.
+                ' (W6 0). Family dsPIC30F never reloads after the first setup.
                 If Bt2 Mod 131072 = 0 Then
                     Lo = CInt(CLng(Bt2 / 2) And &HFFFFFF)   'Bt2/2 because one word = 2 bytes
                     Hi = (Lo >> 12) And &HFF0
@@ -871,7 +871,7 @@ Partial Module SIX_Instruction
         Next
         PICProg4U.Main.ProgBarStop()
         'fill the config words with fixed values
-        If Device.Family = 591 Then
+        If Device.Family = PIC24FJ Then
             ' Buffer index = config address * 2. The bytes written here replace what the loop
             ' read. For Config1, 255 then 127 make the low word 0x7FFF.
             If Device.Config3Mem > 0 Then

@@ -94,7 +94,7 @@ Partial Module SIX_Instruction
 
     ''' <summary>
     ''' Reads code memory in blocks: a whole block's command queue goes out in one transfer, and the
-    ''' returned samples are decoded bit by bit. It handles families 783, 831, 577 and 591; for any
+    ''' returned samples are decoded bit by bit. It handles families dsPIC30F, dsPIC33F, PIC24H and PIC24FJ; for any
     ''' other family it returns without reading.
     ''' </summary>
     Sub SIX_Read_Code_Memory_BB()
@@ -129,22 +129,22 @@ Partial Module SIX_Instruction
             ' NumFrm + 1 frames of 16 bytes must equal CntB: 16 * 16 = 256 and 8 * 16 = 128.
             ' Families not listed here are also absent from the next Select, so nothing is read
             ' for them.
-            Case 783 'PIC24FJ128GB1/GB4 (BB/PT), others later
+            Case dsPIC30F 'PIC24FJ128GB1/GB4 (BB/PT), others later
                 NumFrm = 15
                 CntB = 256
-            Case 831 'PIC24FJ256GB3x0 (BB/PT)
+            Case dsPIC33F 'PIC24FJ256GB3x0 (BB/PT)
                 NumFrm = 7
                 CntB = 128
-            Case 577 'PIC24FJ128GB2x0/GB3x0/GB5x0/GB6x0 (BB/PT)
+            Case PIC24H 'PIC24FJ128GB2x0/GB3x0/GB5x0/GB6x0 (BB/PT)
                 NumFrm = 7
                 CntB = 128
-            Case 591 'PIC24FJ256GA/GB1/DA/DB2/DC/DD1 (BB/PT)
+            Case PIC24FJ 'PIC24FJ256GA/GB1/DA/DB2/DC/DD1 (BB/PT)
                 NumFrm = 7
                 CntB = 128
         End Select
 
         Select Case Device.Family
-            Case 783, 831, 577, 591 'PIC24FJ128GB1/GB4 (BB/PT), others later
+            Case dsPIC30F, dsPIC33F, PIC24H, PIC24FJ 'PIC24FJ128GB1/GB4 (BB/PT), others later
                 ' FLASH_pointer is 0 here, so TBLPAG and LSB are both 0.
                 Exit_Reset_Vector()
                 FLASH_pointer = 0
@@ -164,10 +164,10 @@ Partial Module SIX_Instruction
                     If Writer.ProgType = EnumType.PIC24_Int_4Pin_HI Or Writer.ProgType = EnumType.PIC24_Int_5Pin_Full Then Writer.FT_Reset()   '************
 
                     'Move pointer forward through memory
-                    If Device.Family <> 783 Then
+                    If Device.Family <> dsPIC30F Then
                         ' 131072 bytes is 65536 pointer units, where the low 16 bits wrap and the
                         ' page must advance. At CntC0 = 0 this repeats the setup already sent.
-                        ' Family 783 never reloads the page here.
+                        ' Family dsPIC30F never reloads the page here.
                         If CntC0 Mod 131072 = 0 Then 'After every 131072 bytes read
                             ' Example: CntC0 = 262144 gives FLASH_pointer 0x20000, TBLPAG 0x020
                             ' and LSB 0.
@@ -242,9 +242,9 @@ Partial Module SIX_Instruction
                         SIX(&H0, (48 + IBuff)) 'NOP
                         Data = REGOUT(49 + IBuff)
                         SIX(&H0, (50 + IBuff)) 'NOP
-                        If Device.Family = 783 Then
+                        If Device.Family = dsPIC30F Then
                             ' This is the last command of each frame and the only one that differs
-                            ' between 783 and the other families.
+                            ' between dsPIC30F and the other families.
                             SIX(&H40100, (51 + IBuff))
                         Else
                             SIX(&H40200, (51 + IBuff))
@@ -253,9 +253,9 @@ Partial Module SIX_Instruction
                     Next
 
                     Select Case Device.Family
-                        Case 783 '46592 bytes
+                        Case dsPIC30F '46592 bytes
                             ' The byte count must equal frames * 52 slots * slot width: 16 * 52 *
-                            ' 56 = 46592. It matches the 831/577 size only because their slot
+                            ' 56 = 46592. It matches the dsPIC33F/PIC24H size only because their slot
                             ' width is doubled and their frame count halved.
                             SerialPort.Write_Data_Bytes(46592)
                             SerialPort.Read_Data_Bytes(46592)
@@ -379,7 +379,7 @@ Partial Module SIX_Instruction
 
                             Next
 
-                        Case 831, 577 '46592 bytes
+                        Case dsPIC33F, PIC24H '46592 bytes
                             SerialPort.Write_Data_Bytes(46592)
                             ' 8 frames * 52 slots * 112 bytes = 46592.
                             SerialPort.Read_Data_Bytes(46592)
@@ -490,9 +490,9 @@ Partial Module SIX_Instruction
 
                             Next
 
-                        ' Only 591 reaches this case, because the outer Select admits no 589. 8
+                        ' Only PIC24FJ reaches this case, because the outer Select admits no PIC24FK. 8
                         ' frames * 52 slots * 84 bytes = 34944.
-                        Case 591, 589 '34944 bytes
+                        Case PIC24FJ, PIC24FK '34944 bytes
                             SerialPort.Write_Data_Bytes(34944)
                             SerialPort.Read_Data_Bytes(34944)
 
@@ -605,7 +605,7 @@ Partial Module SIX_Instruction
 
                 ' These defaults overwrite whatever was read at the config addresses, so they must
                 ' come after the read loop.
-                If Device.Family = 591 Then
+                If Device.Family = PIC24FJ Then
                     'Set the config values since the part doesn't have fitted config bits.
                     'Use default or copy from another part if available.
                     If Device.Config3Mem > 0 Then
@@ -817,7 +817,7 @@ Partial Module SIX_Instruction
 
         ' Same defaults as the block reader, applied after the read so they replace the bytes read
         ' there.
-        If Device.Family = 591 Then
+        If Device.Family = PIC24FJ Then
             'Set the config values since the part doesn't have fitted config bits.
             'Use default or copy from another part if available.
             If Device.Config3Mem > 0 Then

@@ -62,7 +62,7 @@ Partial Module SIX_Instruction
 
         Dim Counter_max As Integer
 
-        If Device.Family = 589 Then
+        If Device.Family = PIC24FK Then
             Counter_max = 8
         Else
             Counter_max = 11
@@ -243,7 +243,7 @@ Partial Module SIX_Instruction
         Dim temp As Integer
         Dim Counter_max As Integer
 
-        If Device.Family = 589 Then
+        If Device.Family = PIC24FK Then
             Counter_max = 8
         Else
             Counter_max = 11

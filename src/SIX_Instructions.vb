@@ -226,7 +226,7 @@ Partial Module SIX_Instruction
         SIX_NTime(3)
 
         Dim TestMemWords As Integer
-        If Device.Family = 783 Then
+        If Device.Family = dsPIC30F Then
             TestMemWords = 1470
         Else
             TestMemWords = 4094
@@ -400,26 +400,26 @@ Partial Module SIX_Instruction
         Dim Loop_Groesse As Integer
         Dim Addressscot As Integer
         ' RowWord3 must equal (RowWord2 + 1) * 16, because each inner pass fills 16 bytes
-        ' (Addressscot = i * 16). That gives 16 * 16 = 256 for 783 and 8 * 16 = 128 for the
+        ' (Addressscot = i * 16). That gives 16 * 16 = 256 for dsPIC30F and 8 * 16 = 128 for the
         ' others.
         Select Case Device.Family
-            Case 783
+            Case dsPIC30F
                 TestMemWords = 1470
                 RowWord2 = 15
                 RowWord3 = 256
-            Case 831
+            Case dsPIC33F
                 TestMemWords = Device.TestMem
                 RowWord2 = 7
                 RowWord3 = 128
-            Case 577
+            Case PIC24H
                 TestMemWords = Device.TestMem
                 RowWord2 = 7
                 RowWord3 = 128
-            Case 591
+            Case PIC24FJ
                 TestMemWords = Device.TestMem
                 RowWord2 = 7
                 RowWord3 = 128
-            Case 589
+            Case PIC24FK
                 TestMemWords = Device.TestMem
                 RowWord2 = 7
                 RowWord3 = 128
@@ -427,7 +427,7 @@ Partial Module SIX_Instruction
 
         Main.ProgBarSet(0, (TestMemWords + 2) * 2 - 1, 0, 2)
 
-        ' This is an inclusive last-byte bound stepping by one row. For 783, 0 To 2943 Step 256
+        ' This is an inclusive last-byte bound stepping by one row. For dsPIC30F, 0 To 2943 Step 256
         ' gives 12 rows, the last at 2816 writing up to index 3070.
         For TestMemAdr As Integer = 0 To (TestMemWords + 2) * 2 - 1 Step RowWord3
             Writer.FT_Reset()
@@ -436,7 +436,7 @@ Partial Module SIX_Instruction
             Application.DoEvents()
 
             ' Each read uses 46 slots, and i * 46 keeps slot numbers unique in the row. That is 16
-            ' * 46 = 736 slots for 783 and 8 * 46 = 368 for the others.
+            ' * 46 = 736 slots for dsPIC30F and 8 * 46 = 368 for the others.
             For i As Integer = 0 To RowWord2
                 Loop_Groesse = i * 46
 
@@ -517,7 +517,7 @@ Partial Module SIX_Instruction
                 SIX(0, 43 + Loop_Groesse)
                 Call REGOUT(44 + Loop_Groesse)
                 '----------------------------------------------------------------------------
-                If Device.Family = 783 Then
+                If Device.Family = dsPIC30F Then
                     SIX(&H40100, 45 + Loop_Groesse)
                 Else
                     SIX(&H40200, 45 + Loop_Groesse)
@@ -528,7 +528,7 @@ Partial Module SIX_Instruction
             Next
 
             Select Case Device.Family
-                Case 783
+                Case dsPIC30F
 
                     ' 41216 = 736 slots * 56 bytes. Offsets below are (slot - 1) * 56, so REGOUT
                     ' slots 29, 32, 35, 38, 41 and 44 start at 1568, 1736, 1904, 2072, 2240 and
@@ -656,7 +656,7 @@ Partial Module SIX_Instruction
 
                     Next
 
-                Case 831, 577, 591, 589
+                Case dsPIC33F, PIC24H, PIC24FJ, PIC24FK
 
                     ' The same byte count here is 368 slots * 112 bytes. REGOUT slots 29 to 44
                     ' start at 28 * 112 = 3136 through 43 * 112 = 4816.

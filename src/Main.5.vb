@@ -15,8 +15,8 @@ Partial Public Class Main
         デバイスＩＤ表示更新()
 
         'コンフィグ
-        If Device.Family = 398 Then
-            ' Family 398 fills only the first four pairs. txtCfg5 to txtCfg7 are not assigned here
+        If Device.Family = PIC18FJ Then
+            ' Family PIC18FJ fills only the first four pairs. txtCfg5 to txtCfg7 are not assigned here
             ' and keep their previous text.
             txtCfg1L.Text = Routine.Dec2Hex(Device.CfgL(0) And Device.MaskL(0), 2)
             txtCfg1H.Text = Routine.Dec2Hex(Device.CfgH(0) And Device.MaskH(0), 2)
@@ -44,7 +44,7 @@ Partial Public Class Main
         End If
 
         Dim s As String
-        ' The tooltips for indexes 4 to 6 are set for every family, including 398. CfgL, CfgH,
+        ' The tooltips for indexes 4 to 6 are set for every family, including PIC18FJ. CfgL, CfgH,
         ' MaskL and MaskH therefore need at least seven entries even when only four pairs are
         ' displayed.
         s = Convert.ToString((Device.CfgL(0) And Device.MaskL(0)), 2) + "b"

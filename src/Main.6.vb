@@ -152,10 +152,10 @@ Partial Public Class Main
                             txtCfg3L.Text = Dec2Hex(CfgL(2), 2)
                             txtCfg3L.Enabled = True
                         End If
-                        ' For family 398 this check runs after the group-number check, so a zero
+                        ' For family PIC18FJ this check runs after the group-number check, so a zero
                         ' AddrL(2) keeps the field disabled whatever the row says. CONFIG4L does
                         ' the same with AddrL(3) and CONFIG4H with AddrH(3).
-                        If Family = 398 Then
+                        If Family = PIC18FJ Then
                             If AddrL(2) = 0 Then txtCfg3L.Enabled = False
                         End If
                     End If
@@ -182,7 +182,7 @@ Partial Public Class Main
                             txtCfg4L.Text = Dec2Hex(CfgL(3), 2)
                             txtCfg4L.Enabled = True
                         End If
-                        If Family = 398 Then
+                        If Family = PIC18FJ Then
                             If AddrL(3) = 0 Then txtCfg4L.Enabled = False
                         End If
                     End If
@@ -197,7 +197,7 @@ Partial Public Class Main
                             txtCfg4H.Text = Dec2Hex(CfgH(3), 2)
                             txtCfg4H.Enabled = True
                         End If
-                        If Family = 398 Then
+                        If Family = PIC18FJ Then
                             If AddrH(3) = 0 Then txtCfg4H.Enabled = False
                         End If
                     End If

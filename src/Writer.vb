@@ -2488,11 +2488,11 @@ Module Writer
     ' Function:  Public Function LVPStart() As Boolean
     '*******************************************************************************************
     Public Function LVPStart() As Boolean
-        ' Family 397 sends the same three states as the other families, but writes each state
-        ' three times, so every step is held for three output samples instead of one. Family 398
+        ' Family PIC18FK sends the same three states as the other families, but writes each state
+        ' three times, so every step is held for three output samples instead of one. Family PIC18FJ
         ' uses the key sequence instead.
         Select Case Device.Family
-            Case 397
+            Case PIC18FK
                 If Not ポートオープン Then
                     If (接続(921600) = False) Then
                         Return False
@@ -2513,7 +2513,7 @@ Module Writer
 
                 Write_Data_Bytes(9)
 
-            Case 398
+            Case PIC18FJ
                 Enter_ICSP_Mode_18FJ()
 
             Case Else
@@ -2893,7 +2893,7 @@ Module Writer
         End If
 
         Try
-            ' Core 24 and core 16 (except family 398) share JDMPowerUpSequence. A core not listed
+            ' Core 24 and core 16 (except family PIC18FJ) share JDMPowerUpSequence. A core not listed
             ' sends nothing and still returns True.
             Select Case Device.Core
 
@@ -2963,8 +2963,8 @@ Module Writer
 
                 Case 16
 
-                    ' Family 398 uses the key entry instead of the plain power-up sequence.
-                    If Device.Family = 398 Then
+                    ' Family PIC18FJ uses the key entry instead of the plain power-up sequence.
+                    If Device.Family = PIC18FJ Then
                         Enter_ICSP_Mode_18FJ()
                     Else
                         JDMPowerUpSequence()                    'P_U_S

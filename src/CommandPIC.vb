@@ -1048,18 +1048,18 @@ Module CommandPIC
             End If
         End If
 
-        ' ProgCycle 0 uses internal timing, 1 uses external timing, and 2 uses internal timing for
-        ' user ID and config but external timing for everything else.
+        ' ProgCycle BeginOnly uses internal timing, Begin_Wait_End uses external timing, and Begin_Both
+        ' uses internal timing for user ID and config but external timing for everything else.
         Select Case Device.ProgCycle
-            Case 0
+            Case BeginOnly
                 If CommandInternalTiming(BeginProg, TimeOut) = False Then
                     Return (False)
                 End If
-            Case 1
+            Case Begin_Wait_End
                 If CommandExternalTiming(BeginProgOnly, Device.ExtTimingEnd, TimeOut) = False Then
                     Return (False)
                 End If
-            Case 2
+            Case Begin_Both
                 If (MemType = "U") Or (MemType = "C") Then 'User ID or Configure =internal_timing
                     If CommandInternalTiming(BeginProg, TimeOut) = False Then
                         Return (False)
@@ -1123,14 +1123,14 @@ Module CommandPIC
             Return (False)
         End If
 
-        If Device.ProgCycle <> 0 Then
-            ' &H18 is BeginProgOnly and &H8 is BeginProg. This matches the external/internal
-            ' choice in ProgCycle14, except that every nonzero ProgCycle takes the external path.
-            If CommandExternalTiming(&H18, Device.ExtTimingEnd, TimeOut) = False Then
+        If Device.ProgCycle <> BeginOnly Then
+            ' This matches the external/internal choice in ProgCycle14, except that every ProgCycle
+            ' other than BeginOnly takes the external path.
+            If CommandExternalTiming(BeginProgOnly, Device.ExtTimingEnd, TimeOut) = False Then
                 Return (False)
             End If
         Else
-            If CommandInternalTiming(&H8, TimeOut) = False Then
+            If CommandInternalTiming(BeginProg, TimeOut) = False Then
                 Return (False)
             End If
         End If
@@ -1164,7 +1164,7 @@ Module CommandPIC
         End If
 
         ' Both paths wait `wait`: Device.Tprog for program memory, Device.TprogD for data memory.
-        If Device.ProgCycle <> 0 Then
+        If Device.ProgCycle <> BeginOnly Then
             CommandBeginProgOnlyFT245(wait)
         Else
             CommandBeginProgFT245(wait)

@@ -44,7 +44,7 @@ Partial Module Device
         TprogLv = 2000
         TeraLv = 10000 'tERAS
         ExtTimingEnd = 14
-        ProgCycle = 1
+        ProgCycle = Begin_Wait_End
         CFG1 = 0
         CFG2 = 0
 
@@ -200,7 +200,7 @@ Partial Module Device
             TprogLv = 2000
             TeraLv = 10000 'tERAS
             ExtTimingEnd = 14
-            ProgCycle = 1
+            ProgCycle = Begin_Wait_End
             CFG1 = 0 'OSC, WDT, MCLR pullups, GP3pinMCLR...
             CFG2 = 0 'code protection
 
@@ -323,7 +323,7 @@ Partial Module Device
                     Latch = 1
                     TeraLv = 2500 'tERAS
                     ExtTimingEnd = 10
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
                     EraseAlgo = "12F61X_16F61X"
 
                 Case "PIC12F615"
@@ -344,7 +344,7 @@ Partial Module Device
                     Latch = 1
                     TeraLv = 2500 'tERAS
                     ExtTimingEnd = 10
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
                     EraseAlgo = "12F61X_16F61X"
 
                 Case "PIC12F617"
@@ -365,7 +365,7 @@ Partial Module Device
                     Latch = 1
                     TeraLv = 2500 'tERAS
                     ExtTimingEnd = 10
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
                     EraseAlgo = "12F61X_16F61X"
 
                 Case "PIC12F629"
@@ -388,7 +388,7 @@ Partial Module Device
                     TeraLv = 8000 '1st step && 2nd step
                     ExtTimingEnd = 10
                     ' ProgCycle is 2 here, while the 12F609/615/617 cases above use 1.
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
                     EraseAlgo = "12F629_675_16F630_676"
 
                 Case "PIC12F635"
@@ -411,7 +411,7 @@ Partial Module Device
                     Latch = 4
                     TeraLv = 2500 'tERAS
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
                     EraseAlgo = "12F6XX_16F6XX"
 
                 Case "PIC12F675"
@@ -433,7 +433,7 @@ Partial Module Device
                     Latch = 1
                     TeraLv = 8000 '1st step && 2nd step
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
                     EraseAlgo = "12F629_675_16F630_676"
 
                 Case "PIC12F683"
@@ -453,7 +453,7 @@ Partial Module Device
                     Latch = 4
                     TeraLv = 2500 'tERAS
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
                     EraseAlgo = "12F6XX_16F6XX"
 
                 Case "■PIC12F1822"
@@ -480,7 +480,7 @@ Partial Module Device
                     Latch = 16
                     TeraLv = 2500 'tERAS
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
                     EraseAlgo = "12F6XX_16F6XX"
 
                 Case "■PIC12LF1822"
@@ -507,7 +507,7 @@ Partial Module Device
                     Latch = 16
                     TeraLv = 2500 'tERAS
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
                     EraseAlgo = "12F6XX_16F6XX"
 
             End Select
@@ -538,7 +538,7 @@ Partial Module Device
             TprogLv = 2500
             TeraLv = 2500 'tERAS
             ExtTimingEnd = 10
-            ProgCycle = 1
+            ProgCycle = Begin_Wait_End
             CFG1 = 0 'not BO and DEBUG yet !
             CFG2 = 0 'not TIBOR yet !
 
@@ -617,7 +617,7 @@ Partial Module Device
         TprogLv = 2000
         TeraLv = 10000 'tERAS
         ExtTimingEnd = 14
-        ProgCycle = 1
+        ProgCycle = Begin_Wait_End
         CFG1 = 0
         CFG2 = 0
 

@@ -138,7 +138,7 @@ Partial Module Device
                     TeraLv = 2500
 
                     ExtTimingEnd = 10   '書き込み時間延長機能の終端書き込み回数
-                    ProgCycle = 1   'サイクルあたりの書き込み回数に対するサイクル数
+                    ProgCycle = Begin_Wait_End   'サイクルあたりの書き込み回数に対するサイクル数
 
                     Algo = "Vpp1st"
                     EraseAlgo = "12F61X_16F61X"
@@ -169,7 +169,7 @@ Partial Module Device
                     TeraLv = 2500
 
                     ExtTimingEnd = 10
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     Algo = "Vpp1st"
                     EraseAlgo = "12F61X_16F61X"
@@ -201,7 +201,7 @@ Partial Module Device
                     TeraLv = 2500
 
                     ExtTimingEnd = 10
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     Algo = "Vpp1st"
                     EraseAlgo = "12F61X_16F61X"
@@ -230,7 +230,7 @@ Partial Module Device
                     TeraLv = 2500
 
                     ExtTimingEnd = 10
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     Algo = "Vpp1st"
                     EraseAlgo = "12F61X_16F61X"
@@ -260,7 +260,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 0    '書き込み時間延長機能の終端書き込み回数
-                    ProgCycle = 0   'サイクルあたりの書き込み回数に対するサイクル数
+                    ProgCycle = BeginOnly   'サイクルあたりの書き込み回数に対するサイクル数
 
                     Algo = "Vpp1st"
                     EraseAlgo = "16F62X"
@@ -291,7 +291,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 0
-                    ProgCycle = 0
+                    ProgCycle = BeginOnly
 
                     Algo = "Vpp1st"
                     EraseAlgo = "12F6XX_16F6XX"
@@ -319,7 +319,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 0
-                    ProgCycle = 0
+                    ProgCycle = BeginOnly
 
                     Algo = "Vpp1st"
                     EraseAlgo = "16F62X"
@@ -347,7 +347,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 0
-                    ProgCycle = 0
+                    ProgCycle = BeginOnly
 
                     Algo = "Vpp1st"
                     EraseAlgo = "12F6XX_16F6XX"
@@ -382,7 +382,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     ' No Algo assignment, so this part runs with "Vdd1st" from the top, like the
                     ' other entries that omit Algo.
@@ -413,7 +413,7 @@ Partial Module Device
                     TeraLv = 2500
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -443,7 +443,7 @@ Partial Module Device
                     TeraLv = 2500
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -473,7 +473,7 @@ Partial Module Device
                     TeraLv = 2500
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -499,7 +499,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 0
-                    ProgCycle = 0
+                    ProgCycle = BeginOnly
 
                     Algo = "Vpp1st"
                     EraseAlgo = "12F6XX_16F6XX"
@@ -529,7 +529,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F629_675_16F630_676"
 
@@ -556,7 +556,7 @@ Partial Module Device
                     TeraLv = 2500
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -583,7 +583,7 @@ Partial Module Device
                     TeraLv = 2500
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -610,7 +610,7 @@ Partial Module Device
                     TeraLv = 2500
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -637,7 +637,7 @@ Partial Module Device
                     TeraLv = 2500
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -664,7 +664,7 @@ Partial Module Device
                     TeraLv = 2500
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -691,7 +691,7 @@ Partial Module Device
                     TeraLv = 2500
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -718,7 +718,7 @@ Partial Module Device
                     TeraLv = 2500
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -743,7 +743,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 14
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     EraseAlgo = "16F716"
 
@@ -783,7 +783,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 14   '書き込み時間延長機能の終端書き込み回数
-                    ProgCycle = 1   'サイクルあたりの書き込み回数に対するサイクル数
+                    ProgCycle = Begin_Wait_End   'サイクルあたりの書き込み回数に対するサイクル数
 
                     EraseAlgo = "16F7X"
 
@@ -817,7 +817,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     Algo = "Vpp1st"
                     EraseAlgo = "16F7X"
@@ -850,7 +850,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     Algo = "Vpp1st"
                     EraseAlgo = "16F7X"
@@ -880,7 +880,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     Algo = "Vpp1st"
                     EraseAlgo = "16F7X"
@@ -910,7 +910,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     Algo = "Vpp1st"
                     EraseAlgo = "16F7X"
@@ -940,7 +940,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     Algo = "Vpp1st"
                     EraseAlgo = "16F7X"
@@ -970,7 +970,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     Algo = "Vpp1st"
                     EraseAlgo = "16F7X"
@@ -1000,7 +1000,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     Algo = "Vpp1st"
                     EraseAlgo = "16F7X"
@@ -1030,7 +1030,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     Algo = "Vpp1st"
                     EraseAlgo = "16F7X"
@@ -1060,7 +1060,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     Algo = "Vpp1st"
                     EraseAlgo = "16F7X"
@@ -1090,7 +1090,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     Algo = "Vpp1st"
                     EraseAlgo = "16F7X"
@@ -1117,7 +1117,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 14
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     EraseAlgo = "16F7X"
 
@@ -1149,7 +1149,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 14
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     EraseAlgo = "16F7X"
 
@@ -1184,7 +1184,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 14
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     EraseAlgo = "16F7X"
 
@@ -1212,7 +1212,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 14
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     EraseAlgo = "16F7X"
 
@@ -1246,7 +1246,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 14
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     EraseAlgo = "16F7X"
 
@@ -1274,7 +1274,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 14
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     EraseAlgo = "16F7X"
 
@@ -1309,7 +1309,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 14
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     EraseAlgo = "16F7X"
 
@@ -1337,7 +1337,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 14
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     EraseAlgo = "16F7X"
 
@@ -1373,7 +1373,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -1403,7 +1403,7 @@ Partial Module Device
                     ' ExtTimingEnd 23 appears only for PIC16F818, PIC16F819, PIC16F87, PIC16F88
                     ' and the 87XA parts.
                     ExtTimingEnd = 23
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     EraseAlgo = "16F87XA"
 
@@ -1430,7 +1430,7 @@ Partial Module Device
                     TeraLv = 8000
 
                     ExtTimingEnd = 23
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     EraseAlgo = "16F87XA"
 
@@ -1464,7 +1464,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 0
-                    ProgCycle = 0
+                    ProgCycle = BeginOnly
 
                     EraseAlgo = "16F8X"
 
@@ -1493,7 +1493,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 0
-                    ProgCycle = 0
+                    ProgCycle = BeginOnly
                     EraseAlgo = "16F8X"
 
 
@@ -1521,7 +1521,7 @@ Partial Module Device
                     TeraLv = 0
 
                     ExtTimingEnd = 0
-                    ProgCycle = 0
+                    ProgCycle = BeginOnly
 
                     EraseAlgo = "16F8X"
 
@@ -1556,7 +1556,7 @@ Partial Module Device
                     TeraLv = 2000
 
                     ExtTimingEnd = 23
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     EraseAlgo = "16F87XA"
 
@@ -1585,10 +1585,10 @@ Partial Module Device
                     TprogLv = 8000
                     TeraLv = 4000
 
-                    ' The 87X parts pair ExtTimingEnd 0 with ProgCycle 2, unlike the older parts,
-                    ' which set both to 0.
+                    ' The 87X parts pair ExtTimingEnd 0 with ProgCycle Begin_Both, unlike the older
+                    ' parts, which set both to 0.
                     ExtTimingEnd = 0
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "16F87X"
 
@@ -1619,7 +1619,7 @@ Partial Module Device
                     TeraLv = 4000
 
                     ExtTimingEnd = 0
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "16F87X"
 
@@ -1647,7 +1647,7 @@ Partial Module Device
                     TeraLv = 4000
 
                     ExtTimingEnd = 0
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "16F87X"
 
@@ -1675,7 +1675,7 @@ Partial Module Device
                     TeraLv = 4000
 
                     ExtTimingEnd = 0
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "16F87X"
 
@@ -1703,7 +1703,7 @@ Partial Module Device
                     TeraLv = 8000
 
                     ExtTimingEnd = 23
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "16F87XA"
 
@@ -1728,7 +1728,7 @@ Partial Module Device
                     TeraLv = 4000
 
                     ExtTimingEnd = 0
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "16F87X"
 
@@ -1757,7 +1757,7 @@ Partial Module Device
                     TeraLv = 8000
 
                     ExtTimingEnd = 23
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "16F87XA"
 
@@ -1784,7 +1784,7 @@ Partial Module Device
                     TeraLv = 4000
 
                     ExtTimingEnd = 0
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "16F87X"
 
@@ -1813,7 +1813,7 @@ Partial Module Device
                     TeraLv = 8000
 
                     ExtTimingEnd = 23
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "16F87XA"
 
@@ -1838,7 +1838,7 @@ Partial Module Device
                     TeraLv = 4000
 
                     ExtTimingEnd = 0
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "16F87X"
 
@@ -1866,7 +1866,7 @@ Partial Module Device
                     TeraLv = 8000
 
                     ExtTimingEnd = 23
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "16F87XA"
 
@@ -1896,7 +1896,7 @@ Partial Module Device
                     TeraLv = 2000
 
                     ExtTimingEnd = 23
-                    ProgCycle = 1
+                    ProgCycle = Begin_Wait_End
 
                     EraseAlgo = "16F87XA"
 
@@ -1929,7 +1929,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -1960,7 +1960,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -1990,7 +1990,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -2020,7 +2020,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -2050,7 +2050,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -2076,7 +2076,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -2103,7 +2103,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -2129,7 +2129,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -2154,7 +2154,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -2179,7 +2179,7 @@ Partial Module Device
                     TeraLv = 6000
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
                     EraseAlgo = "12F6XX_16F6XX"
 
@@ -2214,7 +2214,7 @@ Partial Module Device
                     Latch = 4
 
                     ExtTimingEnd = 10
-                    ProgCycle = 2
+                    ProgCycle = Begin_Both
 
             End Select
 

@@ -1998,8 +1998,8 @@ Module Prog14
         Dim StartCodeFill As Integer
         StartCodeFill = 0
         Word3F = 0
-        ' ProgCycle 0 selects a WaitTime1 of 8h; any other value selects 18h.
-        If Device.ProgCycle = 0 Then
+        ' ProgCycle BeginOnly selects a WaitTime1 of 8h; any other value selects 18h.
+        If Device.ProgCycle = BeginOnly Then
             WaitTime1 = &H8
         Else
             WaitTime1 = &H18

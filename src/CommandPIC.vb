@@ -200,7 +200,7 @@ Module CommandPIC
             End If
 
         Else
-            Send_ICSP_Command(&H0)                               'CoreInstruction
+            Send_ICSP_Command(LoadConfig)
             Output_ICSP_DATA(data)
         End If
         Return (True)
@@ -1153,13 +1153,13 @@ Module CommandPIC
         ' always follows the cycle.
         Const NeedIncrement As Boolean = False
 
-        ' A cmd other than &H2 or &H3 loads nothing, and the program cycle and Increment still
+        ' A cmd other than LoadProg or LoadData loads nothing, and the program cycle and Increment still
         ' run.
-        If cmd = &H2 Then
+        If cmd = LoadProg Then
             CommandLoadProgFT245(data, NeedIncrement)
         End If
 
-        If cmd = &H3 Then
+        If cmd = LoadData Then
             CommandLoadDataFT245(data, NeedIncrement)
         End If
 

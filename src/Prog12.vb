@@ -30,7 +30,7 @@ Module Prog12
             CommandBeginProgFT245(PrgTiming)                    'プログラム開始（PrgTimingマイクロ秒待機）
         Else
             CommandLoadProg(ワード)       'ワードをロード
-            CommandExternalTiming(8, 14, PrgTiming)
+            CommandExternalTiming(CommandPIC.BeginProg, CommandPIC.EndProg, PrgTiming)
         End If
 
         If VerifyDuringW Then
@@ -322,12 +322,12 @@ Module Prog12
 
         For i = 0 To 7
             CommandLoadProg(データ)
-            CommandExternalTiming(8, 14, 1000)
+            CommandExternalTiming(CommandPIC.BeginProg, CommandPIC.EndProg, 1000)
             CommandReadProg()
             If ((Msb * 256 + Lsb) And &HFFF) = (データ And &HFFF) Then
                 For j = 0 To 10
                     CommandLoadProg(データ)
-                    CommandExternalTiming(8, 14, 1000)
+                    CommandExternalTiming(CommandPIC.BeginProg, CommandPIC.EndProg, 1000)
                 Next j
                 Return True
             End If
@@ -955,8 +955,8 @@ Module Prog12
                 ' per-word FT245 sequence. The second of the two reads is the one compared. A
                 ' mismatch is logged and writing stops with a False result.
                 If VerifyDuringW Then    'Verifyしながら書き込む
-                    Call CommandReadFT245(4)
-                    readdata = CommandReadFT245(4)      '2語目を読む
+                    Call CommandReadFT245(CommandPIC.ReadProg)
+                    readdata = CommandReadFT245(CommandPIC.ReadProg)      '2語目を読む
                     If readdata <> WordData Then 'プログラムメモリ・コンフィグメモリ共通
                         Info = Dec2Hex(i, 3) & "h番地で書き込みエラーがありました。正：" & Dec2Hex(WordData, 3) & "h、誤：" & Dec2Hex(readdata, 3) & "h"
                         UpdateInfo()

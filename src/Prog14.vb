@@ -1870,14 +1870,14 @@ Module Prog14
         Else '３相ICSPの場合
             Main.ProgBarSet(0, Device.DataMem, 0, 2)
             For Addr = 0 To Device.DataMem
-                ' Command 5 reads the data byte at the current address, and command 6 moves to the
+                ' ReadData reads the data byte at the current address, and Increment moves to the
                 ' next one.
-                Send_ICSP_Command(5)
+                Send_ICSP_Command(CommandPIC.ReadData)
                 Input_ICSP_DATA(データビット) 'Config Readと同じ
                 Bin2Hex() '13bit -> 4 bit Hex
                 EEDataInDevice(Addr) = Writer.Lsb
                 EEDataInDevice(Addr + 1) = Writer.Msb
-                Send_ICSP_Command(6)
+                Send_ICSP_Command(CommandPIC.Increment)
                 Main.ProgBarStart(Addr)
             Next
             Main.ProgBarStop()
@@ -2249,7 +2249,7 @@ Module Prog14
                 Form2String = "&H" & Mid(Form2String, 1, 4)
                 DataC = CShort(Form2String)
                 ' Every word up to j is sent with command 2 and Tprog, including 3FFFh words.
-                ProgCycleBB14(&H2, DataC, Device.Tprog)
+                ProgCycleBB14(CommandPIC.LoadProg, DataC, Device.Tprog)
             Next i
             Main.ProgBarStop()
             '周波数校正値書き込み
@@ -3013,8 +3013,8 @@ Module Prog14
                     FT_Status = FT_ResetDevice(FT_Handle)
                 End If
                 DataG = EEData(i) And &HFF
-                ' Here every byte is sent with command 3 and TprogD, including FFh.
-                ProgCycleBB14(3, DataG, Device.TprogD)
+                ' Here every byte is sent with LoadData and TprogD, including FFh.
+                ProgCycleBB14(CommandPIC.LoadData, DataG, Device.TprogD)
             Next i
             Main.ProgBarStop()
         Else

@@ -558,7 +558,7 @@ Module Prog16
         データビット = ""
 
         If ProgType = WriterB.ProgTypeB Then
-            Send_ICSP_Command_16(&H2)
+            Send_ICSP_Command_16(CommandPIC.ShiftOutData)
 
             For i = 1 To 8
                 Clock_High() '3.5.10
@@ -585,7 +585,7 @@ Module Prog16
         End If
 
         If ProgType = WriterB.ProgTypeA Then
-            Send_ICSP_Command_16(&H2)
+            Send_ICSP_Command_16(CommandPIC.ShiftOutData)
 
             For i = 1 To 8
                 Clock_High() '3.5.4

@@ -138,11 +138,11 @@ Module CommandPIC
                     If (CMD And &H1) = &H1 Then
                         ' The masks are added rather than ORed. This equals OR only while
                         ' ProgMode, the clock masks and the data masks occupy separate bits.
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                        SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                        SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                     Else
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                        SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                        SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                     End If
                     CMD = CMD >> 1
                 Next
@@ -235,11 +235,11 @@ Module CommandPIC
         CMD = LoadProg                                                      '&H2
         For i = 0 To 5
             If (CMD And &H1) = &H1 Then
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
             Else
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
             End If
             CMD = CMD >> 1
         Next
@@ -250,11 +250,11 @@ Module CommandPIC
             data = (data << 1) And &H7FFE           'b7fff -> b7ffe
             For i = 0 To 15
                 If (data And 1) = 1 Then
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(12, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(13, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 12) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                    SerialPort.FT_Out_Buffer(i * 2 + 13) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                 Else
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(12, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(13, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 12) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                    SerialPort.FT_Out_Buffer(i * 2 + 13) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                 End If
                 data = data >> 1
             Next
@@ -264,11 +264,11 @@ Module CommandPIC
             data = (data << 1) And &H7FFE           'b7fff -> b7ffe
             For i = 0 To 15
                 If (data And 1) = 1 Then
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(12, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(13, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 12) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                    SerialPort.FT_Out_Buffer(i * 2 + 13) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                 Else
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(12, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(13, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 12) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                    SerialPort.FT_Out_Buffer(i * 2 + 13) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                 End If
                 data = data >> 1
             Next
@@ -279,11 +279,11 @@ Module CommandPIC
             CMD = Increment
             For i = 0 To 5
                 If (CMD And &H1) = &H1 Then
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(44, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(45, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 44) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                    SerialPort.FT_Out_Buffer(i * 2 + 45) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                 Else
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(44, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(45, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 44) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                    SerialPort.FT_Out_Buffer(i * 2 + 45) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                 End If
                 CMD = CMD >> 1
             Next
@@ -304,11 +304,11 @@ Module CommandPIC
         CMD = LoadData
         For i = 0 To 5
             If (CMD And &H1) = &H1 Then
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
             Else
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
             End If
             CMD = CMD >> 1
         Next
@@ -317,11 +317,11 @@ Module CommandPIC
             data = (data << 1) And &H7FFE           'b7fff -> b7ffe
             For i = 0 To 15
                 If (data And 1) = 1 Then
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(12, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(13, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 12) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                    SerialPort.FT_Out_Buffer(i * 2 + 13) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                 Else
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(12, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(13, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 12) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                    SerialPort.FT_Out_Buffer(i * 2 + 13) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                 End If
                 data = data >> 1
             Next
@@ -331,11 +331,11 @@ Module CommandPIC
             data = (data << 1) And &H7FFE           'b7fff -> b7ffe
             For i = 0 To 15
                 If (data And 1) = 1 Then
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(12, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(13, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 12) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                    SerialPort.FT_Out_Buffer(i * 2 + 13) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                 Else
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(12, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(13, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 12) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                    SerialPort.FT_Out_Buffer(i * 2 + 13) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                 End If
                 data = data >> 1
             Next
@@ -345,11 +345,11 @@ Module CommandPIC
             CMD = Increment
             For i = 0 To 5
                 If (CMD And &H1) = &H1 Then
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(44, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(45, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 44) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                    SerialPort.FT_Out_Buffer(i * 2 + 45) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                 Else
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(44, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(45, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 44) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                    SerialPort.FT_Out_Buffer(i * 2 + 45) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                 End If
                 CMD = CMD >> 1
             Next
@@ -370,11 +370,11 @@ Module CommandPIC
 
         For i = 0 To 5
             If (CMD And &H1) = &H1 Then
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
             Else
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
             End If
             CMD = CMD >> 1
         Next
@@ -392,11 +392,11 @@ Module CommandPIC
         CMD = BeginProg
         For i = 0 To 5
             If (CMD And &H1) = &H1 Then
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
             Else
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
             End If
             CMD = CMD >> 1
         Next
@@ -408,11 +408,11 @@ Module CommandPIC
         CMD = EndProg
         For i = 0 To 5
             If (CMD And &H1) = &H1 Then
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
             Else
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
             End If
             CMD = CMD >> 1
         Next
@@ -430,11 +430,11 @@ Module CommandPIC
         CMD = CommandPIC.BeginProgOnly
         For i = 0 To 5
             If (CMD And &H1) = &H1 Then
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
             Else
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
             End If
             CMD = CMD >> 1
         Next
@@ -453,11 +453,11 @@ Module CommandPIC
 
         For i = 0 To 5
             If (CMD And &H1) = &H1 Then
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
             Else
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
             End If
             CMD = CMD >> 1
         Next
@@ -522,11 +522,11 @@ Module CommandPIC
         Writer.FT_Reset()
         For i = 0 To 5
             If (CmdBits And &H1) = &H1 Then
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
             Else
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
             End If
             CmdBits = CmdBits >> 1
         Next
@@ -534,8 +534,8 @@ Module CommandPIC
         ' 16 read clocks at bytes 12-43 follow the command, keeping the 44-byte layout of the load
         ' commands.
         For i = 0 To 15
-            SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(12, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-            SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(13, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+            SerialPort.FT_Out_Buffer(i * 2 + 12) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+            SerialPort.FT_Out_Buffer(i * 2 + 13) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
         Next
 
         SerialPort.Write_Data_Bytes(44)
@@ -546,7 +546,7 @@ Module CommandPIC
         ' Odd bytes 13-43 are the clock-low samples of the 16 read clocks. Each new bit is
         ' prepended, so the first bit clocked in ends up as the LSB.
         For i = 13 To 43 Step 2
-            CMD_Buf = SerialPort.FT_In_Buffer(CType(i, UInteger))
+            CMD_Buf = SerialPort.FT_In_Buffer(i)
             If (CMD_Buf And x) = Writer._Data_Out_Hi Then
                 data_temp = "1"
             Else
@@ -682,11 +682,11 @@ Module CommandPIC
                 CMD_Buf = Increment
                 For i = 0 To 5
                     If (CMD_Buf And &H1) = &H1 Then
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(j, UInteger) * CType(12, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger) + CType(j, UInteger) * CType(12, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                        SerialPort.FT_Out_Buffer(i * 2 + j * 12) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                        SerialPort.FT_Out_Buffer(i * 2 + 1 + j * 12) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                     Else
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(j, UInteger) * CType(12, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger) + CType(j, UInteger) * CType(12, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                        SerialPort.FT_Out_Buffer(i * 2 + j * 12) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                        SerialPort.FT_Out_Buffer(i * 2 + 1 + j * 12) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                     End If
                     CMD_Buf = CMD_Buf >> 1
                 Next
@@ -832,11 +832,11 @@ Module CommandPIC
                 ' --------------------------------------
                 For i = 0 To (kazu - 1)
                     If (word And &H1) = &H1 Then
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                        SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                        SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                     Else
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                        SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                        SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                     End If
                     word = word >> 1
                 Next
@@ -910,8 +910,8 @@ Module CommandPIC
             Writer.FT_Reset()
             ' The data line is driven low during all 16 read clocks.
             For i = 0 To 15
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
             Next
             SerialPort.Write_Data_Bytes(32)
             SerialPort.Read_Data_Bytes(32)
@@ -919,7 +919,7 @@ Module CommandPIC
             ' Odd bytes 3-29 are the clock-low samples of clocks 2-15, giving 14 bits. The start
             ' clock (byte 1) and the stop clock (byte 31) are skipped.
             For j = 3 To 29 Step 2
-                CMD_Buf = SerialPort.FT_In_Buffer(CType(j, UInteger))
+                CMD_Buf = SerialPort.FT_In_Buffer(j)
                 If (CMD_Buf And pin_temp) = Writer._Data_Out_Hi Then
                     data_temp = "1"
                 Else
@@ -951,28 +951,28 @@ Module CommandPIC
                 CMD = CmdByte                                                'Low byte
                 For i = 0 To 5
                     If (CMD And &H1) = &H1 Then
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(k, UInteger) * CType(56, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger) + CType(k, UInteger) * CType(56, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                        SerialPort.FT_Out_Buffer(i * 2 + k * 56) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                        SerialPort.FT_Out_Buffer(i * 2 + 1 + k * 56) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                     Else
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(k, UInteger) * CType(56, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger) + CType(k, UInteger) * CType(56, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                        SerialPort.FT_Out_Buffer(i * 2 + k * 56) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                        SerialPort.FT_Out_Buffer(i * 2 + 1 + k * 56) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                     End If
                     CMD = CMD >> 1
                 Next
 
                 For j = 0 To 15
-                    SerialPort.FT_Out_Buffer(CType(j, UInteger) * CType(2, UInteger) + CType(12, UInteger) + CType(k, UInteger) * CType(56, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                    SerialPort.FT_Out_Buffer(CType(j, UInteger) * CType(2, UInteger) + CType(13, UInteger) + CType(k, UInteger) * CType(56, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                    SerialPort.FT_Out_Buffer(j * 2 + 12 + k * 56) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                    SerialPort.FT_Out_Buffer(j * 2 + 13 + k * 56) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                 Next
 
                 CMD = &H6                                            'Increment
                 For i = 0 To 5
                     If (CMD And &H1) = &H1 Then
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(44, UInteger) + CType(k, UInteger) * CType(56, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(45, UInteger) + CType(k, UInteger) * CType(56, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                        SerialPort.FT_Out_Buffer(i * 2 + 44 + k * 56) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                        SerialPort.FT_Out_Buffer(i * 2 + 45 + k * 56) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                     Else
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(44, UInteger) + CType(k, UInteger) * CType(56, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                        SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(45, UInteger) + CType(k, UInteger) * CType(56, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                        SerialPort.FT_Out_Buffer(i * 2 + 44 + k * 56) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                        SerialPort.FT_Out_Buffer(i * 2 + 45 + k * 56) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                     End If
                     CMD = CMD >> 1
                 Next
@@ -1197,11 +1197,11 @@ Module CommandPIC
             ' --------------------------------------
             For i = 0 To 3
                 If (Command And &H1) = &H1 Then
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                    SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                 Else
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                    SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                 End If
                 Command = Command >> 1
             Next
@@ -1232,33 +1232,33 @@ Module CommandPIC
             End If
             For i = 0 To 3
                 If (Command And &H1) = &H1 Then
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(k, UInteger) * CType(40, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger) + CType(k, UInteger) * CType(40, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + k * 40) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                    SerialPort.FT_Out_Buffer(i * 2 + 1 + k * 40) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                 Else
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(k, UInteger) * CType(40, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger) + CType(k, UInteger) * CType(40, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + k * 40) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                    SerialPort.FT_Out_Buffer(i * 2 + 1 + k * 40) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                 End If
                 Command = Command >> 1
             Next
 
             For i = 0 To 7
                 If (Data And &H1) = &H1 Then
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(8, UInteger) + CType(k, UInteger) * CType(40, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(9, UInteger) + CType(k, UInteger) * CType(40, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 8 + k * 40) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                    SerialPort.FT_Out_Buffer(i * 2 + 9 + k * 40) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                 Else
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(8, UInteger) + CType(k, UInteger) * CType(40, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(9, UInteger) + CType(k, UInteger) * CType(40, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 8 + k * 40) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                    SerialPort.FT_Out_Buffer(i * 2 + 9 + k * 40) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                 End If
                 Data = Data >> 1
             Next
 
             For i = 0 To 7
                 If (Instruction And &H1) = &H1 Then
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(24, UInteger) + CType(k, UInteger) * CType(40, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Hi, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(25, UInteger) + CType(k, UInteger) * CType(40, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Hi, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 24 + k * 40) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Hi
+                    SerialPort.FT_Out_Buffer(i * 2 + 25 + k * 40) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Hi
                 Else
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(24, UInteger) + CType(k, UInteger) * CType(40, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                    SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(25, UInteger) + CType(k, UInteger) * CType(40, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                    SerialPort.FT_Out_Buffer(i * 2 + 24 + k * 40) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                    SerialPort.FT_Out_Buffer(i * 2 + 25 + k * 40) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
                 End If
                 Instruction = Instruction >> 1
             Next
@@ -1456,19 +1456,19 @@ Module CommandPIC
             ' Three full clocks fill bytes 0-5. Byte 6 raises the fourth clock, and only 7 bytes
             ' are sent, so the clock stays high during the wait.
             For i = 0 To 2
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                SerialPort.FT_Out_Buffer(i * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
             Next
 
-            SerialPort.FT_Out_Buffer(CType(3, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
+            SerialPort.FT_Out_Buffer(3 * 2) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
             SerialPort.Write_Data_Bytes(7)
             Timing.us(Wait)
             ' Byte 0 completes the held clock with its falling edge. The 16 operand clocks follow
             ' in bytes 1-32, giving 33 bytes in total.
-            SerialPort.FT_Out_Buffer(CType(0, UInteger) * CType(2, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+            SerialPort.FT_Out_Buffer(0 * 2) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
             For i = 0 To 15
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Hi + CType(Writer._Data_Lo, Byte)
-                SerialPort.FT_Out_Buffer(CType(i, UInteger) * CType(2, UInteger) + CType(1, UInteger) + CType(1, UInteger)) = Writer.ProgMode + Writer._Clock_Lo + CType(Writer._Data_Lo, Byte)
+                SerialPort.FT_Out_Buffer(i * 2 + 1) = Writer.ProgMode + Writer._Clock_Hi + Writer._Data_Lo
+                SerialPort.FT_Out_Buffer(i * 2 + 1 + 1) = Writer.ProgMode + Writer._Clock_Lo + Writer._Data_Lo
             Next
             SerialPort.Write_Data_Bytes(33)
 

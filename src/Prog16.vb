@@ -1270,11 +1270,12 @@ SkipMe:
                 ' Panels are 8192 bytes apart, so B = 0..7 spans offsets 0 to 57344 from the row
                 ' base. Each pass of A loads 8 bytes into each of the 8 panels, so the row base
                 ' inside a panel is A \ 8.
-                Set_Table_Pointer((A \ 8) + (B * 8192), False)
-                Send_Instruction(&HD, Code((A \ 8) + (B * 8192) + 1), Code((A \ 8) + (B * 8192)), 0, 7)
-                Send_Instruction(&HD, Code((A \ 8) + (B * 8192) + 3), Code((A \ 8) + (B * 8192) + 2), 0, 8)
-                Send_Instruction(&HD, Code((A \ 8) + (B * 8192) + 5), Code((A \ 8) + (B * 8192) + 4), 0, 9)
-                Send_Instruction(&HC, Code((A \ 8) + (B * 8192) + 7), Code((A \ 8) + (B * 8192) + 6), 0, 10)
+                Dim PanelAddress As Integer = (A \ 8) + (B * 8192)
+                Set_Table_Pointer(PanelAddress, False)
+                Send_Instruction(&HD, Code(PanelAddress + 1), Code(PanelAddress), 0, 7)
+                Send_Instruction(&HD, Code(PanelAddress + 3), Code(PanelAddress + 2), 0, 8)
+                Send_Instruction(&HD, Code(PanelAddress + 5), Code(PanelAddress + 4), 0, 9)
+                Send_Instruction(&HC, Code(PanelAddress + 7), Code(PanelAddress + 6), 0, 10)
             Next
 
             Write_Data_Bytes(400)

@@ -1406,8 +1406,7 @@ Import_Program_Success:
         UpdateInfo()
         UpdateMsg("I")
 
-        ' The read result is ignored, so the comparison uses whatever ends up in BufL and BufH.
-        Read_Configuration_24(False)
+        If Read_Configuration_24(False) = False Then Return False
 
         Select Case Device.Family
             Case &H30F, &H33F, &H241, &H24D

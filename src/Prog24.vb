@@ -606,7 +606,7 @@ Import_Program_Success:
                 Case &H30F
                     ' Each family keeps its application ID at a different address: &H5BE for
                     ' &H30F, &H7F0 for &H33F, &H241 and &H24D, and &H3F0, then &H7F0, for &H24F.
-                    ' Only &HBB, or &HBB/&HCB, is accepted, depending on the family.
+                    ' Only &HBB, &HBB/&HCB, or &H9B at &H3F0, is accepted, depending on the family.
                     ApplicationID = SIX_Read_ApplicationID_Word(&H5BE)
                     Main.LBAppIDValue.Text = Dec2Hex(Device.ApplicationID, 2)
                     If ApplicationID = &HBB Then
@@ -632,7 +632,7 @@ Import_Program_Success:
                     Main.LBAppIDValue.Text = Dec2Hex(Device.ApplicationID, 2)
                     If ApplicationID = &H9B Then  '　24FJ
                         Main.LBAppIDValue.ForeColor = Color.Green
-                        Read_Application_ID = False
+                        Read_Application_ID = True
                     Else  '　24FV
                         ' If &H3F0 does not hold &H9B, the ID is read again from &H7F0 and judged
                         ' like the &H33F family.

@@ -2657,7 +2657,7 @@ Module Prog14
         ' j keeps CodeMem as it was at entry. CodeMem is set back to j on both the normal path and
         ' the exception path.
         Dim j As Integer = Device.CodeMem
-        Dim FillStop As Integer = Device.CodeMem
+        Dim FillStop As Integer = Device.CodeMem + 1
         If Device.CalMem = Device.CodeMem Then
             Code(2 * FillStop - 1) = &H3F
             Code(2 * FillStop - 2) = &HFF

@@ -1645,8 +1645,8 @@ Module Prog14
             UpdateInfo()
             Return False
         End If
-        ' Four increments from 2000h put the PC at 2004h, where Config1 is programmed.
-        If Not CommandIncrementN(4) Then Return False
+        ' Seven increments from 2000h put the PC at 2007h, where Config1 is programmed.
+        If Not CommandIncrementN(7) Then Return False
         If Not ProgCycle14C(CShort(Device.Config1)) Then
             Writer.エンド()
             Info = "コンフィグワードの照合でエラーがありました。"

@@ -702,7 +702,7 @@ Module FileOpenSave
                                             ' &HFFF000, BaseAdr &HFFF010 goes to EEData(&H10).
                                             ' Results of 4096 or more throw inside the Try.
                                             If Device.DataMem > 0 Then
-                                                If BaseAdr >= (Device.DataMemAdr + 2) * 2 And BaseAdr < &H1000000 Then
+                                                If BaseAdr >= Device.DataMemAdr * 2 And BaseAdr < &H1000000 Then
                                                     EEData(BaseAdr - Device.DataMemAdr * 2 And &HFFFF) = Data
                                                 End If
                                             End If
@@ -918,7 +918,7 @@ Module FileOpenSave
                                                 End If
                                             End If
                                             If Device.DataMem > 0 Then
-                                                If BaseAdr >= (Device.DataMemAdr + 2) * 2 And BaseAdr < &H1000000 Then
+                                                If BaseAdr >= Device.DataMemAdr * 2 And BaseAdr < &H1000000 Then
                                                     EEData(BaseAdr - Device.DataMemAdr * 2 And &HFFFF) = Data
                                                 End If
                                             End If

@@ -245,7 +245,7 @@ Partial Public Class Main
     ''' A unit ID or test-memory word typed into its grid goes into Device.UnitID or TestMemData,
     ''' where the writes read it, in the layouts that 表を作る and DialogTestMem.メモリ表示 show.
     ''' </summary>
-    Private Sub DataGridID_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridUnitID.CellEndEdit, DataGridTestMem.CellEndEdit
+    Friend Sub DataGridID_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridUnitID.CellEndEdit, DataGridTestMem.CellEndEdit
         Dim Grid As DataGridView = CType(sender, DataGridView)
         Dim Shown As Integer = 3, Stride As Integer = 4
         Select Case Device.Core

@@ -375,7 +375,7 @@ Public Class Search
                             If bRep Then
                                 Main.DataGridExec.Rows(Row).Cells(Col).Value = ReplaceWord
                                 'データの置換処理
-                                ReplaceData(Col, Row, ReplaceWord)
+                                Main.DataGridID_CellEndEdit(Main.DataGridExec, New DataGridViewCellEventArgs(Col, Row))
                                 Replaced += 1
                                 If Not sAll Then
                                     Hit -= 1
@@ -404,7 +404,7 @@ Public Class Search
                             If bRep Then
                                 Main.DataGridTestMem.Rows(Row).Cells(Col).Value = ReplaceWord
                                 'データの置換処理
-                                ReplaceData(Col, Row, ReplaceWord)
+                                Main.DataGridID_CellEndEdit(Main.DataGridTestMem, New DataGridViewCellEventArgs(Col, Row))
                                 Replaced += 1
                                 If Not sAll Then
                                     Hit -= 1

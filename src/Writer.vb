@@ -3079,15 +3079,15 @@ Module Writer
                 FT_Reset()
 
                 ' Samples 0 to 2 pulse MCLR low, high, low before the key.
-                FT_Out_Buffer(0) = _MCLR_Lo + _PGM_Lo + _Clock_Lo + _Data_Lo         ' Place 137byte pattern
+                FT_Out_Buffer(0) = _MCLR_Lo + _PGM_Lo + _Clock_Lo + _Data_Lo         ' Place 133byte pattern
                 FT_Out_Buffer(1) = _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Lo
                 FT_Out_Buffer(2) = _MCLR_Lo + _PGM_Lo + _Clock_Lo + _Data_Lo
 
-                For I = 1 To 32
-                    If Mid(Text, I, 1) = "1" Then
+                For I = 0 To 31
+                    If Mid(Text, I + 1, 1) = "1" Then
                         ' Each bit takes four samples: data set with clock low, clock high for two
-                        ' samples, then clock and data low. Bit I = 32 ends at index 134, just
-                        ' before the tail at 135.
+                        ' samples, then clock and data low. Bit I = 31 ends at index 130, just
+                        ' before the tail at 131.
                         FT_Out_Buffer(I * 4 + 3) = _MCLR_Lo + _PGM_Lo + _Clock_Lo + _Data_Hi
                         FT_Out_Buffer(I * 4 + 4) = _MCLR_Lo + _PGM_Lo + _Clock_Hi + _Data_Hi
                         FT_Out_Buffer(I * 4 + 5) = _MCLR_Lo + _PGM_Lo + _Clock_Hi + _Data_Hi
@@ -3100,11 +3100,11 @@ Module Writer
                     End If
                 Next
 
-                FT_Out_Buffer(135) = _MCLR_Lo + _PGM_Lo + _Clock_Lo + _Data_Lo       ' Place at buffer bottom 2byte pattern
-                FT_Out_Buffer(136) = _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Lo
+                FT_Out_Buffer(131) = _MCLR_Lo + _PGM_Lo + _Clock_Lo + _Data_Lo       ' Place at buffer bottom 2byte pattern
+                FT_Out_Buffer(132) = _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Lo
 
-                ' Sends samples 0 to 136.
-                Write_Data_Bytes(137)
+                ' Sends samples 0 to 132.
+                Write_Data_Bytes(133)
 
                 ' After 30 ms, five clock pulses follow with data low and MCLR high, four samples
                 ' each, 20 bytes in all.
@@ -3141,8 +3141,8 @@ Module Writer
                 FT_Out_Buffer(1) = _HVP_Dis + _Vdd_On + _Vpp_On + _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Lo
                 FT_Out_Buffer(2) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Lo + _PGM_Lo + _Clock_Lo + _Data_Lo
 
-                For I = 1 To 32
-                    If Mid(Text, I, 1) = "1" Then
+                For I = 0 To 31
+                    If Mid(Text, I + 1, 1) = "1" Then
                         FT_Out_Buffer(I * 4 + 3) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Hi
                         FT_Out_Buffer(I * 4 + 4) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Hi + _Data_Hi
                         FT_Out_Buffer(I * 4 + 5) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Hi + _Data_Hi
@@ -3155,9 +3155,9 @@ Module Writer
                     End If
                 Next
 
-                FT_Out_Buffer(135) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Lo
+                FT_Out_Buffer(131) = _HVP_Dis + _Vdd_On + _Vpp_Off + _MCLR_Hi + _PGM_Lo + _Clock_Lo + _Data_Lo
 
-                Write_Data_Bytes(136)
+                Write_Data_Bytes(132)
 
                 ms(30)
                 For I = 0 To 4

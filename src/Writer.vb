@@ -2064,8 +2064,8 @@ Module Writer
     Public Function SetEEPROMAddr(ByVal address As Integer) As Boolean
         Dim Lsb, Msb As Byte
 
-        Msb = Val("&H" & Mid$(address, 3, 2))
-        Lsb = Val("&H" & Mid$(address, 1, 2))
+        Msb = Val("&H" & Mid$(Dec2Hex(address, 4), 3, 2))
+        Lsb = Val("&H" & Mid$(Dec2Hex(address, 4), 1, 2))
 
         Send_W509(14)           'ExecCmd
         受信()

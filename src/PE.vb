@@ -1410,9 +1410,8 @@ Module PE
         ' units, so the byte index is addr * 2; &H10000 starts at byte &H20000.
         Dim MemP As Integer = addr * 2
         Main.ProgBarSet(0, 3 * NumberOfInstructions / 2 - 1, 0, 2)
-        For i = 0 To 3 * NumberOfInstructions / 2 - 1 Step &H200
-            ' i steps by &H200, so the progress text updates only at multiples of &H600: 0, 1536,
-            ' 3072 and so on.
+        For i = 0 To 3 * NumberOfInstructions / 2 - 1 Step &H300
+            ' i steps by &H300 words, one block, so the progress text updates on every block.
             If i Mod &H300 = 0 Then
                 Language.Info = "コードメモリを読み取り中(PE)…… " & ((addr / 2) + ((i * 2) \ 3)).ToString & _
                 " / " & ((addr / 2) + NumberOfInstructions).ToString & _

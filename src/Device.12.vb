@@ -1843,7 +1843,7 @@ Partial Module Device
                     DevNameTmp = "PIC24FJ64GA004"
                 Case &H6010000
                     DevNameTmp = "dsPIC33FJ32MC302"
-                Case &H6020000
+                Case &H6030000
                     DevNameTmp = "dsPIC33FJ32MC304"
                 Case &H6050000
                     DevNameTmp = "dsPIC33FJ32GP302"

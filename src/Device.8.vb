@@ -398,7 +398,7 @@ Partial Module Device
                 ProtectType = "TABLE 3-3"
 
             Case "dsPIC33FJ32MC304"
-                CodeMem = &H57FE : TestMem = 2047 * 2 : DeviceID = &H6020000 : NumRows = 176
+                CodeMem = &H57FE : TestMem = 2047 * 2 : DeviceID = &H6030000 : NumRows = 176
                 CfgFileName = "dsPIC33FJ32MC304"
                 ProtectType = "TABLE 3-3"
 

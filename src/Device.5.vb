@@ -343,7 +343,7 @@ Partial Module Device
                 BootBlock = &H7FF
                 Block0 = &H1FFF
                 Block1 = &H3FFF
-                Latch = 8
+                Latch = 32
             Case "PIC18F2420"
                 CodeMem = &H3FFF
                 DataMem = &HFF
@@ -354,7 +354,7 @@ Partial Module Device
                 BootBlock = &H7FF
                 Block0 = &H1FFF
                 Block1 = &H3FFF
-                ' Latch varies between models in the same erase group. PIC18F2410 uses 8 and
+                ' Latch varies between models in the same erase group. PIC18F2450 uses 16 and
                 ' PIC18F2420 uses 32, so a new case has to take its own value rather than copy a
                 ' neighbour's.
                 Latch = 32

@@ -2209,12 +2209,24 @@ Partial Module Device
                     DataMem = &HFF
                     TestMem = &H3F
                     DeviceID = &H1220
-                    ' Latch, ExtTimingEnd and ProgCycle are the only timing-related fields this
-                    ' case assigns.
+                    CP = &H40
+                    CPD = &H80
+                    CFG1 = &HFFF
+
+                    Tprog = 2500
+                    TprogC = 6000
+                    TprogD = 6000
+                    Tera = 6000
+
                     Latch = 4
+
+                    TprogLv = 0
+                    TeraLv = 0
 
                     ExtTimingEnd = 10
                     ProgCycle = Begin_Both
+
+                    EraseAlgo = "12F6XX_16F6XX"
 
             End Select
 

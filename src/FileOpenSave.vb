@@ -2014,12 +2014,12 @@ Module FileOpenSave
                             Case 9
                         End Select
                         EOFflag = 1
+                        Adr = Convert.ToInt32(Mid(st, 4, 4), 16)
                         For i = 0 To Hi - 1
                             BaseAdr = BaseAdrO + Adr + i
                             Data = Val("&H" & Mid(st, 10 + 2 * i, 2))
                             EEData(BaseAdr) = Data
                         Next i
-                        Adr = Convert.ToInt32(Mid(st, 4, 4), 16)
                     End If
                 Loop
             End If

@@ -50,7 +50,7 @@ Module FileOpenSave
     End Function
 
     Public Sub GetHexFiles(ByVal sFolder As String, ByVal sPattern As String)
-        Dim aFiles As ArrayList = Nothing
+        Dim aFiles As New ArrayList
 
         Dim sFiles As String() = Directory.GetFiles(sFolder, sPattern)
         aFiles.AddRange(sFiles)

@@ -537,9 +537,9 @@ namespace PICProg4U
                     Module1.情報ボックス背景色 = "注意";
                     Module1.情報取得(133, ref Module1.情報);
                     this.情報ボックス更新();
+                    詳細情報.Text = "";
                     this.詳細情報更新();
                     this.詳細情報出力();
-                    詳細情報.Text = "";
                     Interaction.MsgBox(Module1.情報, MsgBoxStyle.Information, null);
                 }
             }

@@ -165,6 +165,20 @@ Public Class CalibrationTests
         Form.ButtonWriteTestMem.PerformClick()
         Assert.Contains("テストメモリに書き込みました。", Form.詳細情報.Text)
         Assert.Equal({"C 2008 1234", "C 2009 0456"}, IO.File.ReadAllLines(Memory))
+        ' Replace on this tab changes the test word, not program memory.
+        Form.menuEditReplace.PerformClick()
+        Dim Dialog As Search = My.MyProject.Forms.Search
+        Try
+            Dialog.TextBoxSearch.Text = "1234"
+            Dialog.TextBoxReplace.Text = "0789"
+            Dialog.ButtonSearchNext.PerformClick()
+            Dialog.ButtonReplace.PerformClick()
+        Finally
+            Dialog.Close()
+        End Try
+        Form.ButtonWriteTestMem.PerformClick()
+        Assert.Equal({"C 2008 0789", "C 2009 0456"}, IO.File.ReadAllLines(Memory))
+        Assert.Equal({CByte(&HFF), CByte(&H3F)}, {FileOpenSave.Code(32), FileOpenSave.Code(33)})
     End Sub
 
     <Fact>

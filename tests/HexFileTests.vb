@@ -131,6 +131,14 @@ Public Class HexFileTests
         Assert.Equal(Words, FileOpenSave.Code.Take(&H1000).ToArray())
         Assert.Equal("1234", Form.DataGridCode(2, 1).Value)
         Assert.Equal(&H34, FileOpenSave.EEData(1))
+        ' A 24-bit part's EEPROM comes back from its first word on.
+        Form.dsPIC30Ffamily.SelectedItem = "dsPIC30F2010"
+        FileOpenSave.EEData(0) = &H11
+        Path = TempHex()
+        WithDialogs(Sub() Form.menuFileSave.PerformClick(), FileAnswer(Path))
+        FileOpenSave.EEData(0) = 0
+        WithDialogs(Sub() Form.menuFileOpen.PerformClick(), FileAnswer(Path))
+        Assert.Equal(&H11, FileOpenSave.EEData(0))
     End Sub
 
     <Fact>

@@ -45,6 +45,16 @@ Public Class DeviceJobTests
         Assert.Contains("プログラムメモリを照合しました。", Form.詳細情報.Text)
         Assert.Contains("データEEPROMを照合しました。", Form.詳細情報.Text)
         Assert.False(Form.書き込み中フラグ)
+        ' A one-time-programmable part, which has no device ID, takes its configuration word at 2007h too.
+        IO.File.WriteAllText(Memory, "")
+        Form.PIC12Cfamily.SelectedItem = "PIC12C672"
+        Form.OptionDeviceID.Checked = False
+        Try
+            WithDialogs(Sub() Form.btnWrite.PerformClick())
+        Finally
+            Form.OptionDeviceID.Checked = True
+        End Try
+        Assert.StartsWith("C 2007 ", IO.File.ReadAllText(Memory))
     End Sub
 
     <Fact>

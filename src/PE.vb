@@ -1437,7 +1437,7 @@ Module PE
                 FileOpenSave.CodeInDevice(i2 + 5 + MemP) = (RESPONSE_DATA(i3 + 2) >> 8) And &HFF
                 i2 = i2 + 8
                 i3 = i3 + 3
-            Loop Until i3 > &H300
+            Loop Until i3 >= &H300
             ' 768 words make 512 instructions, which is 2048 image bytes.
             MemP = MemP + &H800
         Next

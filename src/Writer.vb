@@ -2062,10 +2062,11 @@ Module Writer
     End Function
 
     Public Function SetEEPROMAddr(ByVal address As Integer) As Boolean
-        Dim Lsb, Msb As Byte
+        Dim Lsb, Msb As Byte, Text As String
 
-        Msb = Val("&H" & Mid$(Dec2Hex(address, 4), 3, 2))
-        Lsb = Val("&H" & Mid$(Dec2Hex(address, 4), 1, 2))
+        Text = Dec2Hex(address, 4)
+        Msb = Val("&H" & Mid$(Text, 3, 2))
+        Lsb = Val("&H" & Mid$(Text, 1, 2))
 
         Send_W509(14)           'ExecCmd
         受信()

@@ -1412,13 +1412,11 @@ Module PE
         Main.ProgBarSet(0, 3 * NumberOfInstructions / 2 - 1, 0, 2)
         For i = 0 To 3 * NumberOfInstructions / 2 - 1 Step &H300
             ' i steps by &H300 words, one block, so the progress text updates on every block.
-            If i Mod &H300 = 0 Then
-                Language.Info = "コードメモリを読み取り中(PE)…… " & ((addr / 2) + ((i * 2) \ 3)).ToString & _
-                " / " & ((addr / 2) + NumberOfInstructions).ToString & _
-                " / " & ((Device.CodeMem + 2) / 2).ToString & _
-                " インストラクションワード"
-                Language.UpdateMsg("I")
-            End If
+            Language.Info = "コードメモリを読み取り中(PE)…… " & ((addr / 2) + ((i * 2) \ 3)).ToString & _
+            " / " & ((addr / 2) + NumberOfInstructions).ToString & _
+            " / " & ((Device.CodeMem + 2) / 2).ToString & _
+            " インストラクションワード"
+            Language.UpdateMsg("I")
             Main.ProgBarStart(i)
             ' Lets the form process pending events, including the progress bar, between blocks.
             Application.DoEvents()

@@ -1006,8 +1006,9 @@ Module PE
         Return True
     End Function
     ''' <summary>
-    ''' Row erase for &amp;H30F and &amp;H24F, limited to 128 rows. The second word is NumRows added
-    ''' to the upper address byte. TimeOut is 5000 microseconds per row, so 4 rows give 20000.
+    ''' Row erase for &amp;H30F and &amp;H24F, limited to 128 rows. The second word holds NumRows in
+    ''' its high byte and the upper address byte in its low byte. TimeOut is 5000 microseconds per
+    ''' row, so 4 rows give 20000.
     ''' </summary>
     Private Function EX_ERASED(ByVal NumRows As Integer, ByVal Addr As Integer) As String
         Dim TU As Integer
@@ -1030,7 +1031,7 @@ Module PE
         Select Case Device.Family
             Case &H30F  'dsPIC30F
                 EX_COMMAND(ERASED, 3, 1, 0)
-                EX_COMMAND(NumRows + TU, 0, 2, 0)
+                EX_COMMAND(NumberOfRows + TU, 0, 2, 0)
                 EX_COMMAND(TL, 0, 3, TimeOut)
                 Comment = Get_QE_CODE(ERASED, NON_QUERY)
                 If Comment <> "PASS" Then
@@ -1043,7 +1044,7 @@ Module PE
                 Language.UpdateMsg("OK")
             Case &H24F
                 EX_COMMAND(ERASED, 3, 1, 0)
-                EX_COMMAND(NumRows + TU, 0, 2, 0)
+                EX_COMMAND(NumberOfRows + TU, 0, 2, 0)
                 EX_COMMAND(TL, 0, 3, TimeOut)
                 Comment = Get_QE_CODE(ERASED, NON_QUERY)
                 If Comment <> "PASS" Then

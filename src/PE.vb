@@ -1190,16 +1190,20 @@ Module PE
             Case &H30F  ' PIC30F
                 Language.Info = "デバイスを消去中(PE)……" : Language.UpdateInfo()
                 Language.UpdateMsg("I")
-                ' Each selected flag runs its own bulk erase, in this order, and Result keeps only
-                ' the last outcome.
-                If CommandPIC.EGS Then Result = EX_ERASEB(CODE_IN_GS)
-                If CommandPIC.EEGS Then Result = EX_ERASEB(EEPROM_IN_GS)
-                If CommandPIC.EFGS Then Result = EX_ERASEB(CODE_AND_EEPROM_IN_GS)
-                If CommandPIC.ECHIP24 Then Result = EX_ERASEB(FULL_CHIP_ERASE)
-                If CommandPIC.EFBS Then Result = EX_ERASEB(CODE_AND_EEPROM_IN_BS_SS_GS)
-                If CommandPIC.EFSS Then Result = EX_ERASEB(CODE_AND_EEPROM_IN_SS_BS)
-                If CommandPIC.EEBS Then Result = EX_ERASEB(EEPROM_IN_BS)
-                If CommandPIC.EESS Then Result = EX_ERASEB(EEPROM_IN_SS)
+                ' Each selected flag runs its own bulk erase, in this order, and the first one
+                ' that fails ends the erase.
+                If CommandPIC.EGS Then Result = EX_ERASEB(CODE_IN_GS) : If Result <> "PASS" Then Return False
+                If CommandPIC.EEGS Then Result = EX_ERASEB(EEPROM_IN_GS) : If Result <> "PASS" Then Return False
+                If CommandPIC.EFGS Then Result = EX_ERASEB(CODE_AND_EEPROM_IN_GS) : If Result <> "PASS" Then Return False
+                If CommandPIC.ECHIP24 Then Result = EX_ERASEB(FULL_CHIP_ERASE) : If Result <> "PASS" Then Return False
+                If CommandPIC.EFBS Then Result = EX_ERASEB(CODE_AND_EEPROM_IN_BS_SS_GS) : If Result <> "PASS" Then Return False
+                If CommandPIC.EFSS Then Result = EX_ERASEB(CODE_AND_EEPROM_IN_SS_BS) : If Result <> "PASS" Then Return False
+                If CommandPIC.EEBS Then Result = EX_ERASEB(EEPROM_IN_BS) : If Result <> "PASS" Then Return False
+                If CommandPIC.EESS Then Result = EX_ERASEB(EEPROM_IN_SS) : If Result <> "PASS" Then Return False
+                If Result <> "PASS" Then Return False
+                Language.Info = "デバイスを消去しました。" : Language.UpdateInfo()
+                Language.UpdateMsg("OK")
+                Return True
             Case &H33F, &H241
                 Language.Info = "コードメモリを消去中(PE)……" : Language.UpdateInfo()
                 Language.UpdateMsg("I")

@@ -753,7 +753,9 @@ Import_Program_Success:
                     Case &H24F
                         If Read_Config_24F_EX() = False Then Return False
                     Case &H24D
-                        If Read_Config_24F_EX() = False Then Return False
+                        Enter_ICSP_Mode()
+                        SIX_Read_Configuration_Memory_24H()
+                        Exit_ICSP_Mode()
                 End Select
                 If NeedInfo = True Then
                     Info = "コンフィギュレーション メモリを読み取りました。"
@@ -766,8 +768,7 @@ Import_Program_Success:
             Select Case Device.Family
                 Case &H30F
                     SIX_Read_Configuration_Memory_30F()   '　TABLE 5-3,5-8～11
-                ' In plain ICSP mode &H24D uses the 24H configuration reader, but in extended mode
-                ' it uses the 24F one.
+                ' &H24D uses the 24H configuration reader, in extended mode too.
                 Case &H33F, &H241, &H24D
                     SIX_Read_Configuration_Memory_24H()   '　TABLE 3-3～5
                 Case &H24F
@@ -1034,6 +1035,11 @@ Import_Program_Success:
                         If Write_Config_24H_EX() = False Then Exit Sub
                     Case &H24F
                         If Write_Config_24F_EX() = False Then Exit Sub
+                    Case &H24D
+                        ' &H24D writes its configuration bytes in plain ICSP mode, as below.
+                        Enter_ICSP_Mode()
+                        SIX_Write_Configuration_Memory_24FK()
+                        Exit_ICSP_Mode()
                 End Select
 
             Else

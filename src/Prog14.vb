@@ -1685,7 +1685,13 @@ Module Prog14
                 ' The loop stops at 7, so the word goes to 2007h and the PC ends at 2008h.
                 For j = 0 To 7
                     If j = 7 Then
-                        Call ProgCycle14(Buf, "C", True)
+                        If Not ProgCycle14(Buf, "C", True) Then
+                            エンド()
+                            Info = "コンフィグワードの照合でエラーがありました。"
+                            UpdateInfo()
+                            UpdateMsg("C")
+                            Return False
+                        End If
                     End If
                     If Not CommandIncrement() Then
                         Info = "Incrementing PC error."
@@ -1717,11 +1723,12 @@ Module Prog14
         End Select
         ' Config1 goes to offset 7 (2007h). When Config2Mem > 0, Config2 goes to offset 8 (2008h).
         For j = 0 To 8
-            If j = 7 Then
-                Call ProgCycle14(Config1, "C", True)
-            End If
-            If Config2Mem > 0 AndAlso j = 8 Then
-                Call ProgCycle14(Config2, "C", True)
+            If (j = 7 AndAlso Not ProgCycle14(Config1, "C", True)) OrElse (Config2Mem > 0 AndAlso j = 8 AndAlso Not ProgCycle14(Config2, "C", True)) Then
+                エンド()
+                Info = "コンフィグワードの照合でエラーがありました。"
+                UpdateInfo()
+                UpdateMsg("C")
+                Return False
             End If
             If Not CommandIncrement() Then
                 Info = "Incrementing PC error."

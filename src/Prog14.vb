@@ -3179,9 +3179,9 @@ Module Prog14
             Buf1 = Code(2 * i + 1) * &H100 + Code(2 * i)
             Buf2 = CodeInDevice(2 * i + 1) * &H100 + CodeInDevice(2 * i)
             If Buf1 <> Buf2 Then
-                ' Only the first mismatch's cell is remembered. It is selected at the end to bring
-                ' it into view.
-                ck = ck + 1 : If ck = 1 Then Col = i Mod 8 + 1 : Row = i \ 8 'Level1...エラー総数最初の１個目のセルだけ照合結果を表示
+                ' Only the first mismatch's cell is remembered, in the grid's 8 or 16 words a row.
+                ' It is selected at the end to bring it into view.
+                ck = ck + 1 : If ck = 1 Then Col = i Mod If(ShowAscii, 8, 16) + 1 : Row = i \ If(ShowAscii, 8, 16) 'Level1...エラー総数最初の１個目のセルだけ照合結果を表示
 
                 ' Only the first ten mismatches are listed. The eleventh adds one notice, and
                 ' later ones are only counted.

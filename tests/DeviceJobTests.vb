@@ -97,6 +97,21 @@ Public Class DeviceJobTests
         Assert.Contains("照合エラー！ プログラムメモリに1個のエラーがあります。", Form.詳細情報.Text)
         Assert.Equal(Drawing.Color.LightSalmon, Form.DataGridCode(3, 0).Style.BackColor)
         Assert.Equal({Drawing.Color.LightGreen, Drawing.Color.LightGreen}, {Form.DataGridCode(2, 0).Style.BackColor, Form.DataGridCode(3, 1).Style.BackColor})
+        ' Without the ASCII column the grid holds 16 words a row, so word 0400h is in row 64 of 128.
+        Buffer(&H3055, &HA0, 0, &H185)
+        Code(&H800) = &H34 : Code(&H801) = &H12
+        Form.詳細情報.Clear()
+        Form.MenuHideAscii.PerformClick()
+        Form.OptionShowVisual.Checked = True
+        Try
+            Form.btnVerify.PerformClick()
+            Assert.Contains("0400h番地で照合のエラーがありました。正：1234h、誤：3FFFh", Form.詳細情報.Text)
+            Assert.Contains("照合エラー！ プログラムメモリに1個のエラーがあります。", Form.詳細情報.Text)
+            Assert.Equal(Drawing.Color.LightSalmon, Form.DataGridCode(1, 64).Style.BackColor)
+        Finally
+            Form.OptionShowVisual.Checked = False
+            Form.menuShowAscii.PerformClick()
+        End Try
     End Sub
 
     <Fact>

@@ -1684,14 +1684,12 @@ Module Prog14
                 End If
                 ' The loop stops at 7, so the word goes to 2007h and the PC ends at 2008h.
                 For j = 0 To 7
-                    If j = 7 Then
-                        If Not ProgCycle14(Buf, "C", True) Then
-                            エンド()
-                            Info = "コンフィグワードの照合でエラーがありました。"
-                            UpdateInfo()
-                            UpdateMsg("C")
-                            Return False
-                        End If
+                    If j = 7 AndAlso Not ProgCycle14(Buf, "C", True) Then
+                        エンド()
+                        Info = "コンフィグワードの照合でエラーがありました。"
+                        UpdateInfo()
+                        UpdateMsg("C")
+                        Return False
                     End If
                     If Not CommandIncrement() Then
                         Info = "Incrementing PC error."
